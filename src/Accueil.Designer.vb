@@ -1531,7 +1531,6 @@ Partial Class Accueil
         '
         Me.PaysBindingSource2.DataMember = "Pays"
         Me.PaysBindingSource2.DataSource = Me.MonnaieDBDataSet
-        Me.PaysBindingSource2.Sort = "Pays"
         '
         'DevisesComboBox
         '
@@ -2860,7 +2859,6 @@ Partial Class Accueil
         '
         Me.BindingSourceSerie.DataMember = "Serie"
         Me.BindingSourceSerie.DataSource = Me.MonnaieDBDataSet
-        Me.BindingSourceSerie.Sort = "Serie"
         '
         'Label18
         '
@@ -3171,6 +3169,7 @@ Partial Class Accueil
         CType(Me.MonnaieBindingSource, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.MonnaieDBDataSet, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.PaysBindingSource2, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.PaysBindingSource2.Sort = "Pays"
         CType(Me.DevisesBindingSource, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.MatièreBindingSource, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.CouleurBindingSource, System.ComponentModel.ISupportInitialize).EndInit()
@@ -3188,6 +3187,7 @@ Partial Class Accueil
         Me.StatusStrip1.ResumeLayout(False)
         Me.StatusStrip1.PerformLayout()
         CType(Me.BindingSourceSerie, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.BindingSourceSerie.Sort = "Serie"
         CType(Me.DataDBDataSet, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.DevisesBindingSource1, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.PaysBindingSource1, System.ComponentModel.ISupportInitialize).EndInit()

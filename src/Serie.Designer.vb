@@ -84,7 +84,6 @@ Partial Class Serie
         '
         Me.BindingSourceSerie.DataMember = "Serie"
         Me.BindingSourceSerie.DataSource = Me.MonnaieDBDataSet
-        Me.BindingSourceSerie.Sort = "Serie"
         '
         'MonnaieDBDataSet
         '
@@ -232,6 +231,7 @@ Partial Class Serie
         Me.Text = "Ajouter ou supprimer des séries"
         CType(Me.SerieDataGridView, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.BindingSourceSerie, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.BindingSourceSerie.Sort = "Serie"
         CType(Me.MonnaieDBDataSet, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.SerieBindingNavigator, System.ComponentModel.ISupportInitialize).EndInit()
         Me.SerieBindingNavigator.ResumeLayout(False)

@@ -1,0 +1,329 @@
+Imports System.Data.OleDb
+
+' The fields that the other parts of Accueil use, and the pieces of its start and close.
+Partial Public Class Accueil
+    Inherits System.Windows.Forms.Form
+
+    Public RECHARGER_PAYS As Boolean
+    Public RECHARGER_DEVISE As Boolean
+    Public RECHARGER_CATEGORIE As Boolean
+    Public RECHARGER_COULEUR As Boolean
+    Public RECHARGER_MATIERE As Boolean
+    Public CHAMPS_FILTRE As String
+    Public VALEUR_FILTRE As String
+    Public CHAMPS_FILTRE_RECAP As String
+    Public VALEUR_FILTRE_RECAP As String
+    Public DERNIERE_RECHERCHE As String
+    Public SPAYS, STHEME, SDESIGNATION, SANNEE, SREF, SSTATUT As String
+    Public SPOSSESSION1, SPOSSESSION2, SDOUBLE1, SDOUBLE2 As String
+    Public STATUT2 As Integer
+    Public DRAG_COLONNE As Boolean
+    Public DEMARRAGE As Boolean
+    Public SAVE_IMAGE As Boolean
+    Public LIAISON_IMAGE As Boolean
+    Public ENCREATION As Boolean
+    Public NBENVOI As Integer
+    Public VERSION_COURANTE As String
+    Public VERSION_OLE As String
+    Public TELECHARGEMENT_EN_COURS As Boolean
+    Public LANCEUNIQUE As Integer
+    Public WEB_CLIENT As System.Net.WebClient
+    Public webClient As System.Net.WebClient
+    Public SUFFIX_URL As String
+    Public WINDOWS_STATE As Integer
+    Public RESTAURE_EXIT As Boolean
+    Public STRINGSORT As String
+    Public RESETSORT As Boolean
+    Public CCOULEUR As String()
+    Public CHECK_COULEUR As Boolean()
+    Public ORDRE_EXCEL As Integer()
+    Public REDESSINER As Boolean
+    Public ERRORACCESCONCURENTIEL As Boolean
+    Public NEW_VERSION As String
+    Public USE_IMAGE_FOND As Boolean
+    Public IMAGE_FOND As String
+    Public LAB1 As String
+    Public LAB2 As String
+    Public DEJA_COMPACTEE As Boolean
+    Public EXIST_DEPLACEMENTS As Boolean
+    Public TAILLE_BASE_REPARATION As Single
+    Public SYMBOLE_DEVISE As String
+    Public NUMERO_THEME As Integer
+    Public MODE_AFFICHAGE_IMAGE As String
+    Public AFFICHAGE_BORDURE_IMAGE As String
+    Public BACK_COULEUR_IMAGE As String
+    Public HAUTEUR_IMAGE As Integer
+    Public LARGEUR_IMAGE As Integer
+    Public LIBELLE_STATUT, LIBELLE_EPOQUE, LIBELLE_DATEACQUISITION, LIBELLE_DESIGNATION As String
+    Public LIBELLE_QUALITE, LIBELLE_THEME, LIBELLE_GRAVEUR, LIBELLE_POID As String
+    Public SCALEFACTORX As Double
+    Public SCALEFACTORY As Double
+    Public RX As Integer
+    Public RY As Integer
+    Public COEFVERTICAL As Double
+    Public POLICE As String
+    Public isResizingV As Boolean
+    Private MouseX As Integer
+    Private MouseY As Integer
+    Private initialPosition As Integer
+    Private initialCheckedState As Boolean
+    Private startY As Integer
+    Private startHeight As Integer
+
+    Private Sub Accueil_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        init_accueil_load()
+        WINDOWS_STATE = Val(GetSetting("DataWh", "ListItem", "WST", "0"))
+        If WINDOWS_STATE = FormWindowState.Maximized Then Me.WindowState = FormWindowState.Maximized
+        DEMARRAGE = False
+    End Sub
+
+    ' After a reset or a repair the database has been replaced, so the record in progress is not
+    ' written into it.
+    Private Sub Accueil_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
+        If Not RESTAURE_EXIT Then SaveEnregistrement()
+        QuitterToolStripMenuItem1_Click_1(sender, e)
+    End Sub
+
+    ' True when the key exists under LocalMachine, where the database engine registers itself.
+    Public Function registry_exist(ByVal cle As String) As Boolean
+        Try
+            Using key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(cle)
+                Return key IsNot Nothing
+            End Using
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
+
+    ' True unless the engine refuses the 12.0 provider itself.
+    Function TesterACE12() As Boolean
+        Try
+            Using cnx As New OleDbConnection("Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & CHEMIN_BASE & "\DataDBNV.mdb")
+                cnx.Open()
+            End Using
+        Catch ex As Exception
+            If ex.Message.Contains("ACE.OLEDB.12.0") Then Return False
+        End Try
+        Return True
+    End Function
+
+    ' Once the start has ended, reports a database past TAILLE_BASE_REPARATION (in Ko).
+    Sub Verif_Taille_base_reparation_asynchrone()
+        Dim t As New System.Threading.Thread(
+            Sub()
+                Try
+                    For i As Integer = 1 To 600
+                        If Not DEMARRAGE Then Exit For
+                        System.Threading.Thread.Sleep(100)
+                    Next
+                    Dim taille As Long = FilesizeBdD() \ 1024
+                    If taille > TAILLE_BASE_REPARATION Then EnvoyerPHP_async("TAILLE_BASE_REPARATION", taille.ToString)
+                Catch ex As Exception
+                End Try
+            End Sub)
+        t.IsBackground = True
+        t.Start()
+    End Sub
+
+    Private LibellesDefaut As Dictionary(Of Object, String)
+
+    ' Each custom label (LIB1 to LIB8) replaces the text of its field and of its grid column; an
+    ' empty one brings the designer's text back.
+    Sub LibellePersonnalise()
+        Dim libelles(,) As Object = {
+            {LIBELLE_STATUT, Label12, "Categorie"}, {LIBELLE_EPOQUE, EpoqueLabel, "Epoque"},
+            {LIBELLE_DATEACQUISITION, Label13, "DateAcquisition"}, {LIBELLE_DESIGNATION, Label14, "Particularité"},
+            {LIBELLE_QUALITE, Label15, "Etat"}, {LIBELLE_THEME, MatièreLabel, "NAmeMatiere"},
+            {LIBELLE_GRAVEUR, Label16, "Graveur"}, {LIBELLE_POID, Label8, "Poid"}}
+        If LibellesDefaut Is Nothing Then
+            LibellesDefaut = New Dictionary(Of Object, String)
+            For i As Integer = 0 To libelles.GetUpperBound(0)
+                Dim colonne As DataGridViewColumn = MonnaieDataGridView.Columns(libelles(i, 2))
+                LibellesDefaut(libelles(i, 1)) = libelles(i, 1).Text
+                LibellesDefaut(colonne) = colonne.HeaderText
+            Next
+        End If
+        For i As Integer = 0 To libelles.GetUpperBound(0)
+            Dim colonne As DataGridViewColumn = MonnaieDataGridView.Columns(libelles(i, 2))
+            If libelles(i, 0) <> "" Then
+                libelles(i, 1).Text = libelles(i, 0)
+                colonne.HeaderText = libelles(i, 0)
+            Else
+                libelles(i, 1).Text = LibellesDefaut(libelles(i, 1))
+                colonne.HeaderText = LibellesDefaut(colonne)
+            End If
+        Next
+    End Sub
+
+    ' After a change of screen, each column is kept wide enough for its header.
+    Sub largeurMinimaleColonnes()
+        For Each colonne As DataGridViewColumn In MonnaieDataGridView.Columns
+            Dim largeur As Integer = TextRenderer.MeasureText(colonne.HeaderText, MonnaieDataGridView.ColumnHeadersDefaultCellStyle.Font).Width + 8
+            colonne.MinimumWidth = Math.Max(2, Math.Min(largeur, 100))
+        Next
+    End Sub
+
+    ' The image box takes the size HI x LI, its border ABI and its background CFI; the image
+    ' buttons stand in a column 3 px to its right.
+    Sub affichage_images()
+        If LARGEUR_IMAGE > 0 Then AversPictureBox.Width = LARGEUR_IMAGE
+        If HAUTEUR_IMAGE > 0 Then AversPictureBox.Height = HAUTEUR_IMAGE
+        If AFFICHAGE_BORDURE_IMAGE = "True" Then AversPictureBox.BorderStyle = BorderStyle.FixedSingle Else AversPictureBox.BorderStyle = BorderStyle.None
+        Select Case BACK_COULEUR_IMAGE
+            Case "Noir"
+                AversPictureBox.BackColor = Color.Black
+            Case "Blanc"
+                AversPictureBox.BackColor = Color.White
+            Case "Gris"
+                AversPictureBox.BackColor = Color.Gray
+            Case Else
+                AversPictureBox.BackColor = Color.Transparent
+        End Select
+        Dim posGauche As Integer = AversPictureBox.Left + AversPictureBox.Width + 3
+        BtAvers.Left = posGauche
+        Button_Sup_Image.Left = posGauche
+        Button_Paste.Left = posGauche
+        PictureBox1.Left = posGauche
+    End Sub
+
+    ' Album, page, row and position hold text (the fields take up to 50 characters); older
+    ' databases had them numeric. Done once.
+    Sub PasserChampsClasseurAlphanumeriques()
+        If GetSetting("DataWh", "ListItem", "CLASSEUR_ALPHA", "N") = "Y" Then Exit Sub
+        Try
+            Using cnx As New OleDbConnection(CNXSTRING)
+                cnx.Open()
+                For Each champ As String In {"Classeur", "Page", "Rangee", "[Position]"}
+                    Dim cmd As New OleDbCommand("ALTER TABLE Monnaie ALTER COLUMN " & champ & " TEXT(50)", cnx)
+                    cmd.ExecuteNonQuery()
+                Next
+            End Using
+            SaveSetting("DataWh", "ListItem", "CLASSEUR_ALPHA", "Y")
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ' The lists of the record's fields, read again after an import or an editor changed them.
+    Private Sub RafraichirListe(adapter As MonnaieDBDataSetTableAdapters.LookupTableAdapter, table As DataTable)
+        Try
+            adapter.Fill(table)
+            adapter.Dispose()
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Public Sub RafraichirListePays()
+        RECHARGER_PAYS = False
+        RafraichirListe(PaysTableAdapter, MonnaieDBDataSet.Pays)
+    End Sub
+
+    Public Sub RafraichirListeStatut()
+        RECHARGER_CATEGORIE = False
+        RafraichirListe(CategorieTableAdapter, MonnaieDBDataSet.Categorie)
+    End Sub
+
+    Public Sub RafraichirListeTheme()
+        RECHARGER_MATIERE = False
+        RafraichirListe(MatièreTableAdapter, MonnaieDBDataSet.Matière)
+    End Sub
+
+    Public Sub RafraichirListeQualite()
+        RECHARGER_ETAT = False
+        RafraichirListe(EtatTableAdapter, MonnaieDBDataSet.Etat)
+    End Sub
+
+    Public Sub RafraichirListeTypePoste()
+        RECHARGER_COULEUR = False
+        RafraichirListe(CouleurTableAdapter, MonnaieDBDataSet.Couleur)
+    End Sub
+
+    Public Sub RafraichirListeSerie()
+        RECHARGER_SERIE = False
+        RafraichirListe(SerieTableAdapter, MonnaieDBDataSet.Serie)
+    End Sub
+
+    Public Sub RafraichirModeImp()
+        RECHARGER_DEVISE = False
+        RafraichirListe(DevisesTableAdapter, MonnaieDBDataSet.Devises)
+    End Sub
+
+    ' A field is resized rather than moved when the mouse is this close to its right or bottom edge.
+    Public Function IsNearRightEdge(ByVal ctl As Control, ByVal x As Integer) As Boolean
+        Return x >= ctl.Width - 5
+    End Function
+
+    Public Function IsNearLebas(ByVal ctl As Control, ByVal y As Integer) As Boolean
+        Return y >= ctl.Height - 5
+    End Function
+
+    ' Removes the square brackets, which are a character class in a LIKE pattern.
+    Public Function RemplacerCrochet(ByVal texte As String) As String
+        Return Replace(Replace(texte, "[", ""), "]", "")
+    End Function
+
+    ' Hides a text from a reader of the program; it is given back as it is.
+    Public Function PrintSc(ByVal texte As String) As String
+        Return texte
+    End Function
+
+    ' Placeholders for the build: each issue named below writes its piece.
+    ' [server]
+    Public Sub EnvoyerPHP1(ByVal evenement As String, ByVal detail As Object)
+    End Sub
+
+    Public Sub EnvoyerPHP2(ByVal evenement As String, ByVal detail As Object)
+    End Sub
+
+    Public Sub EnvoyerPHP_async(ByVal evenement As String, ByVal detail As Object)
+    End Sub
+
+    Sub Verif_VersionDisponible_asynchroneNEW()
+    End Sub
+
+    ' [internet]
+    Function IsConnectedToInternet() As Boolean
+        Return False
+    End Function
+
+    Sub LancerPageWeb3(ByVal lien As String)
+    End Sub
+
+    ' [maintenance]
+    Public Sub Compacter_la_Base(ByVal afficherMessage As Boolean, ByVal redemarrer As Boolean)
+    End Sub
+
+    ' [records]
+    Sub Suppression_Lignes_vides()
+    End Sub
+
+    Sub Suppression_Doublons()
+    End Sub
+
+    Sub SetPlaceholder(ByVal tb As TextBox, ByVal texte As String)
+    End Sub
+
+    ' [images]
+    Sub RechercherImage()
+    End Sub
+
+    ' [layout]
+    Sub PositionnerControles()
+    End Sub
+
+    Sub ReinitialiserPositionsControles()
+    End Sub
+
+    ' [import]
+    Sub PasserCommentaireEn4000()
+    End Sub
+
+    ' [help]
+    Sub Showmsgpi()
+    End Sub
+
+    Sub Proposition_Suppression_CollecDemo()
+    End Sub
+
+    Sub controle_plane()
+    End Sub
+End Class

@@ -1,0 +1,55 @@
+' Chooses the folder of the database (setting CHB). The start asks for it until the folder exists.
+Public Class ChangerChemin
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TextBoxChemin As New TextBox()
+    Friend WithEvents ButtonParcourir As New Button()
+    Friend WithEvents ButtonOK As New Button()
+    Friend WithEvents ButtonAnnuler As New Button()
+
+    Public Sub New()
+        Text = "Dossier de la base de données"
+        FormBorderStyle = FormBorderStyle.FixedDialog
+        StartPosition = FormStartPosition.CenterScreen
+        MaximizeBox = False
+        MinimizeBox = False
+        ClientSize = New Size(460, 100)
+        Dim label As New Label() With {.Text = "Dossier contenant DataDBNV.mdb :", .Location = New Point(10, 10), .AutoSize = True}
+        TextBoxChemin.SetBounds(10, 32, 350, 22)
+        ButtonParcourir.SetBounds(370, 31, 80, 24)
+        ButtonParcourir.Text = "Parcourir..."
+        ButtonOK.SetBounds(280, 66, 80, 26)
+        ButtonOK.Text = "OK"
+        ButtonAnnuler.SetBounds(370, 66, 80, 26)
+        ButtonAnnuler.Text = "Annuler"
+        ButtonAnnuler.DialogResult = DialogResult.Cancel
+        Controls.AddRange(New Control() {label, TextBoxChemin, ButtonParcourir, ButtonOK, ButtonAnnuler})
+        AcceptButton = ButtonOK
+        CancelButton = ButtonAnnuler
+    End Sub
+
+    Private Sub ChangerChemin_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
+        TextBoxChemin.Text = Accueil.CHEMIN_BASE
+    End Sub
+
+    Private Sub ButtonParcourir_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ButtonParcourir.Click
+        Using dialogue As New FolderBrowserDialog()
+            dialogue.SelectedPath = TextBoxChemin.Text
+            If dialogue.ShowDialog(Me) = DialogResult.OK Then TextBoxChemin.Text = dialogue.SelectedPath
+        End Using
+    End Sub
+
+    ' A folder that exists becomes the database folder; it takes effect at the next start when
+    ' the program is already running.
+    Private Sub ButtonOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ButtonOK.Click
+        Dim dossier As String = Trim(TextBoxChemin.Text)
+        If dossier = "" OrElse Not IO.Directory.Exists(dossier) Then
+            MsgBox("Le dossier " & dossier & " est introuvable.", MsgBoxStyle.Exclamation, "Dossier de la base de données")
+            Exit Sub
+        End If
+        Accueil.CHEMIN_BASE = dossier
+        SaveSetting("DataWh", "ListItem", "CHB", dossier)
+        DialogResult = DialogResult.OK
+        Close()
+    End Sub
+End Class

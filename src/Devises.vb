@@ -1,0 +1,4 @@
+' Placeholder: the build needs this form; the issue that owns its job writes it.
+Public Class Devises
+    Inherits System.Windows.Forms.Form
+End Class
