@@ -219,6 +219,10 @@ Namespace Global.System.Data.OleDb
             Dim n As Integer = 0
             Dim sql As String = CommandText
             If CommandType = CommandType.TableDirect Then sql = "SELECT * FROM [" & sql & "]"
+            ' SQLite keeps a value of any type in any column: changing a column's type is only
+            ' checked to name a column that exists.
+            Dim alter As Match = AlterColumn.Match(sql)
+            If alter.Success Then sql = "SELECT " & alter.Groups(2).Value & " FROM " & alter.Groups(1).Value & " LIMIT 0"
             cmd.CommandText = Placeholder.Replace(sql,
                 Function(m As Match)
                     If Not m.Groups(1).Success Then Return m.Value
@@ -239,6 +243,7 @@ Namespace Global.System.Data.OleDb
             Return cmd
         End Function
 
+        Private Shared ReadOnly AlterColumn As New Regex("^\s*ALTER\s+TABLE\s+(\[[^\]]+\]|\S+)\s+ALTER\s+COLUMN\s+(\[[^\]]+\]|\S+)", RegexOptions.IgnoreCase)
         Private Shared ReadOnly InsertColumns As New Regex("^\s*INSERT\s+INTO\s+(\[[^\]]+\]|\S+?)\s*\((?<cols>[^)]*)\)\s*VALUES", RegexOptions.IgnoreCase)
 
         ' Positions of the values of an INSERT whose columns are declared as dates: Access turns a

@@ -177,6 +177,9 @@ Public Class DataLayerTests
         Assert.Equal(New Date(2021, 5, 4), ds.Monnaie.Rows(0)("DateAcquisition"))
         Assert.Equal(1L, CLng(Run("SELECT COUNT(*) FROM Pays WHERE Pays = ?", "Italie")))
         Assert.Null(Run("SELECT Seq FROM Monnaie WHERE Seq = ?", 99))
+        ' A change of column type, as the program's migrations ask, leaves the data in place.
+        Run("ALTER TABLE Monnaie ALTER COLUMN [Position] TEXT(50)")
+        Assert.Equal(1L, CLng(Run("SELECT COUNT(*) FROM Monnaie")))
     End Sub
 
     <Fact>
@@ -186,5 +189,6 @@ Public Class DataLayerTests
         Assert.IsAssignableFrom(Of Common.DbException)(ex)
         Assert.DoesNotContain("ACE.OLEDB", ex.Message)
         Assert.ThrowsAny(Of Common.DbException)(Sub() Run("SELECT COUNT(*) FROM Pays WHERE Pays = ? AND ID = ?", "France"))
+        Assert.ThrowsAny(Of Common.DbException)(Sub() Run("ALTER TABLE Monnaie ALTER COLUMN Absente TEXT(50)"))
     End Sub
 End Class
