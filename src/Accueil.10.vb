@@ -45,7 +45,7 @@ Partial Public Class Accueil
 
     End Function
 
-    Private Sub Button1_Click_12(sender As Object, e As EventArgs)
+    Private Sub Button1_Click_12(sender As Object, e As EventArgs) Handles Button1.Click
 
         Import_Interne()
 
@@ -470,14 +470,14 @@ Partial Public Class Accueil
         End If
     End Sub
 
-    Private Sub ComboBoxCategorie_Validated(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ComboBoxCategorie_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboBoxCategorie.Validated
         If ComboBoxCategorie.Text = Trim(ComboBoxCategorie.Text) Then
         Else
             ComboBoxCategorie.Text = Trim(ComboBoxCategorie.Text)
         End If
     End Sub
 
-    Private Sub ComboBoxEtat_Validated(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ComboBoxEtat_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboBoxEtat.Validated
         If ComboBoxEtat.Text = Trim(ComboBoxEtat.Text) Then
         Else
             ComboBoxEtat.Text = Trim(ComboBoxEtat.Text)
@@ -488,7 +488,7 @@ Partial Public Class Accueil
     ''' When the internal base is absent, it can only be fetched online. The download form opens
     ''' modeless, while the extraction form opens modal.
     ''' </summary>
-    Private Sub ImporterDepuisLaBaseInterneToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ImporterDepuisLaBaseInterneToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ImporterDepuisLaBaseInterneToolStripMenuItem.Click
 
         Dim repo As String = System.Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) & "\Collection Timbres\Report\bf"
         If My.Computer.FileSystem.FileExists(repo) = False Then
@@ -503,7 +503,7 @@ Partial Public Class Accueil
 
     End Sub
 
-    Private Sub ToolStripButton12_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton12_Click(sender As Object, e As EventArgs) Handles ToolStripButton12.Click
 
         Dim repo As String = System.Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) & "\Collection Timbres\Report\bf"
         If My.Computer.FileSystem.FileExists(repo) = False Then

@@ -307,7 +307,7 @@ Partial Public Class Accueil
 
     End Sub
 
-    Private Sub DrapeauPicturebx_Click(sender As Object, e As MouseEventArgs)
+    Private Sub DrapeauPicturebx_Click(sender As Object, e As MouseEventArgs) Handles DrapeauPicturebx.MouseClick
 
         If e.Button = Windows.Forms.MouseButtons.Left Then
 
@@ -370,7 +370,7 @@ Partial Public Class Accueil
         Return TropdeFiches
     End Function
 
-    Private Sub MonnaieDataGridView_CellMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs)
+    Private Sub MonnaieDataGridView_CellMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles MonnaieDataGridView.CellMouseClick
 
         Dim hti = MonnaieDataGridView.HitTest(e.X, e.Y)
 
@@ -438,7 +438,7 @@ Partial Public Class Accueil
         Return lacol
 
     End Function
-    Private Sub MonnaieDataGridView_MouseDown(sender As Object, e As MouseEventArgs)
+    Private Sub MonnaieDataGridView_MouseDown(sender As Object, e As MouseEventArgs) Handles MonnaieDataGridView.MouseDown
         MouseX = e.X
         MouseY = e.Y
 
@@ -531,7 +531,7 @@ Partial Public Class Accueil
 
     End Sub
 
-    Private Sub MonnaieDataGridView_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub MonnaieDataGridView_KeyDown(sender As Object, e As KeyEventArgs) Handles MonnaieDataGridView.KeyDown
 
         ' Delete removes the selected records just like the context menu does.
         If e.KeyCode = Keys.Delete Then
@@ -553,7 +553,7 @@ Partial Public Class Accueil
     End Sub
 
 
-    Private Sub TextBoxParticularite_MouseDown(sender As Object, e As MouseEventArgs)
+    Private Sub TextBoxParticularite_MouseDown(sender As Object, e As MouseEventArgs) Handles TextBoxParticularite.MouseDown
         If AUTORISER_DRAG = False Then Exit Sub
 
         If e.Button = MouseButtons.Left Then
@@ -573,7 +573,7 @@ Partial Public Class Accueil
         End If
     End Sub
 
-    Private Sub TextBoxParticularite_MouseMove(sender As Object, e As MouseEventArgs)
+    Private Sub TextBoxParticularite_MouseMove(sender As Object, e As MouseEventArgs) Handles TextBoxParticularite.MouseMove
         If AUTORISER_DRAG = False Then Exit Sub
 
         If isResizing Then
@@ -607,7 +607,7 @@ Partial Public Class Accueil
         End If
     End Sub
 
-    Private Sub TextBoxParticularite_MouseUp(sender As Object, e As MouseEventArgs)
+    Private Sub TextBoxParticularite_MouseUp(sender As Object, e As MouseEventArgs) Handles TextBoxParticularite.MouseUp
         If isDragging Then
             TextBoxParticularite.BringToFront()
             isDragging = False
@@ -630,7 +630,7 @@ Partial Public Class Accueil
         End If
     End Sub
 
-    Private Sub TxtboxDiametre_MouseDown(sender As Object, e As MouseEventArgs)
+    Private Sub TxtboxDiametre_MouseDown(sender As Object, e As MouseEventArgs) Handles TxtboxDiametre.MouseDown
         If AUTORISER_DRAG = False Then Exit Sub
 
         If e.Button = MouseButtons.Left Then
@@ -648,7 +648,7 @@ Partial Public Class Accueil
         End If
     End Sub
 
-    Private Sub TxtboxDiametre_MouseMove(sender As Object, e As MouseEventArgs)
+    Private Sub TxtboxDiametre_MouseMove(sender As Object, e As MouseEventArgs) Handles TxtboxDiametre.MouseMove
         If AUTORISER_DRAG = False Then Exit Sub
 
         If isResizing Then
@@ -676,7 +676,7 @@ Partial Public Class Accueil
         End If
     End Sub
 
-    Private Sub TxtboxDiametre_MouseUp(sender As Object, e As MouseEventArgs)
+    Private Sub TxtboxDiametre_MouseUp(sender As Object, e As MouseEventArgs) Handles TxtboxDiametre.MouseUp
         If isDragging Then
             TxtboxDiametre.BringToFront()
             isDragging = False
@@ -761,7 +761,7 @@ Partial Public Class Accueil
 
         End If
     End Sub
-    Private Sub TextBoxGraveur_MouseDown(sender As Object, e As MouseEventArgs)
+    Private Sub TextBoxGraveur_MouseDown(sender As Object, e As MouseEventArgs) Handles TextBoxGraveur.MouseDown
         If AUTORISER_DRAG = False Then Exit Sub
 
         If e.Button = MouseButtons.Left Then
@@ -779,7 +779,7 @@ Partial Public Class Accueil
         End If
     End Sub
 
-    Private Sub TextBoxGraveur_MouseMove(sender As Object, e As MouseEventArgs)
+    Private Sub TextBoxGraveur_MouseMove(sender As Object, e As MouseEventArgs) Handles TextBoxGraveur.MouseMove
         If AUTORISER_DRAG = False Then Exit Sub
 
         If isResizing Then

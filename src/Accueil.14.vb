@@ -3,7 +3,7 @@ Partial Public Class Accueil
 #Region "EVENT PARTIAL on utilise pour Dragging and Resizing Controls"
 
 
-    Private Sub TextBoxGraveur_MouseUp(sender As Object, e As MouseEventArgs)
+    Private Sub TextBoxGraveur_MouseUp(sender As Object, e As MouseEventArgs) Handles TextBoxGraveur.MouseUp
         ' isDragging and isResizing are shared by every draggable field on the form. Only one
         ' gesture can run at a time, and whichever MouseUp or MouseLeave runs first ends it.
         If isDragging Then
@@ -151,7 +151,7 @@ Partial Public Class Accueil
             SaveSetting("DataWh", "ButtonEditer", "top", ButtonEditer.Top)
         End If
     End Sub
-    Private Sub CheckBoxPossession_MouseDown(sender As Object, e As MouseEventArgs)
+    Private Sub CheckBoxPossession_MouseDown(sender As Object, e As MouseEventArgs) Handles CheckBoxPossession.MouseDown
         If Not AUTORISER_DRAG Then Return
         If e.Button = Windows.Forms.MouseButtons.Left Then
             offsetX = e.X
@@ -166,7 +166,7 @@ Partial Public Class Accueil
         End If
     End Sub
 
-    Private Sub CheckBoxPossession_MouseMove(sender As Object, e As MouseEventArgs)
+    Private Sub CheckBoxPossession_MouseMove(sender As Object, e As MouseEventArgs) Handles CheckBoxPossession.MouseMove
         If isDragging Then
             ' Raised on every move so the box stays visible above any field it passes over.
             CheckBoxPossession.BringToFront()
@@ -175,7 +175,7 @@ Partial Public Class Accueil
         End If
     End Sub
 
-    Private Sub CheckBoxPossession_MouseUp(sender As Object, e As MouseEventArgs)
+    Private Sub CheckBoxPossession_MouseUp(sender As Object, e As MouseEventArgs) Handles CheckBoxPossession.MouseUp
         If isDragging Then
             isDragging = False
             Me.Cursor = Cursors.Default
@@ -191,7 +191,7 @@ Partial Public Class Accueil
             End If
         End If
     End Sub
-    Private Sub CheckBoxPercee_MouseDown(sender As Object, e As MouseEventArgs)
+    Private Sub CheckBoxPercee_MouseDown(sender As Object, e As MouseEventArgs) Handles CheckBoxPercee.MouseDown
         If Not AUTORISER_DRAG Then Return
         If e.Button = Windows.Forms.MouseButtons.Left Then
             isDragging = True
@@ -205,7 +205,7 @@ Partial Public Class Accueil
         End If
     End Sub
 
-    Private Sub CheckBoxPercee_MouseMove(sender As Object, e As MouseEventArgs)
+    Private Sub CheckBoxPercee_MouseMove(sender As Object, e As MouseEventArgs) Handles CheckBoxPercee.MouseMove
         If isDragging Then
             CheckBoxPercee.BringToFront()
             CheckBoxPercee.Left = e.X + CheckBoxPercee.Left - offsetX
@@ -213,7 +213,7 @@ Partial Public Class Accueil
         End If
     End Sub
 
-    Private Sub CheckBoxPercee_MouseUp(sender As Object, e As MouseEventArgs)
+    Private Sub CheckBoxPercee_MouseUp(sender As Object, e As MouseEventArgs) Handles CheckBoxPercee.MouseUp
         If isDragging Then
             isDragging = False
             Me.Cursor = Cursors.Default
@@ -305,7 +305,7 @@ Partial Public Class Accueil
             SaveSetting("DataWh", "NotesTextBox", "height", NotesTextBox.Height)
         End If
     End Sub
-    Private Sub TxtBoxDateAcq_MouseDown(sender As Object, e As MouseEventArgs)
+    Private Sub TxtBoxDateAcq_MouseDown(sender As Object, e As MouseEventArgs) Handles TxtBoxDateAcq.MouseDown
         If Not AUTORISER_DRAG Then Return
         If e.Button = MouseButtons.Left Then
             If IsNearRightEdge(CType(sender, Control), e.X) Then
@@ -321,7 +321,7 @@ Partial Public Class Accueil
         End If
     End Sub
 
-    Private Sub TxtBoxDateAcq_MouseMove(sender As Object, e As MouseEventArgs)
+    Private Sub TxtBoxDateAcq_MouseMove(sender As Object, e As MouseEventArgs) Handles TxtBoxDateAcq.MouseMove
         If Not AUTORISER_DRAG Then Return
         If isResizing Then
             With TxtBoxDateAcq
@@ -356,7 +356,7 @@ Partial Public Class Accueil
     End Sub
 
 
-    Private Sub TxtBoxDateAcq_MouseUp(sender As Object, e As MouseEventArgs)
+    Private Sub TxtBoxDateAcq_MouseUp(sender As Object, e As MouseEventArgs) Handles TxtBoxDateAcq.MouseUp
         If isDragging Then
             isDragging = False
             Me.Cursor = Cursors.Default
@@ -375,7 +375,7 @@ Partial Public Class Accueil
             SaveSetting("DataWh", "DateTimePicker1", "left", DateTimePicker1.Left)
         End If
     End Sub
-    Private Sub ComboBoxCategorie_MouseDown(sender As Object, e As MouseEventArgs)
+    Private Sub ComboBoxCategorie_MouseDown(sender As Object, e As MouseEventArgs) Handles ComboBoxCategorie.MouseDown
         If Not AUTORISER_DRAG Then Return
         If e.Button = MouseButtons.Left Then
             If IsNearRightEdge(CType(sender, Control), e.X) Then
@@ -394,7 +394,7 @@ Partial Public Class Accueil
         End If
     End Sub
 
-    Private Sub ComboBoxCategorie_MouseMove(sender As Object, e As MouseEventArgs)
+    Private Sub ComboBoxCategorie_MouseMove(sender As Object, e As MouseEventArgs) Handles ComboBoxCategorie.MouseMove
         If Not AUTORISER_DRAG Then Return
         With ComboBoxCategorie
             If isResizing Then
@@ -428,10 +428,10 @@ Partial Public Class Accueil
             End If
         End With
     End Sub
-    Private Sub ComboBoxCategorie_MouseUp(sender As Object, e As MouseEventArgs)
+    Private Sub ComboBoxCategorie_MouseUp(sender As Object, e As MouseEventArgs) Handles ComboBoxCategorie.MouseUp
         FinDragging_FinResizing_statut()
     End Sub
-    Private Sub ComboBoxCategorie_MouseLeave(sender As Object, e As EventArgs)
+    Private Sub ComboBoxCategorie_MouseLeave(sender As Object, e As EventArgs) Handles ComboBoxCategorie.MouseLeave
         ' Leaving the combo also ends the gesture and saves. A drag that outruns the control stops
         ' at its last position and is stored, not left active.
         FinDragging_FinResizing_statut()

@@ -266,7 +266,7 @@ Partial Public Class Accueil
         End If
     End Sub
 
-    Private Sub txtboxPoid_MouseDown(sender As Object, e As MouseEventArgs)
+    Private Sub txtboxPoid_MouseDown(sender As Object, e As MouseEventArgs) Handles txtboxPoid.MouseDown
         If Not AUTORISER_DRAG Then Exit Sub
         If e.Button = Windows.Forms.MouseButtons.Left Then
             If IsNearRightEdge(sender, e.X) Then
@@ -284,7 +284,7 @@ Partial Public Class Accueil
         End If
     End Sub
 
-    Private Sub txtboxPoid_MouseMove(sender As Object, e As MouseEventArgs)
+    Private Sub txtboxPoid_MouseMove(sender As Object, e As MouseEventArgs) Handles txtboxPoid.MouseMove
         If Not AUTORISER_DRAG Then Exit Sub
         If isResizing Then
             Dim txt = txtboxPoid
@@ -309,7 +309,7 @@ Partial Public Class Accueil
         End If
     End Sub
 
-    Private Sub txtboxPoid_MouseUp(sender As Object, e As MouseEventArgs)
+    Private Sub txtboxPoid_MouseUp(sender As Object, e As MouseEventArgs) Handles txtboxPoid.MouseUp
 
         If isDragging Then
             txtboxPoid.BringToFront()
@@ -508,7 +508,7 @@ Partial Public Class Accueil
     End Sub
 
 
-    Private Sub ComboBoxEtat_MouseDown(sender As Object, e As MouseEventArgs)
+    Private Sub ComboBoxEtat_MouseDown(sender As Object, e As MouseEventArgs) Handles ComboBoxEtat.MouseDown
         If Not AUTORISER_DRAG Then Exit Sub
         If e.Button = Windows.Forms.MouseButtons.Left Then
             If IsNearRightEdge(sender, e.X) Then
@@ -527,7 +527,7 @@ Partial Public Class Accueil
         End If
     End Sub
 
-    Private Sub ComboBoxEtat_MouseMove(sender As Object, e As MouseEventArgs)
+    Private Sub ComboBoxEtat_MouseMove(sender As Object, e As MouseEventArgs) Handles ComboBoxEtat.MouseMove
         If Not AUTORISER_DRAG Then Exit Sub
         If isResizing Then
             Dim cb = ComboBoxEtat
@@ -557,11 +557,11 @@ Partial Public Class Accueil
         End If
     End Sub
 
-    Private Sub ComboBoxEtat_MouseUp(sender As Object, e As MouseEventArgs)
+    Private Sub ComboBoxEtat_MouseUp(sender As Object, e As MouseEventArgs) Handles ComboBoxEtat.MouseUp
         FinDragging_FinResizing_qualite()
     End Sub
 
-    Private Sub ComboBoxEtat_MouseLeave(sender As Object, e As EventArgs)
+    Private Sub ComboBoxEtat_MouseLeave(sender As Object, e As EventArgs) Handles ComboBoxEtat.MouseLeave
         FinDragging_FinResizing_qualite()
     End Sub
 
@@ -662,7 +662,7 @@ Partial Public Class Accueil
         End If
     End Sub
 
-    Private Sub ValeurEstimeeTextBox_MouseDown(sender As Object, e As MouseEventArgs)
+    Private Sub ValeurEstimeeTextBox_MouseDown(sender As Object, e As MouseEventArgs) Handles ValeurEstimeeTextBox.MouseDown
         If Not AUTORISER_DRAG Then Exit Sub
         If e.Button = Windows.Forms.MouseButtons.Left Then
             ' This press always starts a move. No edge test is made here, so no resize starts from

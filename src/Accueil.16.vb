@@ -15,7 +15,7 @@ Partial Public Class Accueil
     ''' Moves the whole block of value, price, rating and quantity labels and text boxes by the same
     ''' amount, so their layout relative to each other never changes during a drag.
     ''' </summary>
-    Private Sub ValeurEstimeeTextBox_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub ValeurEstimeeTextBox_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles ValeurEstimeeTextBox.MouseMove
         If Not AUTORISER_DRAG Then Exit Sub
         If isDragging Then
             'Label du dessus
@@ -100,7 +100,7 @@ Partial Public Class Accueil
     ''' Ends a drag and saves the block's final positions once, instead of writing them on every
     ''' mouse move.
     ''' </summary>
-    Private Sub ValeurEstimeeTextBox_MouseUp(sender As Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub ValeurEstimeeTextBox_MouseUp(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles ValeurEstimeeTextBox.MouseUp
         ' A release without a drag, such as a right click or a press while moving was not allowed,
         ' saves nothing.
         If isDragging Then

@@ -246,7 +246,7 @@ Partial Public Class Accueil
 
     End Sub
 
-    Private Sub BtAvers_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtAvers_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtAvers.Click
     End Sub
 
     ''' <summary>
@@ -338,7 +338,7 @@ Partial Public Class Accueil
         End If
     End Sub
 
-    Private Sub TableauRécapitulatifToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TableauRécapitulatifToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TableauRécapitulatifToolStripMenuItem.Click
         ' A True result stops here, before the current record is saved.
         If ControlEvalTropdeFiches() Then Exit Sub
 
@@ -361,7 +361,7 @@ Partial Public Class Accueil
     ''' <summary>
     ''' HasMorePages is only ever set to True. Leaving it at its default False ends the print job.
     ''' </summary>
-    Private Sub MyPrintDocument_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
+    Private Sub MyPrintDocument_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles MyPrintDocument.PrintPage
 
         ' Print the grid and check whether it reached the end of the grid
         Dim HasMorePages As Boolean = MyDataGridViewPrinter.DrawDataGridView(e.Graphics, Me.TAILLE_POLICE)
@@ -413,7 +413,7 @@ Partial Public Class Accueil
     Private Sub PrintToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
 
-    Private Sub SQLQueryToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SQLQueryToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SQLQueryToolStripMenuItem.Click
         Sauvegarde.TabControl1.SelectTab(0)
         Sauvegarde.ShowDialog()
     End Sub
@@ -638,13 +638,13 @@ Partial Public Class Accueil
         End Try
     End Sub
 
-    Private Sub PaysBindingSource2_CurrentChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PaysBindingSource2_CurrentChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PaysBindingSource2.CurrentChanged
     End Sub
 
     Private Sub BindingNavigatorCountItem_Click(sender As Object, e As EventArgs) Handles BindingNavigatorCountItem.Click
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
     End Sub
 
     Private Sub MonnaieBindingNavigator_RefreshItems(sender As Object, e As EventArgs) Handles MonnaieBindingNavigator.RefreshItems
@@ -654,15 +654,15 @@ Partial Public Class Accueil
         Options_Impression.ShowDialog()
     End Sub
 
-    Private Sub AperçuAvantImpressionToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub AperçuAvantImpressionToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AperçuAvantImpressionToolStripMenuItem.Click
         TABLEUR_IMP = "Aperçu"
         Options_Impression.ShowDialog()
     End Sub
 
-    Private Sub MonnaieDataGridView_CellBeginEdit(sender As Object, e As DataGridViewCellCancelEventArgs)
+    Private Sub MonnaieDataGridView_CellBeginEdit(sender As Object, e As DataGridViewCellCancelEventArgs) Handles MonnaieDataGridView.CellBeginEdit
     End Sub
 
-    Private Sub MonnaieDataGridView_RowLeave(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
+    Private Sub MonnaieDataGridView_RowLeave(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles MonnaieDataGridView.RowLeave
 
         ' Leaving a row saves it unless FLAG_SUP_ADD is True.
         If FLAG_SUP_ADD = False Then
@@ -670,7 +670,7 @@ Partial Public Class Accueil
         End If
     End Sub
 
-    Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
         SaveEnregistrement() 'enregistrement de la page en cours
         Pays.ShowDialog()
     End Sub
@@ -732,7 +732,7 @@ Partial Public Class Accueil
 
     End Sub
 
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         With Me.MonnaieDataGridView
             ' Only the display order of columns 1 and 2 is swapped; their indexes in Columns stay
             ' the same.

@@ -181,7 +181,7 @@ Partial Public Class Accueil
 
     End Sub
 
-    Private Sub Button13_Click_1(sender As Object, e As EventArgs)
+    Private Sub Button13_Click_1(sender As Object, e As EventArgs) Handles Button13.Click
         initchamp()
     End Sub
 
@@ -197,41 +197,41 @@ Partial Public Class Accueil
         End If
     End Sub
 
-    Private Sub PaysToolStripMenuItem1_Click(sender As Object, e As EventArgs)
+    Private Sub PaysToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles PaysToolStripMenuItem1.Click
         ' The current record is saved before the modal reference list opens. The same order
         ' applies to the other list handlers below.
         SaveEnregistrement()
         Pays.ShowDialog()
     End Sub
 
-    Private Sub DeviseToolStripMenuItem1_Click(sender As Object, e As EventArgs)
+    Private Sub DeviseToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles DeviseToolStripMenuItem1.Click
         SaveEnregistrement()
         Devises.ShowDialog()
     End Sub
 
-    Private Sub MatièreToolStripMenuItem1_Click(sender As Object, e As EventArgs)
+    Private Sub MatièreToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles MatièreToolStripMenuItem1.Click
         SaveEnregistrement()
         Matière.ShowDialog()
     End Sub
 
-    Private Sub CouleurToolStripMenuItem1_Click(sender As Object, e As EventArgs)
+    Private Sub CouleurToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles CouleurToolStripMenuItem1.Click
         SaveEnregistrement()
         Couleur.ShowDialog()
     End Sub
 
-    Private Sub CatégorieToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub CatégorieToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CatégorieToolStripMenuItem.Click
         SaveEnregistrement()
         FrmCategorie.ShowDialog()
 
     End Sub
 
-    Private Sub EtatToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub EtatToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EtatToolStripMenuItem.Click
         SaveEnregistrement()
         FrmEtat.ShowDialog()
 
     End Sub
 
-    Private Sub FiltresCumulatifsToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub FiltresCumulatifsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles FiltresCumulatifsToolStripMenuItem.Click
 
         ' When ControlEvalTropdeFiches returns True, nothing is saved and the filter dialog does
         ' not open.
@@ -243,7 +243,7 @@ Partial Public Class Accueil
 
     End Sub
 
-    Private Sub ParChampsToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ParChampsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ParChampsToolStripMenuItem.Click
         If ControlEvalTropdeFiches() Then
             Exit Sub
         End If
@@ -251,19 +251,19 @@ Partial Public Class Accueil
         FiltreSimples.ShowDialog()
     End Sub
 
-    Private Sub PersonnaliserToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub PersonnaliserToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PersonnaliserToolStripMenuItem.Click
         ' The tab is selected before ShowDialog so the dialog opens on it. Tabs 0, 1 and 2 are
         ' used by the three options entries.
         Options.TabControl1.SelectTab(0)
         Options.ShowDialog()
     End Sub
 
-    Private Sub ParametresToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ParametresToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ParametresToolStripMenuItem.Click
         Options.TabControl1.SelectTab(1)
         Options.ShowDialog()
     End Sub
 
-    Private Sub ValeursParDéfautToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ValeursParDéfautToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ValeursParDéfautToolStripMenuItem.Click
         Options.TabControl1.SelectTab(2)
         Options.ShowDialog()
     End Sub
@@ -271,23 +271,23 @@ Partial Public Class Accueil
     Private Sub Button15_Click(sender As Object, e As EventArgs)
     End Sub
 
-    Private Sub Button4_Click_1(sender As Object, e As EventArgs)
+    Private Sub Button4_Click_1(sender As Object, e As EventArgs) Handles Button4.Click
 
     End Sub
 
-    Private Sub Button3_Click_1(sender As Object, e As EventArgs)
+    Private Sub Button3_Click_1(sender As Object, e As EventArgs) Handles Button3.Click
 
     End Sub
 
-    Private Sub Button8_Click_1(sender As Object, e As EventArgs)
+    Private Sub Button8_Click_1(sender As Object, e As EventArgs) Handles Button8.Click
 
     End Sub
 
-    Private Sub Button7_Click_1(sender As Object, e As EventArgs)
+    Private Sub Button7_Click_1(sender As Object, e As EventArgs) Handles Button7.Click
 
     End Sub
 
-    Private Sub Button13_Click_2(sender As Object, e As EventArgs)
+    Private Sub Button13_Click_2(sender As Object, e As EventArgs) Handles Button13.Click
 
     End Sub
 

@@ -399,7 +399,7 @@ Partial Public Class Accueil
         FiltreSimples.ShowDialog()
     End Sub
 
-    Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton3.Click
 
     End Sub
 
@@ -407,11 +407,11 @@ Partial Public Class Accueil
         Options.ShowDialog()
     End Sub
 
-    Private Sub ToolStripSplitButton1_ButtonClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripSplitButton1_ButtonClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripSplitButton1.ButtonClick
         AfficherTout()
     End Sub
 
-    Private Sub FiltresParDéfautToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FiltresParDéfautToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FiltresParDéfautToolStripMenuItem.Click
         ' The tab is selected before ShowDialog so the dialog opens on it.
         Options.TabControl1.SelectTab(4)
         Options.ShowDialog()
@@ -499,7 +499,7 @@ Partial Public Class Accueil
         MonnaieDataGridView.ClearSelection() 'Pour ne pas interférer avec la fonction copier-coller
     End Sub
 
-    Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         MonnaieBindingSource.ResumeBinding()
     End Sub
 
@@ -598,7 +598,7 @@ Partial Public Class Accueil
         End Try
         SendMail("contact@editeur.example", "", "", "Logiciel Ma Collection de Timbres", AA)
     End Sub
-    Private Sub SupportTechniqueToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub SupportTechniqueToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SupportTechniqueToolStripMenuItem.Click
         ContacterAuteur()
     End Sub
 End Class

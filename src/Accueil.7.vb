@@ -41,45 +41,45 @@ Partial Public Class Accueil
     End Sub
 
 
-    Private Sub Button1_Click_2(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click_2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         MsgBox(MonnaieTableAdapter.CountDeMonnaie)
     End Sub
 
-    Private Sub TxtBoxPage_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TxtBoxPage_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtBoxPage.GotFocus
         TxtBoxPage.Text = Trim(TxtBoxPage.Text)
     End Sub
 
-    Private Sub TxtBoxPage_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TxtBoxPage_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtBoxPage.KeyPress
 
     End Sub
 
 
-    Private Sub TxtBoxPage_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TxtBoxPage_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtBoxPage.TextChanged
 
     End Sub
 
-    Private Sub txtboxRangee_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtboxRangee_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtboxRangee.GotFocus
         txtboxRangee.Text = Trim(txtboxRangee.Text)
     End Sub
 
-    Private Sub txtboxRangee_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtboxRangee_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtboxRangee.KeyPress
 
     End Sub
 
 
-    Private Sub txtboxRangee_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtboxRangee_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtboxRangee.TextChanged
 
     End Sub
 
-    Private Sub txtBoxPosition_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtBoxPosition_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtBoxPosition.GotFocus
         txtBoxPosition.Text = Trim(txtBoxPosition.Text)
     End Sub
 
-    Private Sub txtBoxPosition_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtBoxPosition_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtBoxPosition.KeyPress
 
     End Sub
 
-    Private Sub txtBoxPosition_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtBoxPosition_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtBoxPosition.TextChanged
 
     End Sub
 
@@ -97,7 +97,7 @@ Partial Public Class Accueil
 
     End Sub
 
-    Private Sub Button1_Click_4(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click_4(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
 
     End Sub
 
@@ -198,11 +198,11 @@ Partial Public Class Accueil
         Call reappliquerDerniereRecherche()
     End Sub
 
-    Private Sub Button1_Click_5(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click_5(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
 
     End Sub
 
-    Private Sub Button1_Click_6(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click_6(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         LIBELLE_STATUT = "aaaaa"
 
         If LIBELLE_STATUT <> "" Then
@@ -229,7 +229,7 @@ Partial Public Class Accueil
         End If
     End Sub
 
-    Private Sub ValeurEstimeeTextBox_Validated(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ValeurEstimeeTextBox_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles ValeurEstimeeTextBox.Validated
         ValeurEstimeeTextBox.Text = ValeurEstimeeTextBox.Text.Replace(",", ".")
     End Sub
 
@@ -277,7 +277,7 @@ Partial Public Class Accueil
         PrixAchatTextBox.Text = PrixAchatTextBox.Text.Replace(",", ".")
     End Sub
 
-    Private Sub Button1_Click_7(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click_7(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         If AversPictureBox.SizeMode = PictureBoxSizeMode.Zoom Then
             AversPictureBox.SizeMode = PictureBoxSizeMode.CenterImage
         Else
@@ -285,7 +285,7 @@ Partial Public Class Accueil
         End If
     End Sub
 
-    Private Sub AversPictureBox_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub AversPictureBox_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AversPictureBox.Click
         If AUTORISER_DRAG = True Then
             Dim movement As Integer
             ' Distance of the box's top-left corner from the form origin, e.g. Left 30 and Top 40
@@ -303,7 +303,7 @@ Partial Public Class Accueil
         End If
     End Sub
 
-    Private Sub AversPictureBox_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs)
+    Private Sub AversPictureBox_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles AversPictureBox.Paint
         ' With no image, Image.Width throws, and the catch ends the handler before the buttons are
         ' moved. In that case HandleCreated is what places them.
         Try
@@ -334,7 +334,7 @@ Partial Public Class Accueil
         End Try
     End Sub
 
-    Private Sub AversPictureBox_HandleCreated(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub AversPictureBox_HandleCreated(ByVal sender As Object, ByVal e As System.EventArgs) Handles AversPictureBox.HandleCreated
         ' Same placement as in Paint, so the buttons line up before the first paint or when no
         ' image is loaded.
         Dim posGauche As Integer = AversPictureBox.Left + AversPictureBox.Width + 3
@@ -345,7 +345,7 @@ Partial Public Class Accueil
     End Sub
 
 
-    Private Sub Button1_Click_9(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click_9(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
 
         ' The grid stretches to the form edges, leaving 60 px below and 20 px on the right.
         ' Example: a 700 px form with the grid at Top 100 gives a height of 540.
@@ -395,7 +395,7 @@ Partial Public Class Accueil
 
     End Sub
 
-    Private Sub Button1_Click_10(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click_10(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
     End Sub
 
     Private Sub QuitterToolStripMenuItem1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -476,7 +476,7 @@ Partial Public Class Accueil
     End Sub
 
 
-    Private Sub QuantitéNCTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub QuantitéNCTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles QuantitéNCTextBox.TextChanged
 
     End Sub
 

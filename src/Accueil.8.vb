@@ -92,7 +92,7 @@ Partial Public Class Accueil
     End Sub
 #End Region
 #Region "Gestion du tableau"
-    Private Sub MonnaieDataGridView_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub MonnaieDataGridView_KeyPress(sender As Object, e As KeyPressEventArgs) Handles MonnaieDataGridView.KeyPress
         ' Keys.Return is 13, the character code of Enter, so every other key, Backspace and Tab
         ' included, brings up the read-only message.
         If Asc(e.KeyChar) <> Keys.Return Then
@@ -115,14 +115,14 @@ Partial Public Class Accueil
         Next
         Return a
     End Function
-    Private Sub QuantitéTextBox_Validated(sender As Object, e As EventArgs)
+    Private Sub QuantitéTextBox_Validated(sender As Object, e As EventArgs) Handles QuantitéTextBox.Validated
     End Sub
     Private Sub LabelAfficherTout_Click(sender As Object, e As EventArgs) Handles LabelAfficherTout.Click
         ' The label is hidden once the full list is shown, until code makes it visible again.
         AfficherTout(True)
         LabelAfficherTout.Visible = False
     End Sub
-    Private Sub MonnaieDataGridView_ColumnDisplayIndexChanged(sender As Object, e As DataGridViewColumnEventArgs)
+    Private Sub MonnaieDataGridView_ColumnDisplayIndexChanged(sender As Object, e As DataGridViewColumnEventArgs) Handles MonnaieDataGridView.ColumnDisplayIndexChanged
         '*******************************************************************************************************
         '* les instruuctions <<If>> supprime ce code lorsqu'un appel programme le redimendionnement...         *
         '*******************************************************************************************************
@@ -585,12 +585,12 @@ Partial Public Class Accueil
         RenommerCollection.ShowDialog()
     End Sub
 
-    Private Sub Button1_Click_11(sender As Object, e As EventArgs)
+    Private Sub Button1_Click_11(sender As Object, e As EventArgs) Handles Button1.Click
         FrmNAV.ADRESSE_A_LANCER = "https://www.phil-ouest.com/Recherches.php"
         FrmNAV.ShowDialog()
     End Sub
 
-    Private Sub Button3_Click_2(sender As Object, e As EventArgs)
+    Private Sub Button3_Click_2(sender As Object, e As EventArgs) Handles Button3.Click
         Dim c As String
         c = "eeee.n"
         Dim i, pos, n As Integer
@@ -608,11 +608,11 @@ Partial Public Class Accueil
         MsgBox(ext)
     End Sub
 
-    Private Sub ComboBoxEtat_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ComboBoxEtat_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBoxEtat.SelectedIndexChanged
 
     End Sub
 
-    Private Sub ComboBoxCategorie_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ComboBoxCategorie_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBoxCategorie.SelectedIndexChanged
 
     End Sub
 
