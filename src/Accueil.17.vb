@@ -71,10 +71,134 @@ Partial Public Class Accueil
     Private startHeight As Integer
 
     Private Sub Accueil_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        AdapterLiaisons(Me)
+        AddHandler AversPictureBox.DataBindings.CollectionChanged,
+            Sub(s, ev) If ev.Action = System.ComponentModel.CollectionChangeAction.Add Then AddHandler CType(ev.Element, Binding).Format, AddressOf FormatLiaison
         init_accueil_load()
         WINDOWS_STATE = Val(GetSetting("DataWh", "ListItem", "WST", "0"))
         If WINDOWS_STATE = FormWindowState.Maximized Then Me.WindowState = FormWindowState.Maximized
         DEMARRAGE = False
+    End Sub
+
+    ' Mono's bindings differ from .NET's, on which the record's fields rely: Validate hands the
+    ' fields changed since the record was shown to the record before a save (.NET takes them when
+    ' the record is saved), and FormatLiaison turns a number into a CheckState and an empty value
+    ' (DBNull) into an unticked box or no image. A list whose text is not one of its values keeps
+    ' the record's value.
+    Private ReadOnly ImageVide As New Bitmap(1, 1)
+    Private ReadOnly Affichees As New Dictionary(Of Binding, Object)
+
+    Private Sub AdapterLiaisons(ByVal parent As Control)
+        For Each c As Control In parent.Controls
+            For Each liaison As Binding In c.DataBindings
+                AddHandler liaison.Format, AddressOf FormatLiaison
+                AddHandler liaison.Parse, AddressOf ParseLiaison
+            Next
+            AdapterLiaisons(c)
+        Next
+    End Sub
+
+    Public Shadows Function Validate() As Boolean
+        EcrireLiaisons(Me)
+        Return True
+    End Function
+
+    Private Sub EcrireLiaisons(ByVal parent As Control)
+        For Each c As Control In parent.Controls
+            For Each liaison As Binding In c.DataBindings
+                Dim valeur As Object = System.ComponentModel.TypeDescriptor.GetProperties(c)(liaison.PropertyName).GetValue(c)
+                If Not Affichees.ContainsKey(liaison) Then Continue For
+                Dim affichee As Object = Affichees(liaison)
+                If liaison.PropertyName = "Image" Then
+                    If valeur Is affichee OrElse valeur Is ImageVide Then Continue For
+                ElseIf Object.Equals(Convert.ToString(valeur), Convert.ToString(affichee)) Then
+                    Continue For
+                ElseIf liaison.PropertyName = "SelectedValue" AndAlso valeur Is Nothing AndAlso c.Text <> "" Then
+                    Continue For
+                End If
+                liaison.WriteValue()
+                Affichees(liaison) = valeur
+            Next
+            EcrireLiaisons(c)
+        Next
+    End Sub
+
+    Private Sub ParseLiaison(ByVal sender As Object, ByVal e As ConvertEventArgs)
+        If TypeOf e.Value Is String AndAlso e.DesiredType IsNot GetType(String) AndAlso Trim(e.Value) = "" Then
+            e.Value = DBNull.Value
+        ElseIf TypeOf e.Value Is CheckState Then
+            e.Value = CInt(e.Value)
+        ElseIf TypeOf e.Value Is Boolean AndAlso e.DesiredType Is GetType(Integer) Then
+            e.Value = If(e.Value, 1, 0)
+        End If
+    End Sub
+
+    ' Mono loses the records of a view sorted on the number while a record's number changes: the
+    ' records come in the order of their numbers, so the grid keeps that order without sorting.
+    Private Sub MonnaieDataGridView_Sorted(ByVal sender As Object, ByVal e As EventArgs) Handles MonnaieDataGridView.Sorted
+        If MonnaieDataGridView.SortedColumn Is Num Then CType(MonnaieBindingSource.List, DataView).Sort = ""
+    End Sub
+
+    ' As in .NET, a record added through the binding source becomes the current one. Mono's grid
+    ' shows a record twice when it is added or saved, until it reads the list again, and Mono
+    ' marks a new record as saved when it becomes the current one.
+    Private Sub MonnaieBindingSource_ListChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ListChangedEventArgs) Handles MonnaieBindingSource.ListChanged
+        If e.ListChangedType <> System.ComponentModel.ListChangedType.ItemAdded OrElse e.NewIndex < 0 OrElse e.NewIndex >= MonnaieBindingSource.Count Then Exit Sub
+        Dim ligne As DataRowView = TryCast(MonnaieBindingSource(e.NewIndex), DataRowView)
+        If ligne IsNot Nothing AndAlso ligne.IsNew Then
+            MonnaieBindingSource.Position = e.NewIndex
+            RelireGrille()
+            If ligne.Row.RowState <> DataRowState.Added Then
+                ligne.Row.AcceptChanges()
+                ligne.Row.SetAdded()
+            End If
+        ElseIf IsHandleCreated Then
+            BeginInvoke(Sub() If MonnaieDataGridView.RowCount > MonnaieBindingSource.Count Then RelireGrille())
+        End If
+    End Sub
+
+    Private Sub RelireGrille()
+        Dim position As Integer = MonnaieBindingSource.Position
+        Dim drapeau As Boolean = FLAG_SUP_ADD
+        FLAG_SUP_ADD = True
+        MonnaieBindingSource.ResetBindings(False)
+        MonnaieBindingSource.Position = position
+        FLAG_SUP_ADD = drapeau
+    End Sub
+
+    Private Sub FormatLiaison(ByVal sender As Object, ByVal e As ConvertEventArgs)
+        Dim liaison As Binding = CType(sender, Binding)
+        Dim vide As Boolean = e.Value Is Nothing OrElse IsDBNull(e.Value)
+        If e.DesiredType Is GetType(String) Then
+            If vide Then
+                e.Value = Convert.ToString(liaison.NullValue)
+            ElseIf TypeOf e.Value Is IFormattable Then
+                e.Value = CType(e.Value, IFormattable).ToString(liaison.FormatString, liaison.FormatInfo)
+            Else
+                e.Value = Convert.ToString(e.Value)
+            End If
+        ElseIf e.DesiredType Is GetType(CheckState) Then
+            e.Value = If(vide, CheckState.Unchecked, CType(CInt(e.Value), CheckState))
+        ElseIf e.DesiredType Is GetType(Boolean) AndAlso vide Then
+            e.Value = False
+        ElseIf e.DesiredType Is GetType(Image) Then
+            Dim image As Image = Nothing
+            If Not vide Then
+                Try
+                    image = Image.FromStream(New IO.MemoryStream(CType(e.Value, Byte())))
+                Catch ex As Exception
+                End Try
+            End If
+            If image IsNot Nothing Then
+                e.Value = image
+            Else
+                e.Value = ImageVide
+                If IsHandleCreated Then BeginInvoke(Sub() If AversPictureBox.Image Is ImageVide Then AversPictureBox.Image = Nothing)
+            End If
+            Affichees(liaison) = image
+            Exit Sub
+        End If
+        Affichees(liaison) = e.Value
     End Sub
 
     ' After a reset or a repair the database has been replaced, so the record in progress is not
@@ -266,6 +390,80 @@ Partial Public Class Accueil
         Return texte
     End Function
 
+    ' The records without a number, which Presence_Lignes_Vides counts, are removed.
+    Sub Suppression_Lignes_vides()
+        Try
+            Using cnx As New OleDbConnection(CNXSTRING)
+                cnx.Open()
+                Dim cmd As New OleDbCommand("DELETE FROM Monnaie WHERE Seq IS NULL", cnx)
+                cmd.ExecuteNonQuery()
+            End Using
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ' A number used twice in a collection (Presence_Doublons) is kept by its first record; the
+    ' others take the next free numbers of their collection, whose counter follows. The records of
+    ' a number used twice may be alike in every field, so they are written again.
+    Sub Suppression_Doublons()
+        Try
+            Dim ds As New MonnaieDBDataSet()
+            Dim copies As New MonnaieDBDataSet()
+            Dim adaptateur As New MonnaieDBDataSetTableAdapters.MonnaieTableAdapter()
+            adaptateur.Connection.ConnectionString = CNXSTRING
+            adaptateur.FillByAll(ds.Monnaie)
+            Dim numerotees() As DataRow = ds.Monnaie.Select("Seq IS NOT NULL AND COL_TYPE IS NOT NULL", "Seq")
+            Dim dernier As New Dictionary(Of String, Integer)(StringComparer.OrdinalIgnoreCase)
+            For Each ligne As DataRow In numerotees
+                If Not dernier.ContainsKey(ligne("COL_TYPE")) OrElse dernier(ligne("COL_TYPE")) < ligne("Seq") Then dernier(ligne("COL_TYPE")) = ligne("Seq")
+            Next
+            Using cnx As New OleDbConnection(CNXSTRING)
+                cnx.Open()
+                For Each groupe In numerotees.GroupBy(Function(l) l("COL_TYPE").ToString.ToLowerInvariant & "|" & l("Seq").ToString).Where(Function(g) g.Count > 1)
+                    Dim collection As String = groupe(0)("COL_TYPE")
+                    Dim cmd As New OleDbCommand("DELETE FROM Monnaie WHERE COL_TYPE = ? AND Seq = ?", cnx)
+                    cmd.Parameters.AddWithValue("?", collection)
+                    cmd.Parameters.AddWithValue("?", groupe(0)("Seq"))
+                    cmd.ExecuteNonQuery()
+                    For Each ligne As DataRow In groupe.Skip(1)
+                        dernier(collection) += 1
+                        ligne("Seq") = dernier(collection)
+                    Next
+                    For Each ligne As DataRow In groupe
+                        copies.Monnaie.Rows.Add(ligne.ItemArray)
+                    Next
+                Next
+            End Using
+            adaptateur.Update(copies.Monnaie)
+            For Each collection As String In dernier.Keys
+                SequenceTableAdapter.MettreAJourSequence(dernier(collection), collection)
+            Next
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ' Shows a grey hint in an empty box that does not have the focus.
+    Sub SetPlaceholder(ByVal tb As TextBox, ByVal texte As String)
+        If tb.Focused OrElse (tb.Text <> "" AndAlso tb.Text <> texte) Then Exit Sub
+        tb.ForeColor = Color.Gray
+        tb.Text = texte
+    End Sub
+
+    ' A change of record or of country shows that record's flag and link.
+    Private Sub MonnaieBindingSource_CurrentChanged(ByVal sender As Object, ByVal e As EventArgs) Handles MonnaieBindingSource.CurrentChanged
+        AfficherDrapeau()
+        TextLien_Validating(TextBoxLien, New System.ComponentModel.CancelEventArgs())
+    End Sub
+
+    Private Sub PaysComboBox_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles PaysComboBox.SelectedIndexChanged
+        AfficherDrapeau()
+    End Sub
+
+    ' A country typed in full shows its flag when Enter is pressed.
+    Private Sub PaysComboBox_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles PaysComboBox.KeyPress
+        If e.KeyChar = ChrW(Keys.Enter) Then AfficherDrapeau()
+    End Sub
+
     ' Placeholders for the build: each issue named below writes its piece.
     ' [server]
     Public Sub EnvoyerPHP1(ByVal evenement As String, ByVal detail As Object)
@@ -292,15 +490,6 @@ Partial Public Class Accueil
     Public Sub Compacter_la_Base(ByVal afficherMessage As Boolean, ByVal redemarrer As Boolean)
     End Sub
 
-    ' [records]
-    Sub Suppression_Lignes_vides()
-    End Sub
-
-    Sub Suppression_Doublons()
-    End Sub
-
-    Sub SetPlaceholder(ByVal tb As TextBox, ByVal texte As String)
-    End Sub
 
     ' [images]
     Sub RechercherImage()

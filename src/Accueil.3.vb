@@ -255,7 +255,7 @@ Partial Public Class Accueil
                 ' An empty Num in the first row, once start-up is over and with more than one row,
                 ' triggers the database check. When a problem is found, Controle_Integrite repairs
                 ' it and ends the process, so the save does not go on.
-                If MonnaieDataGridView.Rows(0).Cells("Num").Value.ToString = "" Then
+                If Convert.ToString(MonnaieDataGridView.Rows(0).Cells("Num").Value) = "" Then
                     If Not Controle_Integrite() Then Exit Sub
 
                 End If

@@ -453,7 +453,8 @@ Partial Public Class Accueil
             If R = vbYes Then
 
                 'supprime la ligne sans problèmes tant qu'il ne s'agit pas de la ligne vide temporaire
-                If MonnaieDataGridView.CurrentRow.IsNewRow = False Then MonnaieDataGridView.Rows.Remove(MonnaieDataGridView.CurrentRow)
+                ' The record is removed through the binding source: Mono's grid removes only its row.
+                If MonnaieDataGridView.CurrentRow.IsNewRow = False Then MonnaieBindingSource.Remove(MonnaieDataGridView.CurrentRow.DataBoundItem)
                 Try
                     ' Validate and EndEdit commit pending grid edits first. Update then sends the
                     ' removed rows to the database.
@@ -478,7 +479,7 @@ Partial Public Class Accueil
                 ' Rows are removed from the grid only. They reach the database at the Update call
                 ' below.
                 For Each row As DataGridViewRow In MonnaieDataGridView.SelectedRows
-                    MonnaieDataGridView.Rows.Remove(row)
+                    MonnaieBindingSource.Remove(row.DataBoundItem)
                 Next
                 Try
                     Me.Validate()

@@ -26,12 +26,19 @@ Public Module Ui
                 AddHandler timer.Tick,
                     Sub()
                         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                            If known.Contains(f) OrElse Not f.Visible Then Continue For
-                            If TypeOf f Is Collec.Accueil Then known.Add(f) : Continue For
-                            If answer IsNot Nothing AndAlso answer(f) Then
-                                known.Add(f)
-                                opened.Add(f.Text)
-                            End If
+                            If known.Contains(f) OrElse Not f.Visible OrElse Not f.IsHandleCreated Then Continue For
+                            known.Add(f)
+                            If TypeOf f Is Collec.Accueil Then Continue For
+                            Dim titre As String = f.Text
+                            Console.WriteLine("dialog: " & titre & " | " & String.Join(" ", All(f).Select(Function(c) c.Text)))
+                            ' Answered from the message loop, so that a dialog it opens is answered too.
+                            f.BeginInvoke(Sub()
+                                              If answer IsNot Nothing AndAlso answer(f) Then
+                                                  opened.Add(titre)
+                                              Else
+                                                  known.Remove(f)
+                                              End If
+                                          End Sub)
                         Next
                     End Sub
                 timer.Start()
@@ -72,6 +79,13 @@ Public Module Ui
         Return list
     End Function
 
+    ' Types into a field as a user does: the field takes the focus, then gets the text.
+    Public Sub Saisir(c As Control, texte As String)
+        c.Focus()
+        c.Text = texte
+        Pump(2)
+    End Sub
+
     ' Lets the form's pending events (Shown, painting) run.
     Public Sub Pump(Optional times As Integer = 20)
         For i As Integer = 1 To times
@@ -86,5 +100,65 @@ Public Module Ui
         f.Show()
         Pump()
         Return f
+    End Function
+End Module
+
+' The database of a fresh start, filled by the test before the program opens it.
+Public Module Base
+
+    Public ReadOnly Property Dossier As String
+        Get
+            Return IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "Collection Timbres", "Data")
+        End Get
+    End Property
+
+    Public ReadOnly Property Connexion As String
+        Get
+            Return "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & IO.Path.Combine(Dossier, "DataDBNV.mdb")
+        End Get
+    End Property
+
+    ' Fresh settings and a fresh database holding count records numbered from 1 in collection.
+    Public Sub Preparer(Optional count As Integer = 0, Optional collection As String = "Collection Demo")
+        FreshSettings()
+        IO.Directory.CreateDirectory(Dossier)
+        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "DataDBNV.mdb"), IO.Path.Combine(Dossier, "DataDBNV.mdb"))
+        Ajouter(collection, 1, count)
+    End Sub
+
+    Public Sub Ajouter(collection As String, premier As Integer, count As Integer, Optional pays As String = "France")
+        Dim a As New Collec.MonnaieDBDataSetTableAdapters.MonnaieTableAdapter()
+        a.Connection.ConnectionString = Connexion
+        For i As Integer = premier To premier + count - 1
+            a.InsertDepuisExcel_2SansDate(i, collection, "Timbre " & i, pays, "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", 1, 0, 0, "", "", "", 1, 0)
+        Next
+        Dim s As New Collec.MonnaieDBDataSetTableAdapters.SequenceTableAdapter()
+        s.Connection.ConnectionString = Connexion
+        If Not s.MaxSeq(collection).HasValue Then s.CreerNewCollection(0, collection, "")
+        If count > 0 Then s.MettreAJourSequence(premier + count - 1, collection)
+    End Sub
+
+    ' The numbers of a collection's records, as the database holds them, in order.
+    Public Function Numeros(collection As String) As List(Of Integer)
+        Dim ds As New Collec.MonnaieDBDataSet()
+        Dim a As New Collec.MonnaieDBDataSetTableAdapters.MonnaieTableAdapter()
+        a.Connection.ConnectionString = Connexion
+        a.FillByCOLLECTYPE(ds.Monnaie, collection)
+        Return ds.Monnaie.Rows.Cast(Of DataRow).Select(Function(r) If(IsDBNull(r("Seq")), 0, CInt(r("Seq")))).OrderBy(Function(n) n).ToList()
+    End Function
+
+    Public Function Valeur(sql As String, ParamArray values() As Object) As Object
+        Dim a As New Collec.MonnaieDBDataSetTableAdapters.MonnaieTableAdapter()
+        Dim c As Common.DbConnection = Activator.CreateInstance(GetType(Collec.MonnaieDBDataSet).Assembly.GetType("System.Data.OleDb.OleDbConnection"), Connexion)
+        c.Open()
+        Try
+            Dim cmd As Object = Activator.CreateInstance(GetType(Collec.MonnaieDBDataSet).Assembly.GetType("System.Data.OleDb.OleDbCommand"), sql, c)
+            For Each v As Object In values
+                cmd.Parameters.AddWithValue("?", v)
+            Next
+            Return If(sql.StartsWith("SELECT"), cmd.ExecuteScalar(), cmd.ExecuteNonQuery())
+        Finally
+            c.Close()
+        End Try
     End Function
 End Module
