@@ -169,6 +169,11 @@ Partial Public Class Accueil
     Private Sub FormatLiaison(ByVal sender As Object, ByVal e As ConvertEventArgs)
         Dim liaison As Binding = CType(sender, Binding)
         Dim vide As Boolean = e.Value Is Nothing OrElse IsDBNull(e.Value)
+        ' A value that the list lacks leaves it with no selection, as in .NET.
+        If liaison.PropertyName = "SelectedValue" Then
+            CType(liaison.Control, ComboBox).SelectedIndex = -1
+            CType(liaison.Control, ComboBox).Text = ""
+        End If
         If e.DesiredType Is GetType(String) Then
             If vide Then
                 e.Value = Convert.ToString(liaison.NullValue)
