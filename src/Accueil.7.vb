@@ -430,6 +430,8 @@ Partial Public Class Accueil
             Try
                 ' The template overwrites the live database file (overwrite True), which removes
                 ' every collection. The adapter is then refilled from the empty copy.
+                ' The engine lets go of the database before the file is replaced.
+                OleDbConnection.ReleaseObjectPool()
                 My.Computer.FileSystem.CopyFile(My.Application.Info.DirectoryPath + "\TemplateDataDBNV.mdb", CHEMIN_BASE + "\DataDBNV.mdb", True)
                 MonnaieTableAdapter.FillByAll(Me.MonnaieDBDataSet.Monnaie)
                 MonnaieTableAdapter.Dispose()

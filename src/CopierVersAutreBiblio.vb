@@ -1,47 +1,20 @@
 ' Moves the selected records (or the current one) into another collection, where they take the
 ' next numbers.
 Public Class CopierVersAutreBiblio
-    Inherits System.Windows.Forms.Form
-
-    Friend WithEvents ListeCollections As New ListBox()
-    Friend WithEvents ButtonOK As New Button()
-    Friend WithEvents ButtonAnnuler As New Button()
+    Inherits DialogueCollection
 
     Public Sub New()
-        Text = "Transférer vers une autre collection"
-        FormBorderStyle = FormBorderStyle.FixedDialog
-        StartPosition = FormStartPosition.CenterParent
-        MaximizeBox = False
-        MinimizeBox = False
-        ClientSize = New Size(320, 250)
-        Controls.Add(New Label() With {.Text = "Collection de destination :", .Location = New Point(10, 10), .AutoSize = True})
-        ListeCollections.SetBounds(10, 32, 300, 170)
-        ButtonOK.SetBounds(140, 214, 80, 26)
-        ButtonOK.Text = "OK"
-        ButtonAnnuler.SetBounds(230, 214, 80, 26)
-        ButtonAnnuler.Text = "Annuler"
-        ButtonAnnuler.DialogResult = DialogResult.Cancel
-        Controls.AddRange(New Control() {ListeCollections, ButtonOK, ButtonAnnuler})
-        AcceptButton = ButtonOK
-        CancelButton = ButtonAnnuler
+        MyBase.New("Transférer vers une autre collection", True, "")
     End Sub
 
     Private Sub CopierVersAutreBiblio_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
-        ListeCollections.Items.Clear()
-        Try
-            Accueil.SequenceTableAdapter.Fill(Accueil.MonnaieDBDataSet.Sequence)
-            For Each ligne As DataRow In Accueil.MonnaieDBDataSet.Sequence.Rows
-                Dim nom As String = ligne("COL_TYPE").ToString
-                If nom <> "" AndAlso Not String.Equals(nom, Accueil.NOM_COLLEC_COURANTE, StringComparison.OrdinalIgnoreCase) Then ListeCollections.Items.Add(nom)
-            Next
-        Catch ex As Exception
-        End Try
+        RemplirListe(True)
     End Sub
 
-    Private Sub ButtonOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ButtonOK.Click
+    Protected Overrides Function Appliquer() As Boolean
         If ListeCollections.SelectedItem Is Nothing Then
             MsgBox("Veuillez choisir la collection de destination.", MsgBoxStyle.Information, Text)
-            Exit Sub
+            Return False
         End If
         Dim cible As String = ListeCollections.SelectedItem.ToString
         Dim grille As DataGridView = Accueil.MonnaieDataGridView
@@ -53,7 +26,7 @@ Public Class CopierVersAutreBiblio
         If lignes.Count = 0 AndAlso grille.CurrentRow IsNot Nothing AndAlso Not grille.CurrentRow.IsNewRow Then lignes.Add(CType(grille.CurrentRow.DataBoundItem, DataRowView))
         If lignes.Count = 0 Then
             MsgBox("Aucune ligne n'est sélectionnée", MsgBoxStyle.Information, Nothing)
-            Exit Sub
+            Return False
         End If
         Try
             Dim seq As Integer = Accueil.SequenceTableAdapter.MaxSeq(cible).GetValueOrDefault()
@@ -70,7 +43,6 @@ Public Class CopierVersAutreBiblio
         Accueil.AfficherTout()
         Accueil.maj_total()
         MsgBox(lignes.Count.ToString & " fiche(s) transférée(s) vers " & cible, MsgBoxStyle.Information, Text)
-        DialogResult = DialogResult.OK
-        Close()
-    End Sub
+        Return True
+    End Function
 End Class

@@ -37,6 +37,7 @@ Namespace Global.System.Data.OleDb
 
         Private _connectionString As String = ""
         Private _sqlite As SqliteConnection
+        Private Shared ReadOnly Ouvertes As New List(Of WeakReference)
 
         Public Sub New()
         End Sub
@@ -103,6 +104,20 @@ Namespace Global.System.Data.OleDb
             End If
             _sqlite = New SqliteConnection("Data Source=" & file & ";Version=3;Pooling=False")
             _sqlite.Open()
+            SyncLock Ouvertes
+                Ouvertes.Add(New WeakReference(Me))
+            End SyncLock
+        End Sub
+
+        ' Closes every connection still open, so that the database file may be replaced.
+        Public Shared Sub ReleaseObjectPool()
+            SyncLock Ouvertes
+                For Each reference As WeakReference In Ouvertes
+                    Dim connexion As OleDbConnection = TryCast(reference.Target, OleDbConnection)
+                    If connexion IsNot Nothing Then connexion.Close()
+                Next
+                Ouvertes.Clear()
+            End SyncLock
         End Sub
 
         Public Overrides Sub Close()

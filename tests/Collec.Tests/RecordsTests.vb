@@ -45,17 +45,12 @@ Public Class RecordsTests
                   f.NaviguerVersFiche(1)
                   f.MonnaieDataGridView.ClearSelection()
                   f.MonnaieDataGridView.CurrentRow.Selected = True
-                  CallKey(f.MonnaieDataGridView, Keys.Delete)
+                  Appeler(f, "MonnaieDataGridView_KeyDown", f.MonnaieDataGridView, New KeyEventArgs(Keys.Delete))
                   Assert.Equal(3, Lignes(f))
                   f.Close()
               End Sub, AddressOf Oui)
         Assert.Equal({2, 3, 4}, Numeros("Collection Demo"))
         Assert.Equal("Timbre 2", Valeur("SELECT Particularite FROM Monnaie WHERE Seq = 4"))
-    End Sub
-
-    Private Shared Sub CallKey(grid As DataGridView, key As Keys)
-        Dim m = GetType(Collec.Accueil).GetMethod("MonnaieDataGridView_KeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        m.Invoke(grid.FindForm(), {grid, New KeyEventArgs(key)})
     End Sub
 
     <Fact>
@@ -99,8 +94,7 @@ Public Class RecordsTests
         Dim opened As List(Of String) = RunUi(
             Sub()
                 Dim f As Collec.Accueil = Start()
-                Dim m = GetType(Collec.Accueil).GetMethod("MonnaieDataGridView_KeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                m.Invoke(f, {f.MonnaieDataGridView, New KeyPressEventArgs("a"c)})
+                Appeler(f, "MonnaieDataGridView_KeyPress", f.MonnaieDataGridView, New KeyPressEventArgs("a"c))
                 f.Close()
             End Sub, AddressOf Oui)
         Assert.Single(opened)

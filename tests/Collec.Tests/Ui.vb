@@ -86,6 +86,11 @@ Public Module Ui
         Pump(2)
     End Sub
 
+    ' Runs a handler of the form as its event would (for events a test cannot raise).
+    Public Sub Appeler(f As Form, methode As String, ParamArray args() As Object)
+        f.GetType().GetMethod(methode, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).Invoke(f, args)
+    End Sub
+
     ' Lets the form's pending events (Shown, painting) run.
     Public Sub Pump(Optional times As Integer = 20)
         For i As Integer = 1 To times
