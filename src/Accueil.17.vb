@@ -332,6 +332,29 @@ Partial Public Class Accueil
         End Try
     End Sub
 
+    ' When an editor closes, the lists it changed (RECHARGER_*) are read again, and the record shows
+    ' its values in them.
+    Public Sub RechargerListes()
+        If Not (RECHARGER_PAYS Or RECHARGER_DEVISE Or RECHARGER_MATIERE Or RECHARGER_COULEUR Or RECHARGER_CATEGORIE Or RECHARGER_ETAT Or RECHARGER_SERIE) Then Exit Sub
+        If RECHARGER_PAYS Then RafraichirListePays()
+        If RECHARGER_DEVISE Then RafraichirModeImp()
+        If RECHARGER_MATIERE Then RafraichirListeTheme()
+        If RECHARGER_COULEUR Then RafraichirListeTypePoste()
+        If RECHARGER_CATEGORIE Then RafraichirListeStatut()
+        If RECHARGER_ETAT Then RafraichirListeQualite()
+        If RECHARGER_SERIE Then RafraichirListeSerie()
+        RelireListes(Me)
+    End Sub
+
+    Private Sub RelireListes(ByVal parent As Control)
+        For Each c As Control In parent.Controls
+            For Each liaison As Binding In c.DataBindings
+                If liaison.PropertyName = "SelectedValue" Then liaison.ReadValue()
+            Next
+            RelireListes(c)
+        Next
+    End Sub
+
     ' The lists of the record's fields, read again after an import or an editor changed them.
     Private Sub RafraichirListe(adapter As MonnaieDBDataSetTableAdapters.LookupTableAdapter, table As DataTable)
         Try

@@ -204,28 +204,28 @@ Partial Public Class Accueil
         Pays.ShowDialog()
     End Sub
 
-    Private Sub DeviseToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles DeviseToolStripMenuItem1.Click
+    Private Sub DeviseToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles DeviseToolStripMenuItem1.Click, Button2.Click
         SaveEnregistrement()
         Devises.ShowDialog()
     End Sub
 
-    Private Sub MatièreToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles MatièreToolStripMenuItem1.Click
+    Private Sub MatièreToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles MatièreToolStripMenuItem1.Click, Button12.Click
         SaveEnregistrement()
         Matière.ShowDialog()
     End Sub
 
-    Private Sub CouleurToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles CouleurToolStripMenuItem1.Click
+    Private Sub CouleurToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles CouleurToolStripMenuItem1.Click, Button11.Click
         SaveEnregistrement()
         Couleur.ShowDialog()
     End Sub
 
-    Private Sub CatégorieToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CatégorieToolStripMenuItem.Click
+    Private Sub CatégorieToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CatégorieToolStripMenuItem.Click, Button9.Click
         SaveEnregistrement()
         FrmCategorie.ShowDialog()
 
     End Sub
 
-    Private Sub EtatToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EtatToolStripMenuItem.Click
+    Private Sub EtatToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EtatToolStripMenuItem.Click, Button10.Click
         SaveEnregistrement()
         FrmEtat.ShowDialog()
 

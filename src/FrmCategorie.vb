@@ -1,4 +1,12 @@
-' Placeholder: the build needs this form; the issue that owns its job writes it.
+' The editor of the list Categorie ("Statut").
 Public Class FrmCategorie
-    Inherits System.Windows.Forms.Form
+    Inherits EditeurListe
+
+    Public Sub New()
+        MyBase.New("Statut", "Categorie", "Categorie", New MonnaieDBDataSetTableAdapters.CategorieTableAdapter())
+    End Sub
+
+    Protected Overrides Sub ListeModifiee()
+        Accueil.RECHARGER_CATEGORIE = True
+    End Sub
 End Class

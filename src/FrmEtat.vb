@@ -1,4 +1,12 @@
-' Placeholder: the build needs this form; the issue that owns its job writes it.
+' The editor of the list Etat ("Qualité").
 Public Class FrmEtat
-    Inherits System.Windows.Forms.Form
+    Inherits EditeurListe
+
+    Public Sub New()
+        MyBase.New("Qualité", "Etat", "Etat", New MonnaieDBDataSetTableAdapters.EtatTableAdapter())
+    End Sub
+
+    Protected Overrides Sub ListeModifiee()
+        Accueil.RECHARGER_ETAT = True
+    End Sub
 End Class

@@ -1,4 +1,12 @@
-' Placeholder: the build needs this form; the issue that owns its job writes it.
+' The editor of the list Matière ("Thème").
 Public Class Matière
-    Inherits System.Windows.Forms.Form
+    Inherits EditeurListe
+
+    Public Sub New()
+        MyBase.New("Thème", "Matière", "Matière", New MonnaieDBDataSetTableAdapters.MatièreTableAdapter())
+    End Sub
+
+    Protected Overrides Sub ListeModifiee()
+        Accueil.RECHARGER_MATIERE = True
+    End Sub
 End Class

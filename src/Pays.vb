@@ -1,4 +1,12 @@
-' Placeholder: the build needs this form; the issue that owns its job writes it.
+' The editor of the list Pays ("Pays").
 Public Class Pays
-    Inherits System.Windows.Forms.Form
+    Inherits EditeurListe
+
+    Public Sub New()
+        MyBase.New("Pays", "Pays", "Pays", New MonnaieDBDataSetTableAdapters.PaysTableAdapter())
+    End Sub
+
+    Protected Overrides Sub ListeModifiee()
+        Accueil.RECHARGER_PAYS = True
+    End Sub
 End Class

@@ -231,8 +231,8 @@ Partial Class Serie
         Me.Text = "Ajouter ou supprimer des séries"
         CType(Me.SerieDataGridView, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.BindingSourceSerie, System.ComponentModel.ISupportInitialize).EndInit()
-        Me.BindingSourceSerie.Sort = "Serie"
         CType(Me.MonnaieDBDataSet, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.BindingSourceSerie.Sort = "Serie"
         CType(Me.SerieBindingNavigator, System.ComponentModel.ISupportInitialize).EndInit()
         Me.SerieBindingNavigator.ResumeLayout(False)
         Me.SerieBindingNavigator.PerformLayout()

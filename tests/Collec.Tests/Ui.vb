@@ -33,11 +33,17 @@ Public Module Ui
                             Console.WriteLine("dialog: " & titre & " | " & String.Join(" ", All(f).Select(Function(c) c.Text)))
                             ' Answered from the message loop, so that a dialog it opens is answered too.
                             f.BeginInvoke(Sub()
-                                              If answer IsNot Nothing AndAlso answer(f) Then
-                                                  opened.Add(titre)
-                                              Else
-                                                  known.Remove(f)
-                                              End If
+                                              Try
+                                                  If answer IsNot Nothing AndAlso answer(f) Then
+                                                      opened.Add(titre)
+                                                  Else
+                                                      known.Remove(f)
+                                                  End If
+                                              Catch ex As Exception
+                                                  ' A failed answer fails the test rather than leaving the dialog open.
+                                                  If failure Is Nothing Then failure = ex
+                                                  f.Close()
+                                              End Try
                                           End Sub)
                         Next
                     End Sub
@@ -45,7 +51,7 @@ Public Module Ui
                 Try
                     body()
                 Catch ex As Exception
-                    failure = ex
+                    If failure Is Nothing Then failure = ex
                 End Try
                 timer.Stop()
                 For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
