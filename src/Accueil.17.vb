@@ -71,10 +71,14 @@ Partial Public Class Accueil
     Private startHeight As Integer
 
     Private Sub Accueil_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        System.ComponentModel.TypeDescriptor.AddAttributes(GetType(DBNull), New System.ComponentModel.TypeConverterAttribute(GetType(ConvertisseurVide)))
         AdapterLiaisons(Me)
-        AddHandler AversPictureBox.DataBindings.CollectionChanged,
-            Sub(s, ev) If ev.Action = System.ComponentModel.CollectionChangeAction.Add Then AddHandler CType(ev.Element, Binding).Format, AddressOf FormatLiaison
+        AddHandler AversPictureBox.DataBindings.CollectionChanged, AddressOf LiaisonAjoutee
         init_accueil_load()
+        ' The grid's saved columns (shown, order, widths) take effect; later changes by the user
+        ' are kept.
+        initchamp()
+        DRAG_COLONNE = True
         WINDOWS_STATE = Val(GetSetting("DataWh", "ListItem", "WST", "0"))
         If WINDOWS_STATE = FormWindowState.Maximized Then Me.WindowState = FormWindowState.Maximized
         DEMARRAGE = False
@@ -85,7 +89,6 @@ Partial Public Class Accueil
     ' the record is saved), and FormatLiaison turns a number into a CheckState and an empty value
     ' (DBNull) into an unticked box or no image. A list whose text is not one of its values keeps
     ' the record's value.
-    Private ReadOnly ImageVide As New Bitmap(1, 1)
     Private ReadOnly Affichees As New Dictionary(Of Binding, Object)
 
     Private Sub AdapterLiaisons(ByVal parent As Control)
@@ -110,7 +113,7 @@ Partial Public Class Accueil
                 If Not Affichees.ContainsKey(liaison) Then Continue For
                 Dim affichee As Object = Affichees(liaison)
                 If liaison.PropertyName = "Image" Then
-                    If valeur Is affichee OrElse valeur Is ImageVide Then Continue For
+                    If valeur Is affichee Then Continue For
                 ElseIf Object.Equals(Convert.ToString(valeur), Convert.ToString(affichee)) Then
                     Continue For
                 ElseIf liaison.PropertyName = "SelectedValue" AndAlso valeur Is Nothing AndAlso c.Text <> "" Then
@@ -123,6 +126,30 @@ Partial Public Class Accueil
         Next
     End Sub
 
+    ' The image binding that a save adds again.
+    Private Sub LiaisonAjoutee(ByVal sender As Object, ByVal e As System.ComponentModel.CollectionChangeEventArgs)
+        If e.Action = System.ComponentModel.CollectionChangeAction.Add Then
+            AddHandler CType(e.Element, Binding).Format, AddressOf FormatLiaison
+            AddHandler CType(e.Element, Binding).Parse, AddressOf ParseLiaison
+        End If
+    End Sub
+
+    ' Mono's bindings turn an empty value (DBNull) into a property's value through this
+    ' converter: no image, an unticked box, no text.
+    Friend Class ConvertisseurVide
+        Inherits System.ComponentModel.TypeConverter
+
+        Public Overrides Function CanConvertTo(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal destinationType As Type) As Boolean
+            Return True
+        End Function
+
+        Public Overrides Function ConvertTo(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal culture As Globalization.CultureInfo, ByVal value As Object, ByVal destinationType As Type) As Object
+            If destinationType Is GetType(String) Then Return ""
+            If destinationType.IsValueType Then Return Activator.CreateInstance(destinationType)
+            Return Nothing
+        End Function
+    End Class
+
     Private Sub ParseLiaison(ByVal sender As Object, ByVal e As ConvertEventArgs)
         If TypeOf e.Value Is String AndAlso e.DesiredType IsNot GetType(String) AndAlso Trim(e.Value) = "" Then
             e.Value = DBNull.Value
@@ -131,12 +158,6 @@ Partial Public Class Accueil
         ElseIf TypeOf e.Value Is Boolean AndAlso e.DesiredType Is GetType(Integer) Then
             e.Value = If(e.Value, 1, 0)
         End If
-    End Sub
-
-    ' Mono loses the records of a view sorted on the number while a record's number changes: the
-    ' records come in the order of their numbers, so the grid keeps that order without sorting.
-    Private Sub MonnaieDataGridView_Sorted(ByVal sender As Object, ByVal e As EventArgs) Handles MonnaieDataGridView.Sorted
-        If MonnaieDataGridView.SortedColumn Is Num Then CType(MonnaieBindingSource.List, DataView).Sort = ""
     End Sub
 
     ' As in .NET, a record added through the binding source becomes the current one. Mono's grid
@@ -194,14 +215,7 @@ Partial Public Class Accueil
                 Catch ex As Exception
                 End Try
             End If
-            If image IsNot Nothing Then
-                e.Value = image
-            Else
-                e.Value = ImageVide
-                If IsHandleCreated Then BeginInvoke(Sub() If AversPictureBox.Image Is ImageVide Then AversPictureBox.Image = Nothing)
-            End If
-            Affichees(liaison) = image
-            Exit Sub
+            e.Value = image
         End If
         Affichees(liaison) = e.Value
     End Sub

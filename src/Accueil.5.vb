@@ -231,7 +231,7 @@ Partial Public Class Accueil
 
     End Sub
 
-    Private Sub FiltresCumulatifsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles FiltresCumulatifsToolStripMenuItem.Click
+    Private Sub FiltresCumulatifsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles FiltresCumulatifsToolStripMenuItem.Click, RechercheMulticritèreToolStripMenuItem.Click
 
         ' When ControlEvalTropdeFiches returns True, nothing is saved and the filter dialog does
         ' not open.
@@ -243,7 +243,7 @@ Partial Public Class Accueil
 
     End Sub
 
-    Private Sub ParChampsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ParChampsToolStripMenuItem.Click
+    Private Sub ParChampsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ParChampsToolStripMenuItem.Click, RechercheSimpleToolStripMenuItem.Click
         If ControlEvalTropdeFiches() Then
             Exit Sub
         End If

@@ -358,7 +358,7 @@ Partial Public Class Accueil
         Call AfficherTout(True)
     End Sub
 
-    Private Sub reappliquerDerniereRecherche()
+    Friend Sub reappliquerDerniereRecherche()
         Select Case DERNIERE_RECHERCHE
             Case "simple"
                 ' Pending edits are saved before the table is refilled so they are not lost.

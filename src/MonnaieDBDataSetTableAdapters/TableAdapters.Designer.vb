@@ -147,7 +147,8 @@ Namespace MonnaieDBDataSetTableAdapters
         Private Const [Integer] As Global.System.Data.OleDb.OleDbType = Global.System.Data.OleDb.OleDbType.[Integer]
         Private Const Text As Global.System.Data.OleDb.OleDbType = Global.System.Data.OleDb.OleDbType.VarWChar
 
-        ' The text filters use LIKE, so that a search may hold % and compares without case.
+        ' The text filters use LIKE, so that a search may hold % and compares without case; a
+        ' designation is found from any part of it.
         Private Sub InitCommandCollection()
             Dim c As Global.System.Data.OleDb.OleDbConnection = Me.Connection
             Dim excelColumns As String = "Seq, COL_TYPE, Particularite, Pays, Categorie, Matière, Etat, Notes, NbTirage, [Val faciale], Epoque, Diametre, Classeur, DateAcquisition, Poid, Année, Lien, Serie, Graveur, Devises, [Valeur estimée], [Valeur estiméeNC], [Valeur estiméeO], PrixAchat, PrixAchatNC, PrixAchatO, Qtite, QtiteNC, QtiteO, Page, Rangee, [Position], Possession, Percee"
@@ -167,7 +168,7 @@ Namespace MonnaieDBDataSetTableAdapters
                 NewCommand(c, SelectList & " WHERE IFNULL(Possession, 0) = ? AND COL_TYPE = ? ORDER BY Seq", [Integer], Text),
                 NewCommand(c, SelectList & " WHERE Categorie LIKE ? AND COL_TYPE = ? ORDER BY Seq", Text, Text),
                 NewCommand(c, SelectList & " WHERE Classeur LIKE ? AND COL_TYPE = ? ORDER BY Seq", Text, Text),
-                NewCommand(c, SelectList & " WHERE Particularite LIKE ? AND COL_TYPE = ? ORDER BY Seq", Text, Text),
+                NewCommand(c, SelectList & " WHERE Particularite LIKE '%' || ? || '%' AND COL_TYPE = ? ORDER BY Seq", Text, Text),
                 NewCommand(c, SelectList & " WHERE IFNULL(Percee, 0) = ? AND COL_TYPE = ? ORDER BY Seq", [Integer], Text),
                 NewCommand(c, SelectList & " WHERE Année LIKE ? AND COL_TYPE = ? ORDER BY Seq", Text, Text),
                 NewCommand(c, SelectList & " WHERE IFNULL(Pays, '') LIKE ? AND (IFNULL(Possession, 0) = ? OR IFNULL(Possession, 0) = ?) AND IFNULL(Matière, '') LIKE ? AND IFNULL(Particularite, '') LIKE ? AND IFNULL(Année, '') LIKE ? AND (IFNULL(Percee, 0) = ? OR IFNULL(Percee, 0) = ?) AND IFNULL(NbTirage, '') LIKE ? AND IFNULL(Categorie, '') LIKE ? AND COL_TYPE = ? ORDER BY Seq", Text, [Integer], [Integer], Text, Text, Text, [Integer], [Integer], Text, Text, Text),

@@ -22,11 +22,16 @@ Public Module Ui
         Dim t As New Threading.Thread(
             Sub()
                 Dim known As New HashSet(Of Form)
+                Dim seen As New HashSet(Of Form)
                 Dim timer As New Timer() With {.Interval = 100}
                 AddHandler timer.Tick,
                     Sub()
-                        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                            If known.Contains(f) OrElse Not f.Visible OrElse Not f.IsHandleCreated Then Continue For
+                        ' A dialog shown again (the same default form, which Mono leaves out of
+                        ' OpenForms) is answered again.
+                        known.RemoveWhere(Function(k) Not k.Visible)
+                        seen.UnionWith(Application.OpenForms.Cast(Of Form))
+                        For Each f As Form In seen.ToList()
+                            If known.Contains(f) OrElse f.IsDisposed OrElse Not f.Visible OrElse Not f.IsHandleCreated Then Continue For
                             known.Add(f)
                             If TypeOf f Is Collec.Accueil Then Continue For
                             Dim titre As String = f.Text
@@ -36,6 +41,7 @@ Public Module Ui
                                               Try
                                                   If answer IsNot Nothing AndAlso answer(f) Then
                                                       opened.Add(titre)
+                                                      If Not f.Visible Then known.Remove(f)
                                                   Else
                                                       known.Remove(f)
                                                   End If
