@@ -506,6 +506,36 @@ Partial Public Class Accueil
         If e.KeyChar = ChrW(Keys.Enter) Then AfficherDrapeau()
     End Sub
 
+    ' The engine compacts the database into a new file, which then replaces it.
+    Public Sub Compacter_la_Base(ByVal afficherMessage As Boolean, ByVal redemarrer As Boolean)
+        Dim base As String = CHEMIN_BASE & "\DataDBNV.mdb"
+        Dim compactee As String = CHEMIN_BASE & "\DataDBNV_compactee.mdb"
+        Try
+            OleDbConnection.ReleaseObjectPool()
+            If IO.File.Exists(compactee) Then IO.File.Delete(compactee)
+            Dim moteur As Object = CreateObject("JRO.JetEngine")
+            moteur.CompactDatabase("Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & base, "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & compactee)
+            IO.File.Copy(compactee, base, True)
+            IO.File.Delete(compactee)
+            DEJA_COMPACTEE = True
+            If afficherMessage Then MsgBox("La base de données a été compactée.", MsgBoxStyle.Information, "Compactage")
+        Catch ex As Exception
+            If afficherMessage Then MsgBox("Le compactage de la base de données a échoué : " & ex.Message, MsgBoxStyle.Exclamation, "Compactage")
+            Exit Sub
+        End Try
+        If redemarrer Then
+            Process.Start(My.Application.Info.DirectoryPath + "\" + My.Application.Info.AssemblyName + ".exe")
+            RESTAURE_EXIT = True
+            Close()
+        End If
+    End Sub
+
+    Private Sub CompacterLaBaseDeDonnéesToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CompacterLaBaseDeDonnéesToolStripMenuItem.Click
+        SaveEnregistrement()
+        Compacter_la_Base(True, False)
+        AfficherTout()
+    End Sub
+
     ' Placeholders for the build: each issue named below writes its piece.
     ' [server]
     Public Sub EnvoyerPHP1(ByVal evenement As String, ByVal detail As Object)
@@ -526,10 +556,6 @@ Partial Public Class Accueil
     End Function
 
     Sub LancerPageWeb3(ByVal lien As String)
-    End Sub
-
-    ' [maintenance]
-    Public Sub Compacter_la_Base(ByVal afficherMessage As Boolean, ByVal redemarrer As Boolean)
     End Sub
 
 
