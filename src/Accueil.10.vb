@@ -206,7 +206,7 @@ Partial Public Class Accueil
     ''' becomes ".". Spaces, non-breaking spaces and MILE are skipped, and scanning stops at the
     ''' first other character.
     ''' </summary>
-    Private Sub dvrine()
+    Friend Sub dvrine()
         Dim ix As String
         Dim chaine As Long
         Dim ndr As String = Format(0, ".")

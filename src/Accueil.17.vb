@@ -574,13 +574,4 @@ Partial Public Class Accueil
     Sub PasserCommentaireEn4000()
     End Sub
 
-    ' [help]
-    Sub Showmsgpi()
-    End Sub
-
-    Sub Proposition_Suppression_CollecDemo()
-    End Sub
-
-    Sub controle_plane()
-    End Sub
 End Class

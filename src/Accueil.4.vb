@@ -433,7 +433,7 @@ Partial Public Class Accueil
     ''' clipboard with instructions. ShellExecute reports failure through its return value rather
     ''' than an exception, so the clipboard step runs only when the call itself throws.
     ''' </summary>
-    Private Sub LancerPageWeb(lien As String)
+    Friend Sub LancerPageWeb(lien As String)
         Try
             Process.Start(lien)
         Catch ex2 As Exception
@@ -442,7 +442,7 @@ Partial Public Class Accueil
                 ' 0& means no owner window, and 1 shows the opened window normally.
                 i = ShellExecute(0&, "Open", lien, "", "", 1) 'Long
             Catch ex3 As Exception
-                Clipboard.SetText(lien + "clipboard")
+                Clipboard.SetText(lien)
                 MsgBox("Pour accéder à la page de commande :" + vbCrLf +
                          "- ouvrez votre navigateur Internet," + vbCrLf +
                          "- cliquez dans la barre d'adresse (en haut)," + vbCrLf +
