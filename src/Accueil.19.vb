@@ -7,6 +7,10 @@ Partial Public Class Accueil
         MsgBox("Ma Collection de Timbres" & vbCrLf & "Version " & VERSION_COURANTE & vbCrLf & "Licence : " & licence, MsgBoxStyle.Information, "A propos")
     End Sub
 
+    Private Sub DossierBaseDeDonnéesToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles DossierBaseDeDonnéesToolStripMenuItem.Click
+        ChangerChemin.ShowDialog()
+    End Sub
+
     Private Sub FAQToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles FAQToolStripMenuItem.Click
         LancerPageWeb("https://" & SUFFIX_URL & "/faq.php")
     End Sub
