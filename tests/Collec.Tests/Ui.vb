@@ -16,7 +16,7 @@ Public Module Ui
 
     ' Runs body on a new STA thread with its own default forms; each form that opens meanwhile
     ' is given to answer (which returns True once it has dealt with it) and its title recorded.
-    Public Function RunUi(body As Action, Optional answer As Func(Of Form, Boolean) = Nothing, Optional seconds As Integer = 120) As List(Of String)
+    Public Function RunUi(body As Action, Optional answer As Func(Of Form, Boolean) = Nothing, Optional seconds As Integer = 60) As List(Of String)
         Dim opened As New List(Of String)
         Dim failure As Exception = Nothing
         Dim t As New Threading.Thread(
@@ -66,7 +66,17 @@ Public Module Ui
             End Sub)
         t.SetApartmentState(Threading.ApartmentState.STA)
         t.Start()
-        If Not t.Join(seconds * 1000) Then Throw New TimeoutException("The forms did not finish.")
+        If Not t.Join(seconds * 1000) Then
+            ' The forms left open are closed, so that the next test's thread is not held up.
+            For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                Try
+                    f.BeginInvoke(Sub() f.Close())
+                Catch ex As Exception
+                End Try
+            Next
+            t.Join(10000)
+            Throw New TimeoutException("The forms did not finish: " & String.Join(", ", opened))
+        End If
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
         Return opened
     End Function
