@@ -332,7 +332,7 @@ Partial Public Class Accueil
     ''' order matches the other move handlers, so the stacking looks the same whichever box is
     ''' grabbed.
     ''' </summary>
-    Private Sub CoteNCTextBox_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles CoteNCTextBox.MouseMove
+    Private Sub CoteNCTextBox_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles CoteNCTextBox.MouseMove, PrixNCTextBox.MouseMove
         If Not AUTORISER_DRAG Then Exit Sub
         If isDragging Then
             'Label du dessus
@@ -407,7 +407,7 @@ Partial Public Class Accueil
     ''' Ends a drag and saves every control's position under the same section and key names as the
     ''' other MouseUp handlers, so whichever box ends the drag, the same settings are overwritten.
     ''' </summary>
-    Private Sub CoteNCTextBox_MouseUp(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles CoteNCTextBox.MouseUp
+    Private Sub CoteNCTextBox_MouseUp(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles CoteNCTextBox.MouseUp, PrixNCTextBox.MouseUp
         If isDragging Then
             CoteNCTextBox.BringToFront()
             isDragging = False

@@ -563,13 +563,6 @@ Partial Public Class Accueil
     Sub RechercherImage()
     End Sub
 
-    ' [layout]
-    Sub PositionnerControles()
-    End Sub
-
-    Sub ReinitialiserPositionsControles()
-    End Sub
-
     ' [import]
     Sub PasserCommentaireEn4000()
     End Sub

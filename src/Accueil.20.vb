@@ -1,0 +1,82 @@
+' The layout of the record's fields that the user moved or resized (AUTORISER_DRAG): kept per
+' control (settings DataWh\<control>: left, top, width, height) and brought back at the start.
+Partial Public Class Accueil
+    Inherits System.Windows.Forms.Form
+
+    Private Function Controles(ByVal parent As Control) As List(Of Control)
+        Dim liste As New List(Of Control)
+        For Each c As Control In parent.Controls
+            If c.Name <> "" Then liste.Add(c)
+            liste.AddRange(Controles(c))
+        Next
+        Return liste
+    End Function
+
+    Sub PositionnerControles()
+        For Each c As Control In Controles(Me)
+            For Each cote As String In {"left", "top", "width", "height"}
+                Dim valeur As String = GetSetting("DataWh", c.Name, cote, "")
+                If valeur = "" Then Continue For
+                Select Case cote
+                    Case "left" : c.Left = Val(valeur)
+                    Case "top" : c.Top = Val(valeur)
+                    Case "width" : c.Width = Val(valeur)
+                    Case "height" : c.Height = Val(valeur)
+                End Select
+                EXIST_DEPLACEMENTS = True
+            Next
+        Next
+        If GetSetting("DataWh", "ListItem", "GBL", "") <> "" Then GroupClasseur.Left = Val(GetSetting("DataWh", "ListItem", "GBL", ""))
+        If GetSetting("DataWh", "ListItem", "GBW", "") <> "" Then GroupClasseur.Width = Val(GetSetting("DataWh", "ListItem", "GBW", ""))
+    End Sub
+
+    ' After a change of screen the kept layout no longer fits: the fields take the designer's.
+    Sub ReinitialiserPositionsControles()
+        For Each c As Control In Controles(Me)
+            If GetSetting("DataWh", c.Name, "left", "") & GetSetting("DataWh", c.Name, "width", "") & GetSetting("DataWh", c.Name, "height", "") = "" Then Continue For
+            Try
+                DeleteSetting("DataWh", c.Name)
+            Catch ex As Exception
+            End Try
+        Next
+        EXIST_DEPLACEMENTS = False
+    End Sub
+
+    ' The album's box moves as a whole, or widens from its right edge (settings GBL, GBW).
+    Private Sub GroupClasseur_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs) Handles GroupClasseur.MouseDown
+        If Not AUTORISER_DRAG OrElse e.Button <> MouseButtons.Left Then Exit Sub
+        If IsNearRightEdge(GroupClasseur, e.X) Then
+            isResizing = True
+            startX = e.X
+            startWidth = GroupClasseur.Width
+        Else
+            isDragging = True
+            offsetX = e.X
+            offsetY = e.Y
+            Me.Cursor = Cursors.SizeAll
+        End If
+    End Sub
+
+    Private Sub GroupClasseur_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs) Handles GroupClasseur.MouseMove
+        If Not AUTORISER_DRAG Then Exit Sub
+        If isResizing Then
+            GroupClasseur.Width = Math.Max(50, startWidth + e.X - startX)
+        ElseIf isDragging Then
+            GroupClasseur.BringToFront()
+            GroupClasseur.Left = e.X + GroupClasseur.Left - offsetX
+            GroupClasseur.Top = e.Y + GroupClasseur.Top - offsetY
+        Else
+            GroupClasseur.Cursor = If(IsNearRightEdge(GroupClasseur, e.X), Cursors.SizeWE, Cursors.SizeAll)
+        End If
+    End Sub
+
+    Private Sub GroupClasseur_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs) Handles GroupClasseur.MouseUp
+        If Not (isDragging Or isResizing) Then Exit Sub
+        isDragging = False
+        isResizing = False
+        Me.Cursor = Cursors.Default
+        SaveSetting("DataWh", "ListItem", "GBL", CStr(GroupClasseur.Left))
+        SaveSetting("DataWh", "ListItem", "GBW", CStr(GroupClasseur.Width))
+        SaveSetting("DataWh", "GroupClasseur", "top", CStr(GroupClasseur.Top))
+    End Sub
+End Class
