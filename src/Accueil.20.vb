@@ -80,3 +80,38 @@ Partial Public Class Accueil
         SaveSetting("DataWh", "GroupClasseur", "top", CStr(GroupClasseur.Top))
     End Sub
 End Class
+
+' The record's image: loaded, pasted, deleted, copied and enlarged.
+Partial Public Class Accueil
+
+    ' The image goes to the current record, which keeps it when it is saved (SAVE_IMAGE).
+    Private Sub DonnerImage(ByVal image As Image)
+        If MonnaieBindingSource.Current Is Nothing Then
+            MsgBox("Veuillez d'abord créer une fiche, par le menu Fiche/Nouvelle fiche", MsgBoxStyle.Information, "Image")
+            Exit Sub
+        End If
+        AversPictureBox.Image = image
+        SAVE_IMAGE = True
+    End Sub
+
+    Private Sub Button_Paste_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button_Paste.Click, CollerLimageToolStripMenuItem.Click
+        If Clipboard.ContainsImage() Then
+            DonnerImage(Clipboard.GetImage())
+        Else
+            MsgBox("Le presse-papiers ne contient pas d'image.", MsgBoxStyle.Information, "Coller l'image")
+        End If
+    End Sub
+
+    Private Sub Button_Sup_Image_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button_Sup_Image.Click, SupprimerLimageToolStripMenuItem.Click
+        If AversPictureBox.Image Is Nothing Then Exit Sub
+        DonnerImage(Nothing)
+    End Sub
+
+    Private Sub ToolStripMenuItem24_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripMenuItem24.Click
+        If AversPictureBox.Image IsNot Nothing Then Clipboard.SetImage(AversPictureBox.Image)
+    End Sub
+
+    Private Sub PictureBox1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles PictureBox1.Click
+        If AversPictureBox.Image IsNot Nothing Then ImageTimbre.ShowDialog()
+    End Sub
+End Class

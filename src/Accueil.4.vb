@@ -247,6 +247,14 @@ Partial Public Class Accueil
     End Sub
 
     Private Sub BtAvers_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtAvers.Click
+        OpenFileDialog1.Filter = "Images (*.BMP;*.JPG;*.GIF;*.PNG;*.TIFF)|*.BMP;*.JPG;*.GIF;*.PNG;*.TIFF|All files (*.*)|*.*"
+        If OpenFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+            Try
+                DonnerImage(System.Drawing.Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(OpenFileDialog1.FileName))))
+            Catch ex As Exception
+                MsgBox("Le fichier " & OpenFileDialog1.FileName & " n'est pas une image.", MsgBoxStyle.Exclamation, "Charger l'image")
+            End Try
+        End If
     End Sub
 
     ''' <summary>
