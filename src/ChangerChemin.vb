@@ -8,24 +8,14 @@ Public Class ChangerChemin
     Friend WithEvents ButtonAnnuler As New Button()
 
     Public Sub New()
-        Text = "Dossier de la base de données"
-        FormBorderStyle = FormBorderStyle.FixedDialog
+        MiseEnPage(Me, "Dossier de la base de données", 460, 100)
         StartPosition = FormStartPosition.CenterScreen
-        MaximizeBox = False
-        MinimizeBox = False
-        ClientSize = New Size(460, 100)
         Dim label As New Label() With {.Text = "Dossier contenant DataDBNV.mdb :", .Location = New Point(10, 10), .AutoSize = True}
         TextBoxChemin.SetBounds(10, 32, 350, 22)
         ButtonParcourir.SetBounds(370, 31, 80, 24)
         ButtonParcourir.Text = "Parcourir..."
-        ButtonOK.SetBounds(280, 66, 80, 26)
-        ButtonOK.Text = "OK"
-        ButtonAnnuler.SetBounds(370, 66, 80, 26)
-        ButtonAnnuler.Text = "Annuler"
-        ButtonAnnuler.DialogResult = DialogResult.Cancel
-        Controls.AddRange(New Control() {label, TextBoxChemin, ButtonParcourir, ButtonOK, ButtonAnnuler})
-        AcceptButton = ButtonOK
-        CancelButton = ButtonAnnuler
+        Controls.AddRange(New Control() {label, TextBoxChemin, ButtonParcourir})
+        BoutonsOKAnnuler(Me, ButtonOK, ButtonAnnuler, 66)
     End Sub
 
     Private Sub ChangerChemin_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load

@@ -7,13 +7,7 @@ Public Class Commander
     Friend WithEvents ButtonFermer As New Button()
 
     Public Sub New()
-        Text = "Version complète"
-        FormBorderStyle = FormBorderStyle.FixedDialog
-        StartPosition = FormStartPosition.CenterParent
-        MaximizeBox = False
-        MinimizeBox = False
-        ShowInTaskbar = False
-        ClientSize = New Size(380, 140)
+        MiseEnPage(Me, "Version complète", 380, 140)
         Controls.Add(New Label() With {.Location = New Point(10, 10), .Size = New Size(360, 70),
             .Text = "La version complète du logiciel lève la limite du nombre de fiches." & vbCrLf & vbCrLf & "La commande se fait en ligne, sur la page de commande de l'éditeur. Le code de déverrouillage vous est ensuite envoyé."})
         ButtonCommander.SetBounds(10, 100, 170, 28)

@@ -9,12 +9,7 @@ Public MustInherit Class DialogueCollection
     Friend WithEvents ButtonAnnuler As New Button()
 
     Protected Sub New(titre As String, avecListe As Boolean, libelleNom As String)
-        Text = titre
-        FormBorderStyle = FormBorderStyle.FixedDialog
-        StartPosition = FormStartPosition.CenterParent
-        MaximizeBox = False
-        MinimizeBox = False
-        ShowInTaskbar = False
+        MiseEnPage(Me, titre, 320, 0)
         Dim y As Integer = 10
         If avecListe Then
             ListeCollections.SetBounds(10, y, 300, 160)
@@ -28,15 +23,8 @@ Public MustInherit Class DialogueCollection
             Controls.Add(TextBoxNom)
             y += 32
         End If
-        ButtonOK.SetBounds(140, y, 80, 26)
-        ButtonOK.Text = "OK"
-        ButtonAnnuler.SetBounds(230, y, 80, 26)
-        ButtonAnnuler.Text = "Annuler"
-        ButtonAnnuler.DialogResult = DialogResult.Cancel
-        Controls.AddRange(New Control() {ButtonOK, ButtonAnnuler})
         ClientSize = New Size(320, y + 36)
-        AcceptButton = ButtonOK
-        CancelButton = ButtonAnnuler
+        BoutonsOKAnnuler(Me, ButtonOK, ButtonAnnuler, y)
     End Sub
 
     ' The collections, each with its row in Sequence.

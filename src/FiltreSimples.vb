@@ -9,27 +9,15 @@ Public Class FiltreSimples
     Friend WithEvents ButtonAnnuler As New Button()
 
     Public Sub New()
-        Text = "Recherche simple"
-        FormBorderStyle = FormBorderStyle.FixedDialog
-        StartPosition = FormStartPosition.CenterParent
-        MaximizeBox = False
-        MinimizeBox = False
-        ShowInTaskbar = False
-        ClientSize = New Size(340, 110)
+        MiseEnPage(Me, "Recherche simple", 340, 110)
         Controls.Add(New Label() With {.Text = "Champ :", .Location = New Point(10, 13), .AutoSize = True})
         Controls.Add(New Label() With {.Text = "Valeur :", .Location = New Point(10, 43), .AutoSize = True})
         ComboChamp.SetBounds(80, 10, 250, 22)
         ComboChamp.DropDownStyle = ComboBoxStyle.DropDownList
         ComboChamp.Items.AddRange(New Object() {"Pays", "Thème", "Possession", "Statut", "Album", "Désignation", "Double", "Année"})
         ComboValeur.SetBounds(80, 40, 250, 22)
-        ButtonOK.SetBounds(160, 76, 80, 26)
-        ButtonOK.Text = "OK"
-        ButtonAnnuler.SetBounds(250, 76, 80, 26)
-        ButtonAnnuler.Text = "Annuler"
-        ButtonAnnuler.DialogResult = DialogResult.Cancel
-        Controls.AddRange(New Control() {ComboChamp, ComboValeur, ButtonOK, ButtonAnnuler})
-        AcceptButton = ButtonOK
-        CancelButton = ButtonAnnuler
+        Controls.AddRange(New Control() {ComboChamp, ComboValeur})
+        BoutonsOKAnnuler(Me, ButtonOK, ButtonAnnuler, 76)
     End Sub
 
     Private Sub FiltreSimples_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load

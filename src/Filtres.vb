@@ -16,12 +16,7 @@ Public Class Filtres
     Friend WithEvents ButtonAnnuler As New Button()
 
     Public Sub New()
-        Text = "Recherche multicritères"
-        FormBorderStyle = FormBorderStyle.FixedDialog
-        StartPosition = FormStartPosition.CenterParent
-        MaximizeBox = False
-        MinimizeBox = False
-        ShowInTaskbar = False
+        MiseEnPage(Me, "Recherche multicritères", 350, 292)
         Dim champs() As Control = {ComboPays, ComboTheme, ComboStatut, TextBoxDesignation, TextBoxAnnee, TextBoxRef, ComboPossession, ComboDouble}
         Dim libelles() As String = {"Pays", "Thème", "Statut", "Désignation", "Année", "Réf. catalogue", "Possession", "Double"}
         For i As Integer = 0 To champs.Length - 1
@@ -34,15 +29,7 @@ Public Class Filtres
             choix.Items.AddRange(New Object() {"Indifférent", "Oui", "Non"})
             choix.SelectedIndex = 0
         Next
-        ButtonOK.SetBounds(170, 256, 80, 26)
-        ButtonOK.Text = "OK"
-        ButtonAnnuler.SetBounds(260, 256, 80, 26)
-        ButtonAnnuler.Text = "Annuler"
-        ButtonAnnuler.DialogResult = DialogResult.Cancel
-        Controls.AddRange(New Control() {ButtonOK, ButtonAnnuler})
-        ClientSize = New Size(350, 292)
-        AcceptButton = ButtonOK
-        CancelButton = ButtonAnnuler
+        BoutonsOKAnnuler(Me, ButtonOK, ButtonAnnuler, 256)
     End Sub
 
     Private Sub Filtres_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load

@@ -32,13 +32,7 @@ Public Class Options
     Private Const AUCUNE As String = "(aucune)"
 
     Public Sub New()
-        Text = "Options"
-        FormBorderStyle = FormBorderStyle.FixedDialog
-        StartPosition = FormStartPosition.CenterParent
-        MaximizeBox = False
-        MinimizeBox = False
-        ShowInTaskbar = False
-        ClientSize = New Size(520, 460)
+        MiseEnPage(Me, "Options", 520, 460)
         TabControl1.SetBounds(0, 0, 520, 416)
 
         Dim page As TabPage = Onglet("Personnaliser")
@@ -104,13 +98,9 @@ Public Class Options
         TextBoxImageFond.SetBounds(140, 190, 350, 22)
         page.Controls.AddRange(New Control() {CheckBoxImageFond, TextBoxImageFond})
 
-        ButtonOK.SetBounds(330, 424, 80, 28)
-        ButtonOK.Text = "OK"
-        ButtonAnnuler.SetBounds(420, 424, 80, 28)
-        ButtonAnnuler.Text = "Annuler"
-        ButtonAnnuler.DialogResult = DialogResult.Cancel
-        Controls.AddRange(New Control() {TabControl1, ButtonOK, ButtonAnnuler})
-        CancelButton = ButtonAnnuler
+        Controls.Add(TabControl1)
+        BoutonsOKAnnuler(Me, ButtonOK, ButtonAnnuler, 424)
+        AcceptButton = Nothing
     End Sub
 
     Private Function Onglet(titre As String) As TabPage

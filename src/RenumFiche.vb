@@ -9,23 +9,12 @@ Public Class RenumFiche
     Friend LabelActuel As New Label()
 
     Public Sub New()
-        Text = "Renuméroter la fiche"
-        FormBorderStyle = FormBorderStyle.FixedDialog
-        StartPosition = FormStartPosition.CenterParent
-        MaximizeBox = False
-        MinimizeBox = False
-        ClientSize = New Size(300, 110)
+        MiseEnPage(Me, "Renuméroter la fiche", 300, 110)
         LabelActuel.SetBounds(10, 10, 280, 20)
         Controls.Add(New Label() With {.Text = "Nouveau numéro :", .Location = New Point(10, 42), .AutoSize = True})
         NumeroNouveau.SetBounds(130, 40, 100, 22)
-        ButtonOK.SetBounds(120, 76, 80, 26)
-        ButtonOK.Text = "OK"
-        ButtonAnnuler.SetBounds(210, 76, 80, 26)
-        ButtonAnnuler.Text = "Annuler"
-        ButtonAnnuler.DialogResult = DialogResult.Cancel
-        Controls.AddRange(New Control() {LabelActuel, NumeroNouveau, ButtonOK, ButtonAnnuler})
-        AcceptButton = ButtonOK
-        CancelButton = ButtonAnnuler
+        Controls.AddRange(New Control() {LabelActuel, NumeroNouveau})
+        BoutonsOKAnnuler(Me, ButtonOK, ButtonAnnuler, 76)
     End Sub
 
     Private ReadOnly Property NumeroActuel As Integer

@@ -6,21 +6,9 @@ Public Class Renumerotation
     Friend WithEvents ButtonAnnuler As New Button()
 
     Public Sub New()
-        Text = "Tout renuméroter"
-        FormBorderStyle = FormBorderStyle.FixedDialog
-        StartPosition = FormStartPosition.CenterParent
-        MaximizeBox = False
-        MinimizeBox = False
-        ClientSize = New Size(340, 100)
+        MiseEnPage(Me, "Tout renuméroter", 340, 100)
         Controls.Add(New Label() With {.Location = New Point(10, 10), .Size = New Size(320, 40), .Text = "Les fiches de la collection courante vont être renumérotées à partir de 1, dans l'ordre de leurs numéros."})
-        ButtonOK.SetBounds(160, 64, 80, 26)
-        ButtonOK.Text = "OK"
-        ButtonAnnuler.SetBounds(250, 64, 80, 26)
-        ButtonAnnuler.Text = "Annuler"
-        ButtonAnnuler.DialogResult = DialogResult.Cancel
-        Controls.AddRange(New Control() {ButtonOK, ButtonAnnuler})
-        AcceptButton = ButtonOK
-        CancelButton = ButtonAnnuler
+        BoutonsOKAnnuler(Me, ButtonOK, ButtonAnnuler, 64)
     End Sub
 
     Private Sub ButtonOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ButtonOK.Click

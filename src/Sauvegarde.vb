@@ -12,13 +12,7 @@ Public Class Sauvegarde
     Friend WithEvents ButtonParcourirRestauration As New Button()
 
     Public Sub New()
-        Text = "Sauvegarde de la base de données"
-        FormBorderStyle = FormBorderStyle.FixedDialog
-        StartPosition = FormStartPosition.CenterParent
-        MaximizeBox = False
-        MinimizeBox = False
-        ShowInTaskbar = False
-        ClientSize = New Size(460, 150)
+        MiseEnPage(Me, "Sauvegarde de la base de données", 460, 150)
         TabControl1.Dock = DockStyle.Fill
         TabControl1.TabPages.Add(Page("Sauvegarder", "Fichier de sauvegarde :", TextBoxSauvegarde, ButtonParcourirSauvegarde, ButtonSauvegarder))
         TabControl1.TabPages.Add(Page("Restaurer", "Sauvegarde à restaurer :", TextBoxRestauration, ButtonParcourirRestauration, ButtonRestaurer))

@@ -11,12 +11,8 @@ Public Class Secours
     Friend WithEvents ButtonQuitter As New Button()
 
     Public Sub New()
-        Text = "Problème d'accès à la base de données"
-        FormBorderStyle = FormBorderStyle.FixedDialog
+        MiseEnPage(Me, "Problème d'accès à la base de données", 420, 250)
         StartPosition = FormStartPosition.CenterScreen
-        MaximizeBox = False
-        MinimizeBox = False
-        ClientSize = New Size(420, 250)
         Dim message As New Label() With {.Location = New Point(10, 10), .Size = New Size(400, 50),
             .Text = "Une partie de la base de données n'a pas pu être lue." & vbCrLf & "Choisissez comment continuer :"}
         Controls.Add(message)

@@ -8,23 +8,11 @@ Public Class deve
     Friend WithEvents ButtonAnnuler As New Button()
 
     Public Sub New()
-        Text = "Déverrouillage"
-        FormBorderStyle = FormBorderStyle.FixedDialog
-        StartPosition = FormStartPosition.CenterParent
-        MaximizeBox = False
-        MinimizeBox = False
-        ShowInTaskbar = False
-        ClientSize = New Size(360, 110)
+        MiseEnPage(Me, "Déverrouillage", 360, 110)
         Controls.Add(New Label() With {.Text = "Code de déverrouillage :", .Location = New Point(10, 14), .AutoSize = True})
         TextBoxCode.SetBounds(160, 10, 190, 22)
-        ButtonOK.SetBounds(180, 70, 80, 28)
-        ButtonOK.Text = "OK"
-        ButtonAnnuler.SetBounds(270, 70, 80, 28)
-        ButtonAnnuler.Text = "Annuler"
-        ButtonAnnuler.DialogResult = DialogResult.Cancel
-        Controls.AddRange(New Control() {TextBoxCode, ButtonOK, ButtonAnnuler})
-        AcceptButton = ButtonOK
-        CancelButton = ButtonAnnuler
+        Controls.AddRange(New Control() {TextBoxCode})
+        BoutonsOKAnnuler(Me, ButtonOK, ButtonAnnuler, 70)
     End Sub
 
     Private Sub ButtonOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ButtonOK.Click
