@@ -501,6 +501,16 @@ Partial Public Class Accueil
         AfficherDrapeau()
     End Sub
 
+    ' As for the other fields of the record, nothing follows a change of these three.
+    Private Sub Valeur_facialeTextBox_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles Valeur_facialeTextBox.TextChanged
+    End Sub
+
+    Private Sub DevisesComboBox_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles DevisesComboBox.SelectedIndexChanged
+    End Sub
+
+    Private Sub CouleurComboBox_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles CouleurComboBox.SelectedIndexChanged
+    End Sub
+
     ' A country typed in full shows its flag when Enter is pressed.
     Private Sub PaysComboBox_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles PaysComboBox.KeyPress
         If e.KeyChar = ChrW(Keys.Enter) Then AfficherDrapeau()

@@ -89,6 +89,21 @@ Public Class RecordsTests
     End Sub
 
     <Fact>
+    Public Sub GridRightClickSelectsTheRowAndOpensItsMenu()
+        Preparer(3)
+        RunUi(Sub()
+                  Dim f As Collec.Accueil = Start()
+                  Appeler(f, "MonnaieDataGridView_MouseDown", f.MonnaieDataGridView, New MouseEventArgs(MouseButtons.Right, 1, 30, 60, 0))
+                  Appeler(f, "MonnaieDataGridView_CellMouseClick", f.MonnaieDataGridView, New DataGridViewCellMouseEventArgs(1, 2, 30, 60, New MouseEventArgs(MouseButtons.Right, 1, 30, 60, 0)))
+                  Assert.True(f.ContextMenuStrip2.Visible)
+                  Assert.Equal(2, f.MonnaieDataGridView.CurrentRow.Index)
+                  Assert.True(f.DeplacerTSMenu.Enabled)
+                  f.ContextMenuStrip2.Close()
+                  f.Close()
+              End Sub)
+    End Sub
+
+    <Fact>
     Public Sub GridWarnsThatItIsReadOnly()
         Preparer(1)
         Dim opened As List(Of String) = RunUi(
