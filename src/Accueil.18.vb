@@ -66,6 +66,12 @@ Partial Public Class Accueil
         ToolStripButton9.DisplayStyle = ToolStripItemDisplayStyle.Image
     End Sub
 
+    ' A click on the status bar's icons leaves them as icons again.
+    Private Sub StatusStrip1_ItemClicked(ByVal sender As Object, ByVal e As ToolStripItemClickedEventArgs) Handles StatusStrip1.ItemClicked
+        ToolStripButton8.DisplayStyle = ToolStripItemDisplayStyle.Image
+        ToolStripButton9.DisplayStyle = ToolStripItemDisplayStyle.Image
+    End Sub
+
     ' The sort chosen on the grid's headers is kept (setting SORT); a header clicked with Shift
     ' adds its column to it (RESETSORT false), so that several columns make the sort.
     Private Sub MonnaieDataGridView_Sorted(ByVal sender As Object, ByVal e As EventArgs) Handles MonnaieDataGridView.Sorted
