@@ -109,8 +109,8 @@ Partial Public Class Accueil
     Private Sub EcrireLiaisons(ByVal parent As Control)
         For Each c As Control In parent.Controls
             For Each liaison As Binding In c.DataBindings
-                Dim valeur As Object = System.ComponentModel.TypeDescriptor.GetProperties(c)(liaison.PropertyName).GetValue(c)
                 If Not Affichees.ContainsKey(liaison) Then Continue For
+                Dim valeur As Object = System.ComponentModel.TypeDescriptor.GetProperties(c)(liaison.PropertyName).GetValue(c)
                 Dim affichee As Object = Affichees(liaison)
                 If liaison.PropertyName = "Image" Then
                     If valeur Is affichee Then Continue For
@@ -533,11 +533,18 @@ Partial Public Class Accueil
             If afficherMessage Then MsgBox("Le compactage de la base de données a échoué : " & ex.Message, MsgBoxStyle.Exclamation, "Compactage")
             Exit Sub
         End Try
-        If redemarrer Then
+        If redemarrer Then Me.Redemarrer()
+    End Sub
+
+    ' The program starts again on a database that replaced the open one; the closing code leaves
+    ' that database as it is (RESTAURE_EXIT).
+    Friend Sub Redemarrer()
+        Try
             Process.Start(My.Application.Info.DirectoryPath + "\" + My.Application.Info.AssemblyName + ".exe")
-            RESTAURE_EXIT = True
-            Close()
-        End If
+        Catch ex As Exception
+        End Try
+        RESTAURE_EXIT = True
+        Close()
     End Sub
 
     Private Sub CompacterLaBaseDeDonnéesToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CompacterLaBaseDeDonnéesToolStripMenuItem.Click

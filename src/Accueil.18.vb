@@ -47,27 +47,15 @@ Partial Public Class Accueil
         End If
     End Sub
 
-    ' The status bar's icons show what they do while the mouse is over them.
-    Private Sub ToolStripButton8_MouseHover(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButton8.MouseHover
-        ToolStripButton8.Text = "Afficher tout"
-        ToolStripButton8.DisplayStyle = ToolStripItemDisplayStyle.ImageAndText
+    ' The status bar's icons show what they do while the mouse is over them, and are icons again
+    ' when it leaves or clicks.
+    Private Sub ToolStripButton8_MouseHover(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButton8.MouseHover, ToolStripButton9.MouseHover
+        Dim bouton As ToolStripButton = CType(sender, ToolStripButton)
+        bouton.Text = If(bouton Is ToolStripButton8, "Afficher tout", "Réappliquer la dernière recherche")
+        bouton.DisplayStyle = ToolStripItemDisplayStyle.ImageAndText
     End Sub
 
-    Private Sub ToolStripButton8_MouseLeave(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButton8.MouseLeave
-        ToolStripButton8.DisplayStyle = ToolStripItemDisplayStyle.Image
-    End Sub
-
-    Private Sub ToolStripButton9_MouseHover(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButton9.MouseHover
-        ToolStripButton9.Text = "Réappliquer la dernière recherche"
-        ToolStripButton9.DisplayStyle = ToolStripItemDisplayStyle.ImageAndText
-    End Sub
-
-    Private Sub ToolStripButton9_MouseLeave(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButton9.MouseLeave
-        ToolStripButton9.DisplayStyle = ToolStripItemDisplayStyle.Image
-    End Sub
-
-    ' A click on the status bar's icons leaves them as icons again.
-    Private Sub StatusStrip1_ItemClicked(ByVal sender As Object, ByVal e As ToolStripItemClickedEventArgs) Handles StatusStrip1.ItemClicked
+    Private Sub ToolStripButton8_MouseLeave(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButton8.MouseLeave, ToolStripButton9.MouseLeave, StatusStrip1.ItemClicked
         ToolStripButton8.DisplayStyle = ToolStripItemDisplayStyle.Image
         ToolStripButton9.DisplayStyle = ToolStripItemDisplayStyle.Image
     End Sub

@@ -34,12 +34,7 @@ Partial Public Class Accueil
         If nombre = 0 Then Exit Sub
         If MsgBox("La collection de démonstration """ & DEMO & """ contient " & nombre & " fiches." & vbCrLf & "Voulez-vous la vider pour libérer de la place ?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Collection de démonstration") <> MsgBoxResult.Yes Then Exit Sub
         Try
-            Using cnx As New OleDb.OleDbConnection(CNXSTRING)
-                cnx.Open()
-                Dim cmd As New OleDb.OleDbCommand("DELETE FROM Monnaie WHERE COL_TYPE = ?", cnx)
-                cmd.Parameters.AddWithValue("?", DEMO)
-                cmd.ExecuteNonQuery()
-            End Using
+            DialogueCollection.Executer("DELETE FROM Monnaie WHERE COL_TYPE = ?", DEMO)
             SequenceTableAdapter.MettreAJourSequence(0, DEMO)
             If String.Equals(NOM_COLLEC_COURANTE, DEMO, StringComparison.OrdinalIgnoreCase) Then
                 MonnaieDBDataSet.Monnaie.Clear()

@@ -62,7 +62,7 @@ Public MustInherit Class DialogueCollection
         Return True
     End Function
 
-    Protected Shared Sub Executer(sql As String, ParamArray valeurs() As Object)
+    Friend Shared Sub Executer(sql As String, ParamArray valeurs() As Object)
         Using cnx As New OleDb.OleDbConnection(Accueil.CNXSTRING)
             cnx.Open()
             RenumFiche.Commande(sql, cnx, valeurs).ExecuteNonQuery()

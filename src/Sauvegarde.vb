@@ -90,11 +90,6 @@ Public Class Sauvegarde
         End Try
         MsgBox("La base de données a été restaurée, l'application va redémarrer.", MsgBoxStyle.Information, Text)
         Close()
-        Try
-            Process.Start(My.Application.Info.DirectoryPath + "\" + My.Application.Info.AssemblyName + ".exe")
-        Catch ex As Exception
-        End Try
-        Accueil.RESTAURE_EXIT = True
-        Accueil.Close()
+        Accueil.Redemarrer()
     End Sub
 End Class
