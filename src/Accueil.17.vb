@@ -1,4 +1,4 @@
-Imports System.Data.OleDb
+﻿Imports System.Data.OleDb
 
 ' The fields that the other parts of Accueil use, and the pieces of its start and close.
 Partial Public Class Accueil
@@ -578,10 +578,6 @@ Partial Public Class Accueil
 
     ' [images]
     Sub RechercherImage()
-    End Sub
-
-    ' [import]
-    Sub PasserCommentaireEn4000()
     End Sub
 
 End Class

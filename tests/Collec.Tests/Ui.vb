@@ -92,6 +92,19 @@ Public Module Ui
         Return False
     End Function
 
+    ' Answers a file dialog as a user does: the path typed in its file name box, then Open.
+    Public Function Choisir(f As Form, chemin As String) As Boolean
+        All(f).Last(Function(c) c.GetType() Is GetType(ComboBox)).Text = chemin
+        CType(f.AcceptButton, Button).PerformClick()
+        Return True
+    End Function
+
+    ' The text of a message box (Mono draws it and keeps it in msgbox_text).
+    Public Function Message(f As Form) As String
+        Dim champ = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Return If(champ Is Nothing, "", CStr(champ.GetValue(f)))
+    End Function
+
     Public Function All(c As Control) As IEnumerable(Of Control)
         Dim list As New List(Of Control)
         For Each child As Control In c.Controls
