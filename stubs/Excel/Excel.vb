@@ -14,6 +14,13 @@ Namespace Global.Microsoft.Office.Interop.Excel
         Public Function Open(Filename As String) As Workbook
             Return New Workbook(New XLWorkbook(Filename))
         End Function
+
+        ' A new workbook with one sheet, as Excel makes it.
+        Public Function Add() As Workbook
+            Dim classeur As New XLWorkbook()
+            classeur.AddWorksheet("Feuil1")
+            Return New Workbook(classeur)
+        End Function
     End Class
 
     Public Class Workbook
@@ -27,6 +34,10 @@ Namespace Global.Microsoft.Office.Interop.Excel
         Public Function Worksheets(index As Integer) As Worksheet
             Return New Worksheet(classeur.Worksheet(index))
         End Function
+
+        Public Sub SaveAs(Filename As String)
+            classeur.SaveAs(Filename)
+        End Sub
 
         Public Sub Close()
             classeur.Dispose()
@@ -53,7 +64,7 @@ Namespace Global.Microsoft.Office.Interop.Excel
         End Sub
 
         ' The types Excel gives: Nothing, String, Double, Date or Boolean.
-        Public ReadOnly Property Value As Object
+        Public Property Value As Object
             Get
                 Dim v As XLCellValue = cellule.Value
                 Select Case v.Type
@@ -65,6 +76,9 @@ Namespace Global.Microsoft.Office.Interop.Excel
                     Case Else : Return cellule.GetFormattedString()
                 End Select
             End Get
+            Set(valeur As Object)
+                cellule.Value = XLCellValue.FromObject(valeur)
+            End Set
         End Property
     End Class
 End Namespace
