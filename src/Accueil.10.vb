@@ -503,7 +503,7 @@ Partial Public Class Accueil
 
     End Sub
 
-    Private Sub ToolStripButton12_Click(sender As Object, e As EventArgs) Handles ToolStripButton12.Click
+    Private Sub ToolStripButton12_Click(sender As Object, e As EventArgs) Handles ToolStripButton12.Click, ExplorerToolStripMenuItem.Click
 
         Dim repo As String = System.Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) & "\Collection Timbres\Report\bf"
         If My.Computer.FileSystem.FileExists(repo) = False Then

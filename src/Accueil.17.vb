@@ -71,6 +71,8 @@ Partial Public Class Accueil
     Private startHeight As Integer
 
     Private Sub Accueil_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        ' The publisher's server, or the one that the setting names (its stand-in on this machine).
+        SUFFIX_URL = GetSetting("DataWh", "ListItem", "SUFFIX_URL", SUFFIX_URL)
         System.ComponentModel.TypeDescriptor.AddAttributes(GetType(DBNull), New System.ComponentModel.TypeConverterAttribute(GetType(ConvertisseurVide)))
         AdapterLiaisons(Me)
         AddHandler AversPictureBox.DataBindings.CollectionChanged, AddressOf LiaisonAjoutee
@@ -554,24 +556,7 @@ Partial Public Class Accueil
     End Sub
 
     ' Placeholders for the build: each issue named below writes its piece.
-    ' [server]
-    Public Sub EnvoyerPHP1(ByVal evenement As String, ByVal detail As Object)
-    End Sub
-
-    Public Sub EnvoyerPHP2(ByVal evenement As String, ByVal detail As Object)
-    End Sub
-
-    Public Sub EnvoyerPHP_async(ByVal evenement As String, ByVal detail As Object)
-    End Sub
-
-    Sub Verif_VersionDisponible_asynchroneNEW()
-    End Sub
-
     ' [internet]
-    Function IsConnectedToInternet() As Boolean
-        Return False
-    End Function
-
     Sub LancerPageWeb3(ByVal lien As String)
     End Sub
 
