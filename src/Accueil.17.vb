@@ -555,12 +555,17 @@ Partial Public Class Accueil
         AfficherTout()
     End Sub
 
-    ' Placeholders for the build: each issue named below writes its piece.
-    ' [internet]
+    ' The record's link: the system's browser, else the program's own.
     Sub LancerPageWeb3(ByVal lien As String)
+        Try
+            Process.Start(lien)
+        Catch ex As Exception
+            FrmNAV.ADRESSE_A_LANCER = lien
+            FrmNAV.ShowDialog()
+        End Try
     End Sub
 
-
+    ' Placeholders for the build: each issue named below writes its piece.
     ' [images]
     Sub RechercherImage()
     End Sub
