@@ -76,6 +76,10 @@ Partial Public Class Accueil
         System.ComponentModel.TypeDescriptor.AddAttributes(GetType(DBNull), New System.ComponentModel.TypeConverterAttribute(GetType(ConvertisseurVide)))
         AdapterLiaisons(Me)
         AddHandler AversPictureBox.DataBindings.CollectionChanged, AddressOf LiaisonAjoutee
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then
+            pDoc.PrintController = New ControleurImpression()
+            MyPrintDocument.PrintController = New ControleurImpression()
+        End If
         init_accueil_load()
         ' The grid's saved columns (shown, order, widths) take effect; later changes by the user
         ' are kept.

@@ -392,6 +392,9 @@ Partial Public Class Accueil
             e.Graphics.DrawRectangle(oPen, XTitre, YTitre, WTitre, HTitre)
             drawFormat = New System.Drawing.StringFormat()
             drawFormat.Alignment = StringAlignment.Near
+            ' Mono's printer loses a text clipped to a rectangle: the lines that fit are drawn
+            ' unclipped, the others left out.
+            drawFormat.FormatFlags = StringFormatFlags.NoClip Or StringFormatFlags.LineLimit
             e.Graphics.DrawString(titre, FontTitre, oBrush, oRectangle, drawFormat)
 
             '--------------------------------------------------------------
@@ -559,6 +562,7 @@ Partial Public Class Accueil
                 e.Graphics.DrawRectangle(oPen2, X, Y, largeurCadre, hauteurCadre)
                 Dim drawFormat2 As StringFormat = New System.Drawing.StringFormat()
                 drawFormat2.Alignment = StringAlignment.Near
+                drawFormat2.FormatFlags = StringFormatFlags.NoClip Or StringFormatFlags.LineLimit
                 ' Dessiner le texte avec le cadre
                 e.Graphics.DrawString(texteNotes, policeNotes, pinceauNotes, oRectangle2, drawFormat2)
             End If
