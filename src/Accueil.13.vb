@@ -518,7 +518,7 @@ Partial Public Class Accueil
         End If
 
     End Sub
-    Private Sub RechercherLimageToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles RechercherLimageToolStripMenuItem1.Click
+    Private Sub RechercherLimageToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles RechercherLimageToolStripMenuItem1.Click, RechercherLimageToolStripMenuItem.Click
 
 
         RechercherImage()

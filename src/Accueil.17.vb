@@ -569,9 +569,4 @@ Partial Public Class Accueil
         End Try
     End Sub
 
-    ' Placeholders for the build: each issue named below writes its piece.
-    ' [images]
-    Sub RechercherImage()
-    End Sub
-
 End Class

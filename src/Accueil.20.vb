@@ -114,4 +114,44 @@ Partial Public Class Accueil
     Private Sub PictureBox1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles PictureBox1.Click
         If AversPictureBox.Image IsNot Nothing Then ImageTimbre.ShowDialog()
     End Sub
+
+    ' The record's image, looked up in the internal base: the first stamp of the same reference,
+    ' or of the same designation, that has one.
+    Sub RechercherImage()
+        If MonnaieBindingSource.Current Is Nothing Then
+            DonnerImage(Nothing)
+            Exit Sub
+        End If
+        If Not IO.File.Exists(BaseInterne) Then
+            MsgBox("L'image est recherchée dans la base interne, qui n'est pas installée." & vbCrLf & "Téléchargez-la par le menu Base Interne.", MsgBoxStyle.Information, "Rechercher l'image")
+            Exit Sub
+        End If
+        Dim octets As Object = Nothing
+        Using cnx As New OleDb.OleDbConnection(ConnexionBaseInterne)
+            cnx.Open()
+            Dim cmd As New OleDb.OleDbCommand("SELECT Image, Image1 FROM France WHERE (Ref = ? AND Ref <> '') OR Designation = ? ORDER BY Seq", cnx)
+            cmd.Parameters.AddWithValue("@Ref", Trim(txtboxNbTirages.Text))
+            cmd.Parameters.AddWithValue("@Designation", Trim(TextBoxParticularite.Text))
+            Using lecteur As OleDb.OleDbDataReader = cmd.ExecuteReader()
+                While octets Is Nothing AndAlso lecteur.Read()
+                    If Not IsDBNull(lecteur("Image")) Then octets = lecteur("Image") Else If Not IsDBNull(lecteur("Image1")) Then octets = lecteur("Image1")
+                End While
+            End Using
+        End Using
+        If octets Is Nothing Then
+            MsgBox("La base interne n'a pas d'image de ce timbre.", MsgBoxStyle.Information, "Rechercher l'image")
+        Else
+            DonnerImage(Image.FromStream(New IO.MemoryStream(CType(octets, Byte()))))
+        End If
+    End Sub
+
+    ' The photo view as a mosaic of the list's images.
+    Private Sub ImagesMToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ImagesMToolStripMenuItem.Click
+        If ControlEvalTropdeFiches() Then Exit Sub
+        SaveEnregistrement()
+        ORIGINE_LANCRECAP = "Menu_mosaique"
+        FrmRecap = Recap
+        FrmRecap.Show()
+        FrmRecap.BringToFront()
+    End Sub
 End Class

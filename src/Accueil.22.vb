@@ -78,6 +78,12 @@ Partial Public Class Accueil
         End Get
     End Property
 
+    Friend ReadOnly Property ConnexionBaseInterne As String
+        Get
+            Return "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & BaseInterne & ";Jet OLEDB:Database Password=<database-password>;"
+        End Get
+    End Property
+
     ' A newer base on the server replaces the current one.
     Private Sub VérifierLaPrésenceDuneNouvelleVersionToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles VérifierLaPrésenceDuneNouvelleVersionToolStripMenuItem.Click
         If IsConnectedToInternet() = False Then

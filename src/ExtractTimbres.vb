@@ -32,16 +32,10 @@ Public Class ExtractTimbres
         CancelButton = ButtonFermer
     End Sub
 
-    Private ReadOnly Property Connexion As String
-        Get
-            Return "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & Accueil.BaseInterne & ";Jet OLEDB:Database Password=<database-password>;"
-        End Get
-    End Property
-
     Private Sub ExtractTimbres_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
         BaseFranceDataSet.France.Clear()
         Try
-            Using cnx As New OleDbConnection(Connexion)
+            Using cnx As New OleDbConnection(Accueil.ConnexionBaseInterne)
                 Dim adaptateur As New OleDbDataAdapter(New OleDbCommand("SELECT * FROM France ORDER BY Seq", cnx))
                 adaptateur.Fill(BaseFranceDataSet.France)
             End Using

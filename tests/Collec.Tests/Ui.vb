@@ -188,8 +188,12 @@ Public Module Base
     End Function
 
     Public Function Valeur(sql As String, ParamArray values() As Object) As Object
-        Dim a As New Collec.MonnaieDBDataSetTableAdapters.MonnaieTableAdapter()
-        Dim c As Common.DbConnection = Activator.CreateInstance(GetType(Collec.MonnaieDBDataSet).Assembly.GetType("System.Data.OleDb.OleDbConnection"), Connexion)
+        Return Executer(Connexion, sql, values)
+    End Function
+
+    ' Runs sql on the database of connexion through the engine stand-in.
+    Public Function Executer(connexion As String, sql As String, ParamArray values() As Object) As Object
+        Dim c As Common.DbConnection = Activator.CreateInstance(GetType(Collec.MonnaieDBDataSet).Assembly.GetType("System.Data.OleDb.OleDbConnection"), connexion)
         c.Open()
         Try
             Dim cmd As Object = Activator.CreateInstance(GetType(Collec.MonnaieDBDataSet).Assembly.GetType("System.Data.OleDb.OleDbCommand"), sql, c)
