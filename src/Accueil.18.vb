@@ -99,4 +99,14 @@ Partial Public Class Accueil
     Private Sub MonnaieDataGridView_ColumnWidthChanged(ByVal sender As Object, ByVal e As DataGridViewColumnEventArgs) Handles MonnaieDataGridView.ColumnWidthChanged
         If DRAG_COLONNE Then SaveSetting("DataWh", "ListItem", "LAR-" & e.Column.Name, e.Column.Width.ToString)
     End Sub
+
+    ' Mono puts a column given the place of another one after that one, so the order that
+    ' initchamp restores (positions, POS n) is rebuilt there: each column in turn goes to the end.
+    Private Sub OrdonnerColonnesMono(ByVal positions() As Integer)
+        If Type.GetType("Mono.Runtime") Is Nothing Then Exit Sub
+        Dim colonnes As DataGridViewColumnCollection = MonnaieDataGridView.Columns
+        For Each c As DataGridViewColumn In colonnes.Cast(Of DataGridViewColumn).OrderBy(Function(col) If(col.Index = 0, 0, positions(col.Index))).ThenBy(Function(col) col.Index).ToList()
+            c.DisplayIndex = colonnes.Count
+        Next
+    End Sub
 End Class

@@ -178,6 +178,7 @@ Partial Public Class Accueil
             colNb = Val(GetSetting("DataWh", "ListItem", strColName, CStr(0)))
             If colNb > 0 Then MonnaieDataGridView.Columns(J).Width = colNb
         Next J
+        OrdonnerColonnesMono(POSCOLDG)
 
     End Sub
 

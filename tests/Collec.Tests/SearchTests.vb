@@ -131,14 +131,21 @@ Public Class SearchTests
               End Sub)
     End Sub
 
+    ' The columns' names in the order shown.
+    Private Shared Function OrdreDesColonnes(f As Collec.Accueil) As String
+        Return String.Join(",", f.MonnaieDataGridView.Columns.Cast(Of DataGridViewColumn).OrderBy(Function(c) c.DisplayIndex).Select(Function(c) c.Name))
+    End Function
+
     <Fact>
     Public Sub SortIsKeptAndReappliedAndColumnsKeepTheirLayout()
         Collection()
+        Dim affiche As String = ""
         RunUi(Sub()
                   Dim f As Collec.Accueil = Start()
                   f.MonnaieDataGridView.Sort(f.NamePays, System.ComponentModel.ListSortDirection.Descending)
                   f.NamePays.Width = 123
                   f.NamePays.DisplayIndex = 1
+                  affiche = OrdreDesColonnes(f)
                   f.AfficherTout()
                   f.RéappliquerDerniertriMulticolonneToolStripMenuItem.PerformClick()
                   Assert.Equal({"Suisse", "France", "France", "Belgique"}, f.MonnaieBindingSource.Cast(Of DataRowView).Select(Function(r) r("Pays").ToString).ToArray())
@@ -150,6 +157,7 @@ Public Class SearchTests
         RunUi(Sub()
                   Dim f As Collec.Accueil = Start()
                   Assert.Equal(123, f.NamePays.Width)
+                  Assert.Equal(affiche, OrdreDesColonnes(f))
                   f.Close()
               End Sub)
         ' A column hidden in the options stays hidden at the next start, with its field.
