@@ -80,12 +80,14 @@ Public Class ExportTests
             Call New Bitmap(4, 4).Save(flux, Imaging.ImageFormat.Png)
             Valeur("UPDATE Monnaie SET Avers = ? WHERE Seq = 2", flux.ToArray())
         End Using
-        Dim messages = Exporter(Sub(f) f.GénérerCatalogueEnLigneToolStripMenuItem.PerformClick())
-        Dim page As String = IO.File.ReadAllText(IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "Collection Timbres", "Report", "Catalogue.html"))
+        EffacerOuvertures()
+        Exporter(Sub(f) f.GénérerCatalogueEnLigneToolStripMenuItem.PerformClick())
+        Dim fichier As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "Collection Timbres", "Report", "Catalogue.html")
+        Assert.Equal({fichier}, Ouvertures())
+        Dim page As String = IO.File.ReadAllText(fichier)
         Assert.Equal(2, page.Split({"<div class=""fiche"">"}, StringSplitOptions.None).Length - 1)
         Assert.Equal(1, page.Split({"<img src=""data:image/png;base64,"}, StringSplitOptions.None).Length - 1)
         Assert.Contains("<dd>Timbre 2</dd><dt>", page.Replace(vbCrLf, "").Replace(vbLf, ""))
-        Assert.Single(messages)
     End Sub
 
     <Fact>

@@ -20,25 +20,26 @@ Public Class HelpTests
         Assert.Equal({"A propos"}, titres)
     End Sub
 
+    ' The order page and the support's mail go to the desktop's opener through the shell.
     <Fact>
-    Public Sub OrderOpensThePublishersOrderPage()
+    Public Sub OrderOpensThePublishersOrderPageAndSupportWritesAMail()
         Preparer()
-        Dim adresse As String = Nothing
+        EffacerOuvertures()
         RunUi(Sub()
                   Dim f As Collec.Accueil = Start()
                   f.ToolStripMenuItem5.PerformClick()
-                  adresse = Clipboard.GetText()
+                  f.SupportTechniqueToolStripMenuItem.PerformClick()
                   f.Close()
               End Sub,
               Function(form)
                   Dim c As Collec.Commander = TryCast(form, Collec.Commander)
                   If c Is Nothing Then Return Click(form, "OK")
-                  ' No browser can be started here: the page launcher gives the address to paste.
                   c.ButtonCommander.PerformClick()
                   c.Close()
                   Return True
               End Function)
-        Assert.Equal("https://www.editeur-logiciel.example/commande.php", adresse)
+        Assert.Equal({"https://www.editeur-logiciel.example/commande.php",
+                      "mailto:contact@editeur.example?Subject=Logiciel Ma Collection de Timbres&Body=informations de déverrouillage : 5138003975C-L**X**0**5.00  (ne pas effacer svp)"}, Ouvertures())
     End Sub
 
     <Fact>
@@ -84,5 +85,38 @@ Public Class HelpTests
               End Function)
         Assert.Equal({"Limite atteinte"}, messages)
         Assert.Equal(110L, CLng(Valeur("SELECT COUNT(*) FROM Monnaie")))
+    End Sub
+
+    ' Past the freemium limit a copy and an import are refused; the purchase dialog, taken at
+    ' each refusal, leaves the limit in force.
+    <Fact>
+    Public Sub CopyAndImportAreRefusedPastTheLimitEvenAfterThePurchaseDialog()
+        Preparer(61)
+        Dim classeur As String = IO.Path.Combine(IO.Path.GetTempPath(), "collec-limite.xlsx")
+        Using c As New ClosedXML.Excel.XLWorkbook()
+            Dim feuille = c.AddWorksheet("Feuil1")
+            feuille.Cell(1, 1).Value = "Désignation"
+            feuille.Cell(2, 1).Value = "Marianne"
+            c.SaveAs(classeur)
+        End Using
+        Dim achats As Integer = 0
+        RunUi(Sub()
+                  Dim f As Collec.Accueil = Start()
+                  f.STATUTLICENCE = 1
+                  f.DupliquerTSMenu.PerformClick()
+                  f.ImporterDepuisUnFichierExcelToolStripMenuItem.PerformClick()
+                  f.Close()
+              End Sub,
+              Function(form)
+                  If TypeOf form Is Collec.Commander Then
+                      achats += 1
+                      form.Close()
+                      Return True
+                  End If
+                  If form.Text.StartsWith("Importer depuis") Then Return Choisir(form, classeur)
+                  Return Click(form, "Yes", "Oui", "OK")
+              End Function)
+        Assert.Equal(2, achats)
+        Assert.Equal(61L, CLng(Valeur("SELECT COUNT(*) FROM Monnaie")))
     End Sub
 End Class

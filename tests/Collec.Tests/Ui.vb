@@ -92,6 +92,25 @@ Public Module Ui
         Return False
     End Function
 
+    ' What the program hands to the desktop's opener (xdg-open, reached through the shell's
+    ' stand-in), one line each; the test's own opener only records them.
+    Public Function Ouvertures() As List(Of String)
+        Dim dossier As String = IO.Path.Combine(IO.Path.GetTempPath(), "collec-opener")
+        Dim journal As String = IO.Path.Combine(dossier, "ouvertures.txt")
+        If Not IO.File.Exists(IO.Path.Combine(dossier, "xdg-open")) Then
+            IO.Directory.CreateDirectory(dossier)
+            IO.File.WriteAllText(IO.Path.Combine(dossier, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" >> '" & journal & "'" & vbLf)
+            Process.Start("chmod", "+x " & IO.Path.Combine(dossier, "xdg-open")).WaitForExit()
+        End If
+        If Not Environment.GetEnvironmentVariable("PATH").StartsWith(dossier) Then Environment.SetEnvironmentVariable("PATH", dossier & ":" & Environment.GetEnvironmentVariable("PATH"))
+        Return If(IO.File.Exists(journal), IO.File.ReadAllLines(journal).ToList(), New List(Of String))
+    End Function
+
+    Public Sub EffacerOuvertures()
+        Ouvertures()
+        IO.File.Delete(IO.Path.Combine(IO.Path.GetTempPath(), "collec-opener", "ouvertures.txt"))
+    End Sub
+
     ' Answers a file dialog as a user does: the path typed in its file name box, then Open.
     Public Function Choisir(f As Form, chemin As String) As Boolean
         All(f).Last(Function(c) c.GetType() Is GetType(ComboBox)).Text = chemin
