@@ -38,7 +38,7 @@ Public Class HelpTests
                   c.Close()
                   Return True
               End Function)
-        Assert.Equal({"https://www.editeur-logiciel.example/commande.php",
+        Assert.Equal({"https://127.0.0.1:" & Global.Serveur.Serveur.PortParDefaut & "/commande.php",
                       "mailto:contact@editeur.example?Subject=Logiciel Ma Collection de Timbres&Body=informations de déverrouillage : 5138003975C-L**X**0**5.00  (ne pas effacer svp)"}, Ouvertures())
     End Sub
 

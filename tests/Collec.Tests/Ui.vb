@@ -4,12 +4,14 @@ Imports System.Windows.Forms
 ' open on the way answered by the test.
 Public Module Ui
 
-    ' The program's settings, its data folder and its default forms start empty.
+    ' The program's settings (but the server's address), its data folder and its default forms start empty.
     Public Sub FreshSettings()
         Try
             DeleteSetting("DataWh")
         Catch ex As Exception
         End Try
+        ' The publisher's server is its stand-in's address, where nothing answers unless a test starts it.
+        SaveSetting("DataWh", "ListItem", "SUFFIX_URL", "127.0.0.1:" & Global.Serveur.Serveur.PortParDefaut)
         Dim data As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "Collection Timbres")
         If IO.Directory.Exists(data) Then IO.Directory.Delete(data, True)
     End Sub
