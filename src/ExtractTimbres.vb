@@ -45,12 +45,12 @@ Public Class ExtractTimbres
         Grille.DataSource = BaseFranceDataSet.France
     End Sub
 
-    ' The image of the stamp chosen (Image, or Image1 where Import_Interne wrote it).
+    ' The image of the stamp chosen.
     Private Sub Grille_SelectionChanged(ByVal sender As Object, ByVal e As EventArgs) Handles Grille.SelectionChanged
         PictureBox1.Image = Nothing
         If Grille.CurrentRow Is Nothing Then Exit Sub
         Dim timbre As DataRowView = CType(Grille.CurrentRow.DataBoundItem, DataRowView)
-        Dim octets As Object = If(IsDBNull(timbre("Image")), timbre("Image1"), timbre("Image"))
+        Dim octets As Object = ImageDuTimbre(timbre)
         If IsDBNull(octets) Then Exit Sub
         Try
             PictureBox1.Image = Image.FromStream(New MemoryStream(CType(octets, Byte())))
@@ -60,8 +60,9 @@ Public Class ExtractTimbres
 
     Private Sub ButtonAjouter_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ButtonAjouter.Click
         Dim collection As String = Accueil.NOM_COLLEC_COURANTE
-        Dim numero As Integer = Math.Max(Val(Accueil.SequenceTableAdapter.MaxSeq(collection).ToString), Val(Accueil.MonnaieTableAdapter.ScalarQuery(collection).ToString))
-        If Not Accueil.SequenceTableAdapter.MaxSeq(collection).HasValue Then Accueil.SequenceTableAdapter.CreerNewCollection(0, collection, "")
+        Dim sequence As Integer? = Accueil.SequenceTableAdapter.MaxSeq(collection)
+        Dim numero As Integer = Math.Max(sequence.GetValueOrDefault(), Val(Accueil.MonnaieTableAdapter.ScalarQuery(collection).ToString))
+        If Not sequence.HasValue Then Accueil.SequenceTableAdapter.CreerNewCollection(0, collection, "")
         Dim ajoutes As Integer = 0
         Accueil.SaveEnregistrement()
         For Each ligne As DataGridViewRow In Grille.SelectedRows.Cast(Of DataGridViewRow).OrderBy(Function(l) l.Index)
@@ -69,7 +70,7 @@ Public Class ExtractTimbres
             Dim t As DataRowView = CType(ligne.DataBoundItem, DataRowView)
             numero = numero + 1
             Accueil.MonnaieTableAdapter.InsertDepuisExcel_2SansDate(numero, collection, Texte(t, "Designation"), Texte(t, "Pays"), Texte(t, "Categorie"), Texte(t, "Theme"), "", Texte(t, "Notes"), Texte(t, "Ref"), Texte(t, "Val faciale"), Texte(t, "TypePoste"), Texte(t, "Couleur"), "", Texte(t, "Dentelure"), Texte(t, "Année"), Texte(t, "Lien"), Texte(t, "Serie"), Texte(t, "Auteur"), Texte(t, "ModeImpression"), Texte(t, "Valeur estimée"), Texte(t, "Valeur estiméeNC"), Texte(t, "Valeur estiméeO"), "", "", "", 1, 0, 0, "", "", "", 1, 0)
-            Dim image As Object = If(IsDBNull(t("Image")), t("Image1"), t("Image"))
+            Dim image As Object = ImageDuTimbre(t)
             If Not IsDBNull(image) Then
                 Using cnx As New OleDbConnection(Accueil.CNXSTRING)
                     cnx.Open()
@@ -88,6 +89,11 @@ Public Class ExtractTimbres
             MsgBox(Str(ajoutes) & " timbre(s) ajouté(s) à la collection " & collection, MsgBoxStyle.Information, "Base interne")
         End If
     End Sub
+
+    ' Image, or Image1 where Import_Interne wrote it; DBNull when the stamp has none.
+    Private Shared Function ImageDuTimbre(ByVal timbre As DataRowView) As Object
+        Return If(IsDBNull(timbre("Image")), timbre("Image1"), timbre("Image"))
+    End Function
 
     Private Shared Function Texte(ByVal timbre As DataRowView, ByVal champ As String) As String
         Return Convert.ToString(timbre(champ))
