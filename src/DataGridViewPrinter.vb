@@ -14,6 +14,7 @@ Public Class DataGridViewPrinter
     Private ReadOnly document As PrintDocument
 
     Private groupes As List(Of List(Of DataGridViewColumn))
+    Private lignes As List(Of DataGridViewRow)
     Private groupe As Integer
     Private ligne As Integer
     Private page As Integer
@@ -42,6 +43,7 @@ Public Class DataGridViewPrinter
         Dim echelle As Single = police.Size / grille.Font.Size * 100 / 96
         If groupes Is Nothing Then
             groupes = GroupesDeColonnes(marges.Width, echelle)
+            lignes = grille.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow AndAlso r.Visible).ToList()
             groupe = 0
             ligne = 0
             page = 0
@@ -59,7 +61,6 @@ Public Class DataGridViewPrinter
         Dim bas As Single = marges.Bottom - If(numeroter, hauteur, 0)
         DessinerLigne(g, colonnes.Select(Function(c) c.HeaderText).ToList(), largeurs, x0, y, hauteur, policeEntete, Brushes.LightGray)
         y = y + hauteur
-        Dim lignes As List(Of DataGridViewRow) = grille.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow AndAlso r.Visible).ToList()
         While ligne < lignes.Count AndAlso y + hauteur <= bas
             DessinerLigne(g, colonnes.Select(Function(c) Texte(lignes(ligne).Cells(c.Index))).ToList(), largeurs, x0, y, hauteur, police, Nothing)
             y = y + hauteur
