@@ -378,6 +378,14 @@ Partial Public Class Accueil
 
         If e.Button = MouseButtons.Right AndAlso e.RowIndex > -1 Then
 
+            ' Mono's grid has already moved the selection to the clicked cell: the rows selected
+            ' at the press come back when the click landed on one of them.
+            If LignesAuClicDroit.Contains(e.RowIndex) Then
+                For Each ligne As Integer In LignesAuClicDroit
+                    MonnaieDataGridView.Rows(ligne).Selected = True
+                Next
+            End If
+
             ' The right-click landed on a row that has a selected cell, so every row with any
             ' selected cell becomes a fully selected row and is counted.
             If LigneActive(e.RowIndex) = True Then
@@ -438,9 +446,12 @@ Partial Public Class Accueil
         Return lacol
 
     End Function
+    Private LignesAuClicDroit As New List(Of Integer)
+
     Private Sub MonnaieDataGridView_MouseDown(sender As Object, e As MouseEventArgs) Handles MonnaieDataGridView.MouseDown
         MouseX = e.X
         MouseY = e.Y
+        LignesAuClicDroit = MonnaieDataGridView.SelectedCells.Cast(Of DataGridViewCell).Select(Function(c) c.RowIndex).Distinct().ToList()
 
     End Sub
 

@@ -166,19 +166,19 @@ Partial Public Class Accueil
         End If
     End Sub
 
-    ' As in .NET, a record added through the binding source becomes the current one. Mono's grid
-    ' shows a record twice when it is added or saved, until it reads the list again, and Mono
-    ' marks a new record as saved when it becomes the current one.
+    ' As in .NET, a record added through the binding source becomes the current one; the row
+    ' left on the way is not saved (FLAG_SUP_ADD), so the new record is inserted once, at its
+    ' save. Mono's grid shows a record twice when it is added or saved, until it reads the list
+    ' again.
     Private Sub MonnaieBindingSource_ListChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ListChangedEventArgs) Handles MonnaieBindingSource.ListChanged
         If e.ListChangedType <> System.ComponentModel.ListChangedType.ItemAdded OrElse e.NewIndex < 0 OrElse e.NewIndex >= MonnaieBindingSource.Count Then Exit Sub
         Dim ligne As DataRowView = TryCast(MonnaieBindingSource(e.NewIndex), DataRowView)
         If ligne IsNot Nothing AndAlso ligne.IsNew Then
+            Dim drapeau As Boolean = FLAG_SUP_ADD
+            FLAG_SUP_ADD = True
             MonnaieBindingSource.Position = e.NewIndex
             RelireGrille()
-            If ligne.Row.RowState <> DataRowState.Added Then
-                ligne.Row.AcceptChanges()
-                ligne.Row.SetAdded()
-            End If
+            FLAG_SUP_ADD = drapeau
         ElseIf IsHandleCreated Then
             BeginInvoke(Sub() If MonnaieDataGridView.RowCount > MonnaieBindingSource.Count Then RelireGrille())
         End If

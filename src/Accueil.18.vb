@@ -100,6 +100,17 @@ Partial Public Class Accueil
         If DRAG_COLONNE Then SaveSetting("DataWh", "ListItem", "LAR-" & e.Column.Name, e.Column.Width.ToString)
     End Sub
 
+    ' Mono's check box cells are ticked only by a Boolean value: the boxes of Possession and
+    ' Double, which hold 1 or 0, are drawn here.
+    Private Sub MonnaieDataGridView_CellPainting(ByVal sender As Object, ByVal e As DataGridViewCellPaintingEventArgs) Handles MonnaieDataGridView.CellPainting
+        If Type.GetType("Mono.Runtime") Is Nothing OrElse e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Exit Sub
+        If Not TypeOf MonnaieDataGridView.Columns(e.ColumnIndex) Is DataGridViewCheckBoxColumn OrElse Not IsNumeric(e.Value) Then Exit Sub
+        e.Paint(e.CellBounds, e.PaintParts And Not DataGridViewPaintParts.ContentForeground)
+        Dim coin As New Point(e.CellBounds.X + (e.CellBounds.Width - 13) \ 2, e.CellBounds.Y + (e.CellBounds.Height - 13) \ 2)
+        CheckBoxRenderer.DrawCheckBox(e.Graphics, coin, If(CInt(e.Value) <> 0, VisualStyles.CheckBoxState.CheckedNormal, VisualStyles.CheckBoxState.UncheckedNormal))
+        e.Handled = True
+    End Sub
+
     ' Mono puts a column given the place of another one after that one, so the order that
     ' initchamp restores (positions, POS n) is rebuilt there: each column in turn goes to the end.
     Private Sub OrdonnerColonnesMono(ByVal positions() As Integer)

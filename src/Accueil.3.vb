@@ -30,6 +30,8 @@ Partial Public Class Accueil
         Dim revendication_unitaire_if As Double = 0
 
         Dim nb_total_possede As Double = 0
+        ' Mono's grid shows a record just added or saved twice until it reads the list again.
+        If MonnaieDataGridView.RowCount > MonnaieBindingSource.Count Then RelireGrille()
         Dim nb_total_fiche As Integer = MonnaieDataGridView.RowCount
         Dim i As Integer
 

@@ -657,6 +657,19 @@ Partial Public Class Accueil
 
     Private Sub MonnaieBindingNavigator_RefreshItems(sender As Object, e As EventArgs) Handles MonnaieBindingNavigator.RefreshItems
     End Sub
+
+    ' The record takes the typed fields before a navigator button moves to another one.
+    Private Sub MonnaieBindingNavigator_ItemClicked(sender As Object, e As ToolStripItemClickedEventArgs) Handles MonnaieBindingNavigator.ItemClicked
+        Validate()
+    End Sub
+
+    ' The date picked in the calendar goes into Date Acquisition (a new record's date and time
+    ' stay when the picker is given the same day).
+    Private Sub DateTimePicker1_ValueChanged(sender As Object, e As EventArgs) Handles DateTimePicker1.ValueChanged
+        If Not IsDate(TxtBoxDateAcq.Text) OrElse CDate(TxtBoxDateAcq.Text).Date <> DateTimePicker1.Value.Date Then
+            TxtBoxDateAcq.Text = DateTimePicker1.Value.Date
+        End If
+    End Sub
     Private Sub ImprimerToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ImprimerToolStripMenuItem.Click
         TABLEUR_IMP = "Impression"
         Options_Impression.ShowDialog()

@@ -33,6 +33,48 @@ Public Class RecordsTests
         Assert.Equal(3L, CLng(Valeur("SELECT Seq FROM Sequence WHERE COL_TYPE = 'Collection Demo'")))
     End Sub
 
+    ' Records typed one after another are each written once, and the jobs that follow find no
+    ' empty row to repair.
+    <Fact>
+    Public Sub RecordsTypedInARowAreWrittenOnce()
+        Preparer(2)
+        Ajouter("Autre", 1, 1)
+        Dim opened As List(Of String) = RunUi(
+            Sub()
+                Dim f As Collec.Accueil = Start()
+                For i As Integer = 3 To 5
+                    f.SaisirManuellementToolStripMenuItem.PerformClick()
+                    Saisir(f.TextBoxParticularite, "Marianne " & i)
+                    f.EnregistrerToolStripMenuItem.PerformClick()
+                    Assert.Equal(i, Lignes(f))
+                    Assert.Equal(i.ToString, f.ToolStripNbTotal.Text)
+                Next
+                Assert.Equal(6L, CLng(Valeur("SELECT COUNT(*) FROM Monnaie")))
+                f.NaviguerVersFiche(4)
+                f.MonnaieDataGridView.CurrentRow.Selected = True
+                f.TransfererTSMenu.PerformClick()
+                f.ToolStripMenuItem10.PerformClick()
+                f.ParChampsToolStripMenuItem.PerformClick()
+                Assert.Equal(2, Lignes(f))
+                f.NouvelleCollectionToolStripMenuItem.PerformClick()
+                f.Close()
+            End Sub,
+            Function(form)
+                If Message(form).Contains("erreur") Then Throw New Exception("repair: " & Message(form))
+                If TypeOf form Is Collec.CopierVersAutreBiblio Then CType(form, Collec.CopierVersAutreBiblio).ListeCollections.SelectedItem = "Autre"
+                If TypeOf form Is Collec.NouvelleCollection Then CType(form, Collec.NouvelleCollection).TextBoxNom.Text = "Nouvelle"
+                If TypeOf form Is Collec.FiltreSimples Then
+                    CType(form, Collec.FiltreSimples).ComboChamp.SelectedItem = "Désignation"
+                    CType(form, Collec.FiltreSimples).ComboValeur.Text = "Marianne"
+                End If
+                Return Click(form, "OK", "Yes")
+            End Function)
+        Assert.Equal({1, 2, 3, 4}, Numeros("Collection Demo"))
+        Assert.Equal({1, 2}, Numeros("Autre"))
+        Assert.Equal("Marianne 4", Valeur("SELECT Particularite FROM Monnaie WHERE COL_TYPE = 'Autre' AND Seq = 2"))
+        Assert.Equal(0L, CLng(Valeur("SELECT COUNT(*) FROM Monnaie WHERE Seq IS NULL")))
+    End Sub
+
     <Fact>
     Public Sub DeleteWithTheKeyAndDuplicateFromTheToolbar()
         Preparer(3)
@@ -88,17 +130,67 @@ Public Class RecordsTests
         Assert.Equal(3L, CLng(Valeur("SELECT Seq FROM Sequence WHERE COL_TYPE = 'Collection Demo'")))
     End Sub
 
+    ' A press of the mouse on a control, as the user's mouse gives it to the control.
+    Private Shared Sub Souris(c As Control, type As Type, bouton As MouseButtons, x As Integer, y As Integer)
+        For Each m In {"OnMouseMove", "OnMouseDown", "OnMouseUp", "OnMouseClick"}
+            type.GetMethod(m, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {New MouseEventArgs(bouton, 1, x, y, 0)})
+        Next
+    End Sub
+
     <Fact>
-    Public Sub GridRightClickSelectsTheRowAndOpensItsMenu()
+    Public Sub RightClickOnASelectionActsOnEveryRowSelected()
+        Preparer(4)
+        RunUi(Sub()
+                  Dim f As Collec.Accueil = Start()
+                  Dim g As DataGridView = f.MonnaieDataGridView
+                  g.ClearSelection()
+                  g.Rows(1).Selected = True
+                  g.Rows(2).Selected = True
+                  Dim cellule As Drawing.Rectangle = g.GetCellDisplayRectangle(3, 2, False)
+                  Souris(g, GetType(DataGridView), MouseButtons.Right, cellule.X + 5, cellule.Y + 5)
+                  Assert.True(f.ContextMenuStrip2.Visible)
+                  ' One number cannot be given to two records.
+                  Assert.False(f.DeplacerTSMenu.Enabled)
+                  f.DupliquerTSMenu.PerformClick()
+                  f.Close()
+              End Sub, AddressOf Oui)
+        Assert.Equal({1, 2, 3, 4, 5, 6}, Numeros("Collection Demo"))
+        Assert.Equal("Timbre 3", Valeur("SELECT Particularite FROM Monnaie WHERE Seq = 6"))
+    End Sub
+
+    <Fact>
+    Public Sub ATypedChangeIsKeptWhenTheNavigatorMoves()
         Preparer(3)
         RunUi(Sub()
                   Dim f As Collec.Accueil = Start()
-                  Appeler(f, "MonnaieDataGridView_MouseDown", f.MonnaieDataGridView, New MouseEventArgs(MouseButtons.Right, 1, 30, 60, 0))
-                  Appeler(f, "MonnaieDataGridView_CellMouseClick", f.MonnaieDataGridView, New DataGridViewCellMouseEventArgs(1, 2, 30, 60, New MouseEventArgs(MouseButtons.Right, 1, 30, 60, 0)))
-                  Assert.True(f.ContextMenuStrip2.Visible)
-                  Assert.Equal(2, f.MonnaieDataGridView.CurrentRow.Index)
-                  Assert.True(f.DeplacerTSMenu.Enabled)
-                  f.ContextMenuStrip2.Close()
+                  f.NaviguerVersFiche(1)
+                  Saisir(f.TextBoxParticularite, "Marianne")
+                  ' The calendar beside the field gives the date acquired.
+                  f.DateTimePicker1.Value = New Date(2020, 3, 15)
+                  Dim bouton As ToolStripItem = f.BindingNavigatorMoveNextItem
+                  Souris(f.MonnaieBindingNavigator, GetType(ToolStrip), MouseButtons.Left, bouton.Bounds.X + 5, bouton.Bounds.Y + 5)
+                  Assert.Equal("2", f.IDTextBox.Text)
+                  Assert.Equal("Marianne", Valeur("SELECT Particularite FROM Monnaie WHERE Seq = 1"))
+                  f.Close()
+              End Sub, AddressOf Oui)
+        Assert.Equal(New Date(2020, 3, 15), CDate(Valeur("SELECT DateAcquisition FROM Monnaie WHERE Seq = 1")))
+    End Sub
+
+    ' The grid's boxes show Possession (1) and Double (0) as the records hold them.
+    <Fact>
+    Public Sub GridTicksTheBoxesOfARecord()
+        Preparer(1)
+        RunUi(Sub()
+                  Dim f As Collec.Accueil = Start()
+                  Dim g As DataGridView = f.MonnaieDataGridView
+                  Dim image As New Drawing.Bitmap(g.Width, g.Height)
+                  g.DrawToBitmap(image, New Drawing.Rectangle(0, 0, g.Width, g.Height))
+                  Dim sombres = Function(colonne As DataGridViewColumn)
+                                    Dim r As Drawing.Rectangle = g.GetCellDisplayRectangle(colonne.Index, 0, False)
+                                    Return Enumerable.Range(r.Left, r.Width).Sum(Function(x) Enumerable.Range(r.Top, r.Height).Count(Function(y) image.GetPixel(x, y).GetBrightness() < 0.3))
+                                End Function
+                  Assert.True(sombres(f.NamePossession) > 10)
+                  Assert.Equal(0, sombres(f.Percee))
                   f.Close()
               End Sub)
     End Sub
