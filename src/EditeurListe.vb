@@ -43,7 +43,6 @@ Public MustInherit Class EditeurListe
     Private Sub EditeurListe_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
         Adaptateur.Connection.ConnectionString = Accueil.CNXSTRING
         Adaptateur.Fill(MonnaieDBDataSet.Tables(Table))
-        Liste.Sort = Table
         ButtonEnregistrer.Enabled = False
         MODIF_TABLE = False
     End Sub

@@ -295,13 +295,23 @@ Namespace MonnaieDBDataSetTableAdapters
                     Me._adapter.UpdateCommand.Parameters.Add(Param("ID", Global.System.Data.OleDb.OleDbType.[Integer], Global.System.Data.DataRowVersion.Original))
                     Me._adapter.DeleteCommand = New Global.System.Data.OleDb.OleDbCommand("DELETE FROM " & t & " WHERE ID = ?", Me.Connection)
                     Me._adapter.DeleteCommand.Parameters.Add(Param("ID", Global.System.Data.OleDb.OleDbType.[Integer], Global.System.Data.DataRowVersion.Original))
+                    AddHandler Me._adapter.RowUpdated, AddressOf LigneEcrite
                 End If
                 Return Me._adapter
             End Get
         End Property
 
+        ' A row inserted takes the ID that the engine gave it, so that it can be changed or
+        ' deleted afterwards.
+        Private Shared Sub LigneEcrite(ByVal sender As Object, ByVal e As Global.System.Data.OleDb.OleDbRowUpdatedEventArgs)
+            If e.Status = Global.System.Data.UpdateStatus.Continue AndAlso e.StatementType = Global.System.Data.StatementType.Insert Then
+                e.Row("ID") = CInt(New Global.System.Data.OleDb.OleDbCommand("SELECT @@IDENTITY", e.Command.Connection).ExecuteScalar())
+            End If
+        End Sub
+
+        ' The values in order, which an editor keeps while the user types a new one.
         Protected Function SelectCommand(Optional where As String = "") As Global.System.Data.OleDb.OleDbCommand
-            Return NewCommand(Me.Connection, "SELECT ID, [" & _table & "] FROM [" & _table & "]" & where)
+            Return NewCommand(Me.Connection, "SELECT ID, [" & _table & "] FROM [" & _table & "]" & where & " ORDER BY [" & _table & "]")
         End Function
 
         Public Overridable Function Fill(ByVal dataTable As Global.System.Data.DataTable) As Integer

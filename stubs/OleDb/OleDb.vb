@@ -238,6 +238,8 @@ Namespace Global.System.Data.OleDb
             ' checked to name a column that exists.
             Dim alter As Match = AlterColumn.Match(sql)
             If alter.Success Then sql = "SELECT " & alter.Groups(2).Value & " FROM " & alter.Groups(1).Value & " LIMIT 0"
+            ' The number that the connection's last insert gave its row.
+            sql = Regex.Replace(sql, "@@IDENTITY", "last_insert_rowid()", RegexOptions.IgnoreCase)
             cmd.CommandText = Placeholder.Replace(sql,
                 Function(m As Match)
                     If Not m.Groups(1).Success Then Return m.Value
@@ -767,6 +769,33 @@ Namespace Global.System.Data.OleDb
             Set(value As OleDbCommand)
                 MyBase.DeleteCommand = value
             End Set
+        End Property
+
+        ' Raised after each row that Update writes, on the connection that wrote it.
+        Public Event RowUpdated As OleDbRowUpdatedEventHandler
+
+        Protected Overrides Function CreateRowUpdatedEvent(dataRow As DataRow, command As IDbCommand, statementType As StatementType, tableMapping As Common.DataTableMapping) As RowUpdatedEventArgs
+            Return New OleDbRowUpdatedEventArgs(dataRow, command, statementType, tableMapping)
+        End Function
+
+        Protected Overrides Sub OnRowUpdated(value As RowUpdatedEventArgs)
+            RaiseEvent RowUpdated(Me, CType(value, OleDbRowUpdatedEventArgs))
+        End Sub
+    End Class
+
+    Public Delegate Sub OleDbRowUpdatedEventHandler(sender As Object, e As OleDbRowUpdatedEventArgs)
+
+    Public NotInheritable Class OleDbRowUpdatedEventArgs
+        Inherits RowUpdatedEventArgs
+
+        Public Sub New(dataRow As DataRow, command As IDbCommand, statementType As StatementType, tableMapping As Common.DataTableMapping)
+            MyBase.New(dataRow, command, statementType, tableMapping)
+        End Sub
+
+        Public Shadows ReadOnly Property Command As OleDbCommand
+            Get
+                Return CType(MyBase.Command, OleDbCommand)
+            End Get
         End Property
     End Class
 

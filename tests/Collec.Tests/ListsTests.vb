@@ -48,6 +48,47 @@ Public Class ListsTests
               End Function)
     End Sub
 
+    ' Types a value into the editor's current cell and presses Enter, as a user does.
+    Private Shared Sub Taper(ed As Collec.EditeurListe, valeur As String)
+        ed.Grille.BeginEdit(True)
+        ed.Grille.EditingControl.Text = valeur
+        GetType(DataGridView).GetMethod("ProcessDialogKey", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ed.Grille, {Keys.Enter})
+        Pump(2)
+    End Sub
+
+    ' Adding, editing and deleting leave the other values alone, a value added then deleted
+    ' before closing included.
+    <Fact>
+    Public Sub EditorChangesOnlyTheValueWorkedOn()
+        Preparer(1)
+        RunUi(Sub()
+                  Dim f As Collec.Accueil = Start()
+                  f.PaysToolStripMenuItem1.PerformClick()
+                  Pump()
+                  Assert.Equal({"Andorre", "Belgique", "France", "Helvetia"}, Valeurs(f.PaysComboBox).OrderBy(Function(v) v))
+                  f.Close()
+              End Sub,
+              Function(form)
+                  Dim ed As Collec.EditeurListe = TryCast(form, Collec.EditeurListe)
+                  If ed Is Nothing Then Return Click(form, "OK", "Yes")
+                  For Each valeur As String In {"Luxembourg", "Andorre"}
+                      ed.ButtonAjouter.PerformClick()
+                      Taper(ed, valeur)
+                      ed.ButtonEnregistrer.PerformClick()
+                  Next
+                  ed.Liste.Position = ed.Liste.Find("Pays", "Suisse")
+                  Taper(ed, "Helvetia")
+                  ed.ButtonEnregistrer.PerformClick()
+                  For Each valeur As String In {"Monaco", "Luxembourg"}
+                      ed.Liste.Position = ed.Liste.Find("Pays", valeur)
+                      ed.ButtonSupprimer.PerformClick()
+                  Next
+                  ed.Close()
+                  Return True
+              End Function)
+        Assert.Equal("Andorre,Belgique,France,Helvetia", Valeur("SELECT group_concat(Pays) FROM (SELECT Pays FROM Pays ORDER BY Pays)"))
+    End Sub
+
     <Fact>
     Public Sub PlusButtonOpensTheEditorAndRefusesAnEmptyOrPresentValue()
         Preparer(1)
