@@ -543,14 +543,16 @@ Partial Public Class Accueil
     End Sub
 
     ' The program starts again on a database that replaced the open one; the closing code leaves
-    ' that database as it is (RESTAURE_EXIT).
+    ' that database as it is (RESTAURE_EXIT). Mono ends the program only when the main form
+    ' closes in its own message loop, not in that of a dialog which asks for the restart: the
+    ' close is posted to that loop.
     Friend Sub Redemarrer()
         Try
-            Process.Start(My.Application.Info.DirectoryPath + "\" + My.Application.Info.AssemblyName + ".exe")
+            Process.Start(IO.Path.Combine(My.Application.Info.DirectoryPath, My.Application.Info.AssemblyName + ".exe"))
         Catch ex As Exception
         End Try
         RESTAURE_EXIT = True
-        Close()
+        BeginInvoke(New MethodInvoker(AddressOf Close))
     End Sub
 
     Private Sub CompacterLaBaseDeDonnéesToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CompacterLaBaseDeDonnéesToolStripMenuItem.Click

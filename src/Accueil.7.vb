@@ -448,7 +448,7 @@ Partial Public Class Accueil
                 MsgBox("La base de données a été réinitialisée avec succès, l'application va redémarrer.")
                 ' The new instance is started before this one closes. RESTAURE_EXIT is set before
                 ' Close so the closing code can see it.
-                System.Diagnostics.Process.Start(My.Application.Info.DirectoryPath + "\" + My.Application.Info.AssemblyName + ".exe")
+                System.Diagnostics.Process.Start(IO.Path.Combine(My.Application.Info.DirectoryPath, My.Application.Info.AssemblyName + ".exe"))
 
                 RESTAURE_EXIT = True
 

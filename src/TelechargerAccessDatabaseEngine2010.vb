@@ -79,7 +79,7 @@ Public Class TelechargerAccessDatabaseEngine2010
                     Me.Close()
                     Try
                         If Access_Database_Engine_installe() Then
-                            Process.Start(My.Application.Info.DirectoryPath + "\" + My.Application.Info.AssemblyName + ".exe")
+                            Process.Start(IO.Path.Combine(My.Application.Info.DirectoryPath, My.Application.Info.AssemblyName + ".exe"))
                             SaveSetting("DataWh", "ListItem", "TL_INSTALL_OK", "Y")
                         End If
                     Catch ex As Exception

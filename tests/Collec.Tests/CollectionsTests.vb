@@ -118,10 +118,9 @@ Public Class CollectionsTests
             Sub()
                 Dim f As Collec.Accueil = Start()
                 f.RéinitialiserLaBaseDeDonnéeToolStripMenuItem.PerformClick()
-                ' The restart starts the program's own file, which a test host is not.
-                f.RESTAURE_EXIT = True
-                f.Close()
             End Sub, Function(form) Click(form, "Yes", "OK"))
+        ' The program starts again from its own file.
+        Assert.Equal(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Collec.exe"), Redemarrage())
         Assert.Equal(2, opened.Count)
         Assert.Equal(0L, CLng(Valeur("SELECT COUNT(*) FROM Monnaie")))
         Assert.Equal("Collection Demo", GetSetting("DataWh", "ListItem", "NCC", ""))

@@ -40,6 +40,7 @@ Public Class MaintenanceTests
               End Function)
         ' The program closes to restart on the restored database.
         Assert.True(f2.RESTAURE_EXIT)
+        Assert.Equal(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Collec.exe"), Redemarrage())
         Assert.Equal({1, 2, 3}, Numeros("Collection Demo"))
     End Sub
 

@@ -113,6 +113,30 @@ Public Module Ui
         IO.File.Delete(IO.Path.Combine(IO.Path.GetTempPath(), "collec-opener", "ouvertures.txt"))
     End Sub
 
+    ' The program's file that a restart ran (a copy from this folder, found among this machine's
+    ' processes), once that copy has lived a few seconds; the copy is then ended, so
+    ' that the next test has the database to itself.
+    Public Function Redemarrage() As String
+        Dim fin As Date = Now.AddSeconds(20)
+        While Now < fin
+            For Each dossier As String In IO.Directory.GetDirectories("/proc")
+                Dim ligne As String = ""
+                Try
+                    ligne = IO.File.ReadAllText(IO.Path.Combine(dossier, "cmdline"))
+                Catch ex As Exception
+                End Try
+                Dim args() As String = ligne.Split(ChrW(0))
+                If args.Length < 2 OrElse Not args(1).StartsWith(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c)) Then Continue For
+                Threading.Thread.Sleep(3000)
+                Dim vivant As Boolean = IO.Directory.Exists(dossier)
+                If vivant Then Process.GetProcessById(CInt(IO.Path.GetFileName(dossier))).Kill()
+                Return If(vivant, args(1), "ended: " & args(1))
+            Next
+            Threading.Thread.Sleep(200)
+        End While
+        Return ""
+    End Function
+
     ' Answers a file dialog as a user does: the path typed in its file name box, then Open.
     Public Function Choisir(f As Form, chemin As String) As Boolean
         All(f).Last(Function(c) c.GetType() Is GetType(ComboBox)).Text = chemin
