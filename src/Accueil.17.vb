@@ -80,6 +80,8 @@ Partial Public Class Accueil
             pDoc.PrintController = New ControleurImpression()
             MyPrintDocument.PrintController = New ControleurImpression()
         End If
+        ' A copy that is neither complete nor unlocked is an unregistered machine.
+        If Not VCOMP AndAlso Not vval() Then STATUTLICENCE = 1
         init_accueil_load()
         ' The grid's saved columns (shown, order, widths) take effect; later changes by the user
         ' are kept.

@@ -39,7 +39,7 @@ Public Class HelpTests
                   Return True
               End Function)
         Assert.Equal({"https://127.0.0.1:" & Global.Serveur.Serveur.PortParDefaut & "/commande.php",
-                      "mailto:contact@editeur.example?Subject=Logiciel Ma Collection de Timbres&Body=informations de déverrouillage : 5138003975C-L**X**0**5.00  (ne pas effacer svp)"}, Ouvertures())
+                      "mailto:contact@editeur.example?Subject=Logiciel Ma Collection de Timbres&Body=informations de déverrouillage : 5138003975C-L**X**1**5.00  (ne pas effacer svp)"}, Ouvertures())
     End Sub
 
     <Fact>
@@ -102,7 +102,6 @@ Public Class HelpTests
         Dim achats As Integer = 0
         RunUi(Sub()
                   Dim f As Collec.Accueil = Start()
-                  f.STATUTLICENCE = 1
                   f.DupliquerTSMenu.PerformClick()
                   f.ImporterDepuisUnFichierExcelToolStripMenuItem.PerformClick()
                   f.Close()

@@ -38,7 +38,7 @@ Public Class ImportTests
               Function(form)
                   If form.Text.StartsWith("Importer depuis") Then Return Choisir(form, Fichier)
                   messages.Add(Message(form))
-                  Return Click(form, "OK")
+                  Return Click(form, "OK", "No")
               End Function)
         Return messages
     End Function
@@ -74,6 +74,16 @@ Public Class ImportTests
         Dim messages = Importer(Function(f) f.ImporterDepuisOpenOfficeCalcToolStripMenuItem, AddressOf ListeImportee)
         Assert.Contains(messages, Function(m) m.Contains("3 ligne(s) importée(s)"))
         Assert.Equal({"Marianne/France/Portraits/2", "Macareux/Islande/Oiseaux/1", "Cathédrale/France/Monuments/3"}, Designations())
+    End Sub
+
+    ' An unregistered copy imports no more than its limit of records.
+    <Fact>
+    Public Sub AnImportStopsAtTheEvaluationLimit()
+        Preparer()
+        Ecrire({New Object() {"Désignation"}}.Concat(Enumerable.Range(1, 70).Select(Function(i) New Object() {"Timbre " & i})).ToArray())
+        Dim messages = Importer(Function(f) f.ImporterDepuisUnFichierExcelToolStripMenuItem)
+        Assert.Contains(messages, Function(m) m.Contains("Seules les 61 première(s) ligne(s)"))
+        Assert.Equal(61L, CLng(Valeur("SELECT COUNT(*) FROM Monnaie")))
     End Sub
 
     <Fact>

@@ -232,7 +232,6 @@ Public Class RecordsTests
         Dim opened As List(Of String) = RunUi(
             Sub()
                 Dim f As Collec.Accueil = Start()
-                f.STATUTLICENCE = 1
                 f.SaisirManuellementToolStripMenuItem.PerformClick()
                 Assert.Equal(61, Lignes(f))
                 f.Close()
