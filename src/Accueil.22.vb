@@ -42,7 +42,7 @@ Partial Public Class Accueil
                      Try
                          Dim version As String
                          Using client As New Net.WebClient()
-                             version = Trim(client.DownloadString(AdresseServeur("version.txt")))
+                             version = client.DownloadString(AdresseServeur("version.txt")).Trim()
                          End Using
                          If Val(version) > Val(VERSION_COURANTE) Then
                              BeginInvoke(Sub()

@@ -61,7 +61,7 @@ Public Class ExtractTimbres
     Private Sub ButtonAjouter_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ButtonAjouter.Click
         Dim collection As String = Accueil.NOM_COLLEC_COURANTE
         Dim sequence As Integer? = Accueil.SequenceTableAdapter.MaxSeq(collection)
-        Dim numero As Integer = Math.Max(sequence.GetValueOrDefault(), Val(Accueil.MonnaieTableAdapter.ScalarQuery(collection).ToString))
+        Dim numero As Integer = Math.Max(sequence.GetValueOrDefault(), Val(Convert.ToString(Accueil.MonnaieTableAdapter.ScalarQuery(collection))))
         If Not sequence.HasValue Then Accueil.SequenceTableAdapter.CreerNewCollection(0, collection, "")
         Dim ajoutes As Integer = 0
         Accueil.SaveEnregistrement()

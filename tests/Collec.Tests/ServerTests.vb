@@ -23,7 +23,7 @@ Public Class ServerTests
     <Fact>
     Public Sub TheStartIsReportedAndANewerVersionIsAnnouncedAndDownloaded()
         Using ecoute = Serveur()
-            IO.File.WriteAllText(IO.Path.Combine(Dossier, "version.txt"), "5.10")
+            IO.File.WriteAllText(IO.Path.Combine(Dossier, "version.txt"), "5.10" & vbCrLf)
             IO.File.WriteAllText(IO.Path.Combine(Dossier, "Setup-Collec.exe"), "installateur")
             Dim messages As New List(Of String)
             RunUi(Sub()
@@ -72,14 +72,15 @@ Public Class ServerTests
 
     <Fact>
     Public Sub TheInternalBaseIsDownloadedAndTheChosenStampsAdded()
-        Using ecoute = Serveur(1)
+        ' The collection is empty: the stamps are numbered from 1.
+        Using ecoute = Serveur()
             Dim messages As New List(Of String)
             RunUi(Sub()
                       Dim f As Collec.Accueil = Start()
                       f.ImporterDepuisLaBaseInterneToolStripMenuItem.PerformClick()
                       Attendre(Function() messages.Any(Function(m) m.Contains("ajouté")))
                       Assert.True(IO.File.Exists(f.BaseInterne))
-                      Assert.Equal(3, f.MonnaieDataGridView.RowCount)
+                      Assert.Equal(2, f.MonnaieDataGridView.RowCount)
                       ' The same base on the server: nothing to change.
                       f.VérifierLaPrésenceDuneNouvelleVersionToolStripMenuItem.PerformClick()
                       Attendre(Function() messages.Any(Function(m) m.Contains("à jour")))
@@ -103,8 +104,8 @@ Public Class ServerTests
                       Return Click(form, "OK", "Oui", "Yes")
                   End Function)
             Assert.Contains(messages, Function(m) m.Contains("2 timbre(s) ajouté(s) à la collection Collection Demo"))
-            Assert.Equal({1, 2, 3}, Numeros("Collection Demo"))
-            Assert.Equal("Marianne de Gandon", Valeur("SELECT Particularite FROM Monnaie WHERE Seq = 3"))
+            Assert.Equal({1, 2}, Numeros("Collection Demo"))
+            Assert.Equal("Marianne de Gandon", Valeur("SELECT Particularite FROM Monnaie WHERE Seq = 2"))
         End Using
     End Sub
 End Class
