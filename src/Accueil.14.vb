@@ -231,19 +231,22 @@ Partial Public Class Accueil
     End Sub
     Private Sub NotesTextBox_MouseDown(sender As Object, e As MouseEventArgs) Handles NotesTextBox.MouseDown
         If Not AUTORISER_DRAG Then Return
+        ' Mono gives a press on the scrollbar in the scrollbar's coordinates: the mouse's place
+        ' is read in the box's.
+        Dim souris As Point = NotesTextBox.PointToClient(Control.MousePosition)
         If e.Button = MouseButtons.Left Then
-            If IsNearRightEdge(CType(sender, Control), e.X) Then
+            If IsNearRightEdge(CType(sender, Control), souris.X) Then
                 isResizing = True
-                startX = e.X
+                startX = souris.X
                 startWidth = NotesTextBox.Width
-            ElseIf IsNearLebas(CType(sender, Control), e.Y) Then
+            ElseIf IsNearLebas(CType(sender, Control), souris.Y) Then
                 isResizingV = True
-                startY = e.Y
+                startY = souris.Y
                 startHeight = NotesTextBox.Height
             Else
                 isDragging = True
-                offsetX = e.X
-                offsetY = e.Y
+                offsetX = souris.X
+                offsetY = souris.Y
                 Me.Cursor = Cursors.SizeAll
             End If
         End If
@@ -251,14 +254,15 @@ Partial Public Class Accueil
 
     Private Sub NotesTextBox_MouseMove(sender As Object, e As MouseEventArgs) Handles NotesTextBox.MouseMove
         If Not AUTORISER_DRAG Then Return
+        Dim souris As Point = NotesTextBox.PointToClient(Control.MousePosition)
         With NotesTextBox
             If isResizing Then
-                Dim newWidth As Integer = startWidth + (e.X - startX)
+                Dim newWidth As Integer = startWidth + (souris.X - startX)
                 If newWidth > 30 Then ' Définissez une largeur minimale
                     .Width = newWidth
                 End If
             ElseIf isResizingV Then
-                Dim newHeight As Integer = startHeight + (e.Y - startY)
+                Dim newHeight As Integer = startHeight + (souris.Y - startY)
                 ' Any positive height is accepted, so the box can be shrunk to one pixel.
                 If newHeight > 0 Then ' Définissez une hauteur minimale
                     .Height = newHeight
@@ -267,14 +271,14 @@ Partial Public Class Accueil
                 ' The label is raised before the text box, so the text box ends on top.
                 NotesLabel.BringToFront()
                 NotesTextBox.BringToFront()
-                NotesTextBox.Left = e.X + NotesTextBox.Left - offsetX
-                NotesTextBox.Top = e.Y + NotesTextBox.Top - offsetY
-                NotesLabel.Left = e.X + NotesLabel.Left - offsetX
-                NotesLabel.Top = e.Y + NotesLabel.Top - offsetY
+                NotesTextBox.Left = souris.X + NotesTextBox.Left - offsetX
+                NotesTextBox.Top = souris.Y + NotesTextBox.Top - offsetY
+                NotesLabel.Left = souris.X + NotesLabel.Left - offsetX
+                NotesLabel.Top = souris.Y + NotesLabel.Top - offsetY
             Else
-                If IsNearRightEdge(CType(sender, Control), e.X) Then
+                If IsNearRightEdge(CType(sender, Control), souris.X) Then
                     .Cursor = Cursors.SizeWE
-                ElseIf IsNearLebas(CType(sender, Control), e.Y) Then
+                ElseIf IsNearLebas(CType(sender, Control), souris.Y) Then
                     .Cursor = Cursors.SizeNS
                 Else
                     .Cursor = Cursors.SizeAll

@@ -421,13 +421,17 @@ Partial Public Class Accueil
         RafraichirListe(DevisesTableAdapter, MonnaieDBDataSet.Devises)
     End Sub
 
-    ' A field is resized rather than moved when the mouse is this close to its right or bottom edge.
+    ' A field is resized rather than moved when the mouse, measured in its client area, is this
+    ' close to its right or bottom edge. Mono counts a text box's vertical scrollbar in that area:
+    ' the right edge is then the scrollbar's left.
     Public Function IsNearRightEdge(ByVal ctl As Control, ByVal x As Integer) As Boolean
-        Return x >= ctl.Width - 5
+        Dim droite As Integer = ctl.ClientSize.Width
+        If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso TypeOf ctl Is TextBox AndAlso (CType(ctl, TextBox).ScrollBars And ScrollBars.Vertical) <> 0 Then droite -= SystemInformation.VerticalScrollBarWidth
+        Return x >= droite - 5 AndAlso x < droite
     End Function
 
     Public Function IsNearLebas(ByVal ctl As Control, ByVal y As Integer) As Boolean
-        Return y >= ctl.Height - 5
+        Return y >= ctl.ClientSize.Height - 5
     End Function
 
     ' Removes the square brackets, which are a character class in a LIKE pattern.

@@ -33,7 +33,7 @@ Partial Public Class Accueil
     ' After a change of screen the kept layout no longer fits: the fields take the designer's.
     Sub ReinitialiserPositionsControles()
         For Each c As Control In Controles(Me)
-            If GetSetting("DataWh", c.Name, "left", "") & GetSetting("DataWh", c.Name, "width", "") & GetSetting("DataWh", c.Name, "height", "") = "" Then Continue For
+            If GetSetting("DataWh", c.Name, "left", "") & GetSetting("DataWh", c.Name, "top", "") & GetSetting("DataWh", c.Name, "width", "") & GetSetting("DataWh", c.Name, "height", "") = "" Then Continue For
             Try
                 DeleteSetting("DataWh", c.Name)
             Catch ex As Exception

@@ -4,28 +4,43 @@ Imports System.Windows.Forms
 <Collection("ui")>
 Public Class LayoutTests
 
-    Private Shared Sub Glisser(f As Collec.Accueil, champ As String, x As Integer, y As Integer, dx As Integer, dy As Integer)
-        Dim c As Control = CType(f.GetType().GetProperty(champ, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(f), Control)
-        For Each etape In {Tuple.Create("MouseDown", x, y), Tuple.Create("MouseMove", x + dx, y + dy), Tuple.Create("MouseUp", x + dx, y + dy)}
-            Appeler(f, champ & "_" & etape.Item1, c, New MouseEventArgs(MouseButtons.Left, 1, etape.Item2, etape.Item3, 0))
+    ' Drags a field as a user's mouse does: pressed at (x, y) in the field, moved by (dx, dy)
+    ' and released, the pointer itself following.
+    Private Shared Sub Glisser(c As Control, x As Integer, y As Integer, dx As Integer, dy As Integer)
+        Dim ecran As Drawing.Point = c.PointToScreen(New Drawing.Point(x, y))
+        For Each etape In {Tuple.Create("OnMouseDown", 0), Tuple.Create("OnMouseMove", 1), Tuple.Create("OnMouseUp", 1)}
+            Cursor.Position = New Drawing.Point(ecran.X + dx * etape.Item2, ecran.Y + dy * etape.Item2)
+            Dim local As Drawing.Point = c.PointToClient(Cursor.Position)
+            GetType(Control).GetMethod(etape.Item1, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {New MouseEventArgs(MouseButtons.Left, 1, local.X, local.Y, 0)})
         Next
     End Sub
 
     <Fact>
     Public Sub DragAndResizeAreKeptForTheNextStart()
         Preparer()
-        Dim gauche, haut, largeur As Integer
+        Dim gauche, haut, largeur, largeurNotes, hautAlbum As Integer
         RunUi(Sub()
                   Dim f As Collec.Accueil = Start()
                   f.AUTORISER_DRAG = True
                   gauche = f.TextBoxParticularite.Left + 20
                   haut = f.TextBoxParticularite.Top + 10
-                  Glisser(f, "TextBoxParticularite", 5, 5, 20, 10)
+                  Glisser(f.TextBoxParticularite, 5, 5, 20, 10)
                   Assert.Equal(gauche, f.TextBoxParticularite.Left)
                   Assert.Equal(haut, f.TextBoxParticularite.Top)
-                  largeur = f.TextBoxParticularite.Width + 30
-                  Glisser(f, "TextBoxParticularite", f.TextBoxParticularite.Width - 2, 5, 30, 0)
+                  ' Grabbed by its right edge, the field widens, then narrows.
+                  largeur = f.TextBoxParticularite.Width + 10
+                  Glisser(f.TextBoxParticularite, f.TextBoxParticularite.ClientSize.Width - 4, 5, 30, 0)
+                  Glisser(f.TextBoxParticularite, f.TextBoxParticularite.ClientSize.Width - 4, 5, -20, 0)
+                  Assert.Equal(gauche, f.TextBoxParticularite.Left)
                   Assert.Equal(largeur, f.TextBoxParticularite.Width)
+                  ' Commentaires is grabbed left of its scrollbar.
+                  Dim notes As Integer = f.NotesTextBox.Left
+                  largeurNotes = f.NotesTextBox.Width + 40
+                  Glisser(f.NotesTextBox, f.NotesTextBox.ClientSize.Width - SystemInformation.VerticalScrollBarWidth - 3, 20, 40, 0)
+                  Assert.Equal(notes, f.NotesTextBox.Left)
+                  Assert.Equal(largeurNotes, f.NotesTextBox.Width)
+                  hautAlbum = f.GroupClasseur.Top
+                  Glisser(f.GroupClasseur, 10, 10, 0, 21)
                   f.Close()
               End Sub)
         RunUi(Sub()
@@ -33,17 +48,21 @@ Public Class LayoutTests
                   Assert.Equal(gauche, f.TextBoxParticularite.Left)
                   Assert.Equal(haut, f.TextBoxParticularite.Top)
                   Assert.Equal(largeur, f.TextBoxParticularite.Width)
+                  Assert.Equal(largeurNotes, f.NotesTextBox.Width)
+                  Assert.Equal(hautAlbum + 21, f.GroupClasseur.Top)
                   Assert.True(f.EXIST_DEPLACEMENTS)
                   ' Layout editing is off by default: nothing moves.
-                  Glisser(f, "TextBoxParticularite", 5, 5, 40, 40)
+                  Glisser(f.TextBoxParticularite, 5, 5, 40, 40)
                   Assert.Equal(gauche, f.TextBoxParticularite.Left)
                   f.Close()
               End Sub)
-        ' Another screen: the kept layout is dropped.
+        ' Another screen: the kept layout is dropped, the album box's included.
         SaveSetting("DataWh", "ListItem", "LRX", "640")
         RunUi(Sub()
                   Dim f As Collec.Accueil = Start()
                   Assert.NotEqual(gauche, f.TextBoxParticularite.Left)
+                  Assert.NotEqual(largeurNotes, f.NotesTextBox.Width)
+                  Assert.Equal(hautAlbum, f.GroupClasseur.Top)
                   Assert.False(f.EXIST_DEPLACEMENTS)
                   f.Close()
               End Sub)
@@ -58,8 +77,8 @@ Public Class LayoutTests
                   Dim f As Collec.Accueil = Start()
                   f.AUTORISER_DRAG = True
                   gauche = f.GroupClasseur.Left - 15
-                  Glisser(f, "GroupClasseur", 10, 10, -15, 0)
-                  Glisser(f, "GroupClasseur", f.GroupClasseur.Width - 1, 10, 25, 0)
+                  Glisser(f.GroupClasseur, 10, 10, -15, 0)
+                  Glisser(f.GroupClasseur, f.GroupClasseur.ClientSize.Width - 3, 10, 25, 0)
                   f.Close()
               End Sub)
         Assert.Equal(gauche.ToString, GetSetting("DataWh", "ListItem", "GBL", ""))
