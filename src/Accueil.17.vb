@@ -496,9 +496,9 @@ Partial Public Class Accueil
         End Try
     End Sub
 
-    ' Shows a grey hint in an empty box that does not have the focus.
+    ' A box that does not have the focus is emptied and shows a grey hint.
     Sub SetPlaceholder(ByVal tb As TextBox, ByVal texte As String)
-        If tb.Focused OrElse (tb.Text <> "" AndAlso tb.Text <> texte) Then Exit Sub
+        If tb.Focused Then Exit Sub
         tb.ForeColor = Color.Gray
         tb.Text = texte
     End Sub

@@ -66,12 +66,8 @@ Partial Public Class Accueil
         Dim vue As DataView = TryCast(MonnaieBindingSource.List, DataView)
         Dim colonne As DataGridViewColumn = MonnaieDataGridView.SortedColumn
         If vue Is Nothing OrElse colonne Is Nothing Then Exit Sub
-        ' Mono loses the records of a view sorted on the number while a record's number changes:
-        ' the records come in the order of their numbers, so the grid keeps that order unsorted.
-        If colonne Is Num Then
-            vue.Sort = ""
-            Exit Sub
-        End If
+        ' The records' own order, by number, which the list takes after each refill, is not kept.
+        If colonne Is Num Then Exit Sub
         Dim tri As String = "[" & colonne.DataPropertyName & "]" & If(MonnaieDataGridView.SortOrder = SortOrder.Descending, " DESC", " ASC")
         RESETSORT = (Control.ModifierKeys And Keys.Shift) = 0
         If RESETSORT OrElse STRINGSORT = "" Then

@@ -29,16 +29,20 @@ Public Class ChangerChemin
         End Using
     End Sub
 
-    ' A folder that exists becomes the database folder; it takes effect at the next start when
-    ' the program is already running.
+    ' A folder that exists becomes the database folder: at once during the start, before the
+    ' database is opened; at the next start, as the user is told, once the program runs.
     Private Sub ButtonOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ButtonOK.Click
         Dim dossier As String = Trim(TextBoxChemin.Text)
         If dossier = "" OrElse Not IO.Directory.Exists(dossier) Then
             MsgBox("Le dossier " & dossier & " est introuvable.", MsgBoxStyle.Exclamation, "Dossier de la base de données")
             Exit Sub
         End If
-        Accueil.CHEMIN_BASE = dossier
         SaveSetting("DataWh", "ListItem", "CHB", dossier)
+        If Accueil.DEMARRAGE Then
+            Accueil.CHEMIN_BASE = dossier
+        Else
+            MsgBox("Le nouveau dossier sera pris en compte au prochain démarrage.", MsgBoxStyle.Information, "Dossier de la base de données")
+        End If
         DialogResult = DialogResult.OK
         Close()
     End Sub

@@ -130,13 +130,6 @@ Public Class RecordsTests
         Assert.Equal(3L, CLng(Valeur("SELECT Seq FROM Sequence WHERE COL_TYPE = 'Collection Demo'")))
     End Sub
 
-    ' A press of the mouse on a control, as the user's mouse gives it to the control.
-    Private Shared Sub Souris(c As Control, type As Type, bouton As MouseButtons, x As Integer, y As Integer)
-        For Each m In {"OnMouseMove", "OnMouseDown", "OnMouseUp", "OnMouseClick"}
-            type.GetMethod(m, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {New MouseEventArgs(bouton, 1, x, y, 0)})
-        Next
-    End Sub
-
     <Fact>
     Public Sub RightClickOnASelectionActsOnEveryRowSelected()
         Preparer(4)

@@ -120,13 +120,28 @@ Public Class SearchTests
                   f.TextBoxSearch.Text = "lion"
                   Appeler(f, "PictureBoxSearch_Click", f.PictureBoxSearch, EventArgs.Empty)
                   Assert.Equal({2}, Numeros(f))
-                  ' Away from the box, showing all puts the hint back; the box clears it when entered.
+                  ' Away from the box, showing all empties it and puts the hint back; the box clears
+                  ' the hint when entered.
                   f.MonnaieDataGridView.Focus()
-                  f.TextBoxSearch.Text = ""
-                  f.AfficherTout()
+                  f.AfficherToutToolStripMenuItem.PerformClick()
                   Assert.Equal("Recherche rapide...", f.TextBoxSearch.Text)
                   Appeler(f, "TextBoxSearch_GotFocus", f.TextBoxSearch, EventArgs.Empty)
                   Assert.Equal("", f.TextBoxSearch.Text)
+                  f.Close()
+              End Sub)
+    End Sub
+
+    ' The number's header sorts the list one way, then the other.
+    <Fact>
+    Public Sub TheNumberSortsBothWays()
+        Collection()
+        RunUi(Sub()
+                  Dim f As Collec.Accueil = Start()
+                  For Each ordre In {({4, 3, 2, 1}), ({1, 2, 3, 4})}
+                      Dim entete As Drawing.Rectangle = f.MonnaieDataGridView.GetCellDisplayRectangle(f.Num.Index, -1, False)
+                      Souris(f.MonnaieDataGridView, GetType(DataGridView), MouseButtons.Left, entete.X + 5, entete.Y + 5)
+                      Assert.Equal(ordre, f.MonnaieDataGridView.Rows.Cast(Of DataGridViewRow).Select(Function(r) CInt(r.Cells("Num").Value)).ToArray())
+                  Next
                   f.Close()
               End Sub)
     End Sub

@@ -55,4 +55,30 @@ Public Class StartTests
         Assert.True(IO.File.Exists(IO.Path.Combine(chosen, "DataDBNV.mdb")))
         Assert.Equal(chosen, GetSetting("DataWh", "ListItem", "CHB", ""))
     End Sub
+
+    ' A folder chosen while the program runs is the database folder from the next start on.
+    <Fact>
+    Public Sub AFolderChosenWhileRunningIsUsedFromTheNextStart()
+        Preparer(3)
+        Dim autre As String = IO.Path.Combine(IO.Path.GetTempPath(), "collec-base-" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(autre)
+        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "DataDBNV.mdb"), IO.Path.Combine(autre, "DataDBNV.mdb"))
+        Dim messages As New List(Of String)
+        For Each attendu In {Tuple.Create(Dossier, 3), Tuple.Create(autre, 0)}
+            RunUi(Sub()
+                      Dim f As Collec.Accueil = Start()
+                      Assert.Equal(attendu.Item1, f.CHEMIN_BASE.Replace("\", "/"))
+                      Assert.Equal(attendu.Item2, f.MonnaieBindingSource.Count)
+                      If attendu.Item1 = Dossier Then f.DossierBaseDeDonnéesToolStripMenuItem.PerformClick()
+                      Assert.Equal(attendu.Item1, f.CHEMIN_BASE.Replace("\", "/"))
+                      f.Close()
+                  End Sub,
+                  Function(form)
+                      If TypeOf form Is Collec.ChangerChemin Then CType(form, Collec.ChangerChemin).TextBoxChemin.Text = autre
+                      If Not TypeOf form Is Collec.ChangerChemin Then messages.Add(Message(form))
+                      Return Click(form, "OK")
+                  End Function)
+        Next
+        Assert.Equal({"Le nouveau dossier sera pris en compte au prochain démarrage."}, messages)
+    End Sub
 End Class

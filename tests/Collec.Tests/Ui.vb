@@ -166,6 +166,13 @@ Public Module Ui
         Pump(2)
     End Sub
 
+    ' A click of the mouse on a control, as the user's mouse gives it to the control.
+    Public Sub Souris(c As Control, type As Type, bouton As MouseButtons, x As Integer, y As Integer)
+        For Each m In {"OnMouseMove", "OnMouseDown", "OnMouseUp", "OnMouseClick"}
+            type.GetMethod(m, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {New MouseEventArgs(bouton, 1, x, y, 0)})
+        Next
+    End Sub
+
     ' Runs a handler of the form as its event would (for events a test cannot raise).
     Public Sub Appeler(f As Form, methode As String, ParamArray args() As Object)
         f.GetType().GetMethod(methode, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).Invoke(f, args)
