@@ -76,10 +76,6 @@ Partial Public Class Accueil
         System.ComponentModel.TypeDescriptor.AddAttributes(GetType(DBNull), New System.ComponentModel.TypeConverterAttribute(GetType(ConvertisseurVide)))
         AdapterLiaisons(Me)
         AddHandler AversPictureBox.DataBindings.CollectionChanged, AddressOf LiaisonAjoutee
-        If Type.GetType("Mono.Runtime") IsNot Nothing Then
-            pDoc.PrintController = New ControleurImpression()
-            MyPrintDocument.PrintController = New ControleurImpression()
-        End If
         ' A copy that is neither complete nor unlocked is an unregistered machine.
         If Not VCOMP AndAlso Not vval() Then STATUTLICENCE = 1
         init_accueil_load()

@@ -95,8 +95,10 @@ Partial Public Class Accueil
     End Sub
 
     Private Sub Button_Paste_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button_Paste.Click, CollerLimageToolStripMenuItem.Click
-        If Clipboard.ContainsImage() Then
-            DonnerImage(Clipboard.GetImage())
+        ' Mono may say that the clipboard holds an image and give none.
+        Dim image As Image = If(Clipboard.ContainsImage(), Clipboard.GetImage(), Nothing)
+        If image IsNot Nothing Then
+            DonnerImage(image)
         Else
             MsgBox("Le presse-papiers ne contient pas d'image.", MsgBoxStyle.Information, "Coller l'image")
         End If

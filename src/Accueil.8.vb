@@ -161,6 +161,7 @@ Partial Public Class Accueil
         popUp.Document = pDoc
         pPreview.Height = 700
         pPreview.Width = 600
+        ControleurImpression.Preparer(pDoc)
         pPreview.ShowDialog()
     End Sub
     Sub ImpressionUnitaire()
@@ -177,6 +178,7 @@ Partial Public Class Accueil
         popUp = New PrintDialog
         popUp.Document = pDoc
         If popUp.ShowDialog() = DialogResult.OK Then
+            ControleurImpression.Preparer(pDoc)
             pDoc.Print()
         Else
             'Print canceled...
@@ -213,6 +215,7 @@ Partial Public Class Accueil
             ' Each pass prints the current record, then advances. Once the loop ends, the binding
             ' source is left on the last record.
             For i = 1 To n
+                ControleurImpression.Preparer(pDoc)
                 pDoc.Print()
                 MonnaieBindingSource.MoveNext()
             Next
@@ -223,6 +226,7 @@ Partial Public Class Accueil
     'tentative d'impression de la table
     Sub ImpressionTableau(OrientationPaysage As Boolean)
         If SetupThePrinting(OrientationPaysage) Then
+            ControleurImpression.Preparer(MyPrintDocument)
             MyPrintDocument.Print()
         End If
     End Sub
@@ -253,6 +257,7 @@ Partial Public Class Accueil
         For i = 1 To n
             pPreview.Height = 700
             pPreview.Width = 600
+            ControleurImpression.Preparer(pDoc)
             pPreview.ShowDialog()
             MonnaieBindingSource.MoveNext()
             ' Only lists of more than 7 cards ask, once, after the third preview. Answering No
@@ -276,6 +281,13 @@ Partial Public Class Accueil
         ' always landscape.
         MyPrintDocument.DefaultPageSettings.Margins = New Printing.Margins(40, 40, 40, 40)
         MyPrintDocument.DefaultPageSettings.Landscape = True
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then
+            ' Mono's preview draws a portrait page whatever Landscape says: the page is given as a
+            ' landscape paper.
+            Dim papier As PaperSize = MyPrintDocument.DefaultPageSettings.PaperSize
+            MyPrintDocument.DefaultPageSettings.Landscape = False
+            MyPrintDocument.DefaultPageSettings.PaperSize = New PaperSize(papier.PaperName, Math.Max(papier.Width, papier.Height), Math.Min(papier.Width, papier.Height))
+        End If
         MyDataGridViewPrinter = New DataGridViewPrinter(MonnaieDataGridView, MyPrintDocument, True, True, document, New Font("Tahoma", 18, FontStyle.Bold, GraphicsUnit.Point), Color.Black, True)
         Dim popUp As PrintPreviewDialog
         popUp = New PrintPreviewDialog()
@@ -285,6 +297,7 @@ Partial Public Class Accueil
         ' A zoom of 0.8 shows the page at 80 percent.
         popUp.PrintPreviewControl.Zoom = 0.8
         popUp.ShowIcon = False
+        ControleurImpression.Preparer(MyPrintDocument)
         popUp.ShowDialog()
     End Sub
 #Region "-----Gestion de la mise en page·----"

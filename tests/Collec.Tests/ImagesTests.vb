@@ -24,28 +24,39 @@ Public Class ImagesTests
             Image(Color.Red).Save(flux, Imaging.ImageFormat.Png)
             Valeur("UPDATE Monnaie SET Avers = ? WHERE Seq = 1", flux.ToArray())
         End Using
+        Dim messages As New List(Of String)
         RunUi(Sub()
                   Dim f As Collec.Accueil = Start()
+                  Assert.Equal(Color.Red.ToArgb(), CType(f.AversPictureBox.Image, Bitmap).GetPixel(3, 3).ToArgb())
+                  ' Mono's clipboard gives back no image: the record keeps its own.
+                  Clipboard.SetImage(Image(Color.Green))
+                  f.Button_Paste.PerformClick()
                   Assert.Equal(Color.Red.ToArgb(), CType(f.AversPictureBox.Image, Bitmap).GetPixel(3, 3).ToArgb())
                   f.Button_Sup_Image.PerformClick()
                   f.EnregistrerToolStripMenuItem.PerformClick()
                   f.Close()
-              End Sub)
+              End Sub,
+              Function(form)
+                  messages.Add(Message(form))
+                  Return Click(form, "OK")
+              End Function)
+        Assert.Equal({"Le presse-papiers ne contient pas d'image."}, messages)
         Assert.Equal(DBNull.Value, Avers())
     End Sub
 
     <Fact>
     Public Sub NoRecordTakesNoImage()
         Preparer()
+        Dim vert As String = Fichier("collec-vert.png", Color.Green)
         Dim messages As New List(Of String)
         RunUi(Sub()
                   Dim f As Collec.Accueil = Start()
-                  Clipboard.SetImage(Image(Color.Green))
-                  f.Button_Paste.PerformClick()
+                  f.BtAvers.PerformClick()
                   Assert.Null(f.AversPictureBox.Image)
                   f.Close()
               End Sub,
               Function(form)
+                  If form.Text.StartsWith("Open") OrElse form.Text.StartsWith("Ouvrir") Then Return Choisir(form, vert)
                   messages.Add(form.Text)
                   Return Click(form, "OK")
               End Function)

@@ -14,6 +14,8 @@ Public Module Ui
         SaveSetting("DataWh", "ListItem", "SUFFIX_URL", "127.0.0.1:" & Global.Serveur.Serveur.PortParDefaut)
         Dim data As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "Collection Timbres")
         If IO.Directory.Exists(data) Then IO.Directory.Delete(data, True)
+        ' A user's home has a desktop, where Mono's file dialogs may open.
+        IO.Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory))
     End Sub
 
     ' Runs body on a new STA thread with its own default forms; each form that opens meanwhile
