@@ -15,4 +15,13 @@ Public Class ProgressionImport
         LabelPourcent.SetBounds(300, 42, 50, 20)
         Controls.AddRange(New Control() {Lb, ProgressBar1, LabelPourcent})
     End Sub
+
+    ' The import holds the form's thread: under Mono the form's Refresh would leave its texts
+    ' unpainted, so each control is refreshed too.
+    Public Overrides Sub Refresh()
+        MyBase.Refresh()
+        For Each c As Control In Controls
+            c.Refresh()
+        Next
+    End Sub
 End Class

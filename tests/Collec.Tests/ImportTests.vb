@@ -86,6 +86,39 @@ Public Class ImportTests
         Assert.Equal(61L, CLng(Valeur("SELECT COUNT(*) FROM Monnaie")))
     End Sub
 
+    ' True when the screen shows texte in the label, as the label draws it (but for the edges of
+    ' its letters).
+    Private Shared Function Affiche(label As Label, texte As String) As Boolean
+        Dim ecran As New Drawing.Bitmap(label.Width, label.Height)
+        Drawing.Graphics.FromImage(ecran).CopyFromScreen(label.PointToScreen(Drawing.Point.Empty), Drawing.Point.Empty, label.Size)
+        Dim attendu As New Drawing.Bitmap(label.Width, label.Height)
+        Dim modele As New Label() With {.Text = texte, .Size = label.Size, .Font = label.Font, .BackColor = label.BackColor, .ForeColor = label.ForeColor}
+        modele.DrawToBitmap(attendu, New Drawing.Rectangle(Drawing.Point.Empty, label.Size))
+        Dim pareils As Integer = (From x In Enumerable.Range(0, label.Width) From y In Enumerable.Range(0, label.Height) Where ecran.GetPixel(x, y) = attendu.GetPixel(x, y)).Count()
+        Return pareils > label.Width * label.Height * 0.75
+    End Function
+
+    ' While the rows are imported, the progress window shows how many and what share.
+    <Fact>
+    Public Sub TheProgressWindowShowsItsTextsDuringTheImport()
+        Preparer()
+        Ecrire({New Object() {"Désignation"}}.Concat(Enumerable.Range(1, 20).Select(Function(i) New Object() {"Timbre " & i})).ToArray())
+        Dim precedent As String = ""
+        Dim affiches As New List(Of Boolean)
+        Importer(Function(f)
+                     Dim fenetre As Collec.ProgressionImport = Collec.My.MyProject.Forms.ProgressionImport
+                     AddHandler fenetre.Lb.TextChanged,
+                         Sub()
+                             ' A new step begins: the last one's texts are on the screen.
+                             If precedent.Contains("importées") Then affiches.Add(Affiche(fenetre.Lb, precedent) AndAlso Affiche(fenetre.LabelPourcent, fenetre.LabelPourcent.Text))
+                             precedent = fenetre.Lb.Text
+                         End Sub
+                     Return f.ImporterDepuisUnFichierExcelToolStripMenuItem
+                 End Function)
+        Assert.True(affiches.Count > 10)
+        Assert.DoesNotContain(False, affiches)
+    End Sub
+
     <Fact>
     Public Sub AFileThatIsNotAWorkbookOrAnEmptySheetImportsNothing()
         Preparer()
