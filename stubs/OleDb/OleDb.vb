@@ -238,8 +238,10 @@ Namespace Global.System.Data.OleDb
             ' checked to name a column that exists.
             Dim alter As Match = AlterColumn.Match(sql)
             If alter.Success Then sql = "SELECT " & alter.Groups(2).Value & " FROM " & alter.Groups(1).Value & " LIMIT 0"
-            ' The number that the connection's last insert gave its row.
+            ' The number that the connection's last insert gave its row; texts joined by "&"
+            ' (SQLite knows Access's IIf).
             sql = Regex.Replace(sql, "@@IDENTITY", "last_insert_rowid()", RegexOptions.IgnoreCase)
+            sql = Esperluette.Replace(sql, Function(m As Match) If(m.Groups(1).Success, "||", m.Value))
             cmd.CommandText = Placeholder.Replace(sql,
                 Function(m As Match)
                     If Not m.Groups(1).Success Then Return m.Value
@@ -260,6 +262,7 @@ Namespace Global.System.Data.OleDb
             Return cmd
         End Function
 
+        Private Shared ReadOnly Esperluette As New Regex("'[^']*'|""[^""]*""|\[[^\]]*\]|(&)")
         Private Shared ReadOnly AlterColumn As New Regex("^\s*ALTER\s+TABLE\s+(\[[^\]]+\]|\S+)\s+ALTER\s+COLUMN\s+(\[[^\]]+\]|\S+)", RegexOptions.IgnoreCase)
         Private Shared ReadOnly InsertColumns As New Regex("^\s*INSERT\s+INTO\s+(\[[^\]]+\]|\S+?)\s*\((?<cols>[^)]*)\)\s*VALUES", RegexOptions.IgnoreCase)
 
