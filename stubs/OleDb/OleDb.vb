@@ -223,8 +223,9 @@ Namespace Global.System.Data.OleDb
             Return New OleDbParameter()
         End Function
 
-        ' Placeholders ("?" or "@name") outside quotes and brackets, in their order.
-        Private Shared ReadOnly Placeholder As New Regex("'[^']*'|""[^""]*""|\[[^\]]*\]|(\?|@[\p{L}\p{N}_]+)")
+        ' Placeholders ("?" or "@name"), and the "&" that joins texts, outside quotes and brackets,
+        ' in their order.
+        Private Shared ReadOnly Placeholder As New Regex("'[^']*'|""[^""]*""|\[[^\]]*\]|(\?|@[\p{L}\p{N}_]+)|(&)")
 
         ' A new SQLite command for each run: the OLE DB command may have changed connection, text
         ' or parameters since the last one. Placeholders become @p0, @p1... bound by position.
@@ -238,12 +239,12 @@ Namespace Global.System.Data.OleDb
             ' checked to name a column that exists.
             Dim alter As Match = AlterColumn.Match(sql)
             If alter.Success Then sql = "SELECT " & alter.Groups(2).Value & " FROM " & alter.Groups(1).Value & " LIMIT 0"
-            ' The number that the connection's last insert gave its row; texts joined by "&"
-            ' (SQLite knows Access's IIf).
+            ' The number that the connection's last insert gave its row (SQLite knows Access's
+            ' IIf).
             sql = Regex.Replace(sql, "@@IDENTITY", "last_insert_rowid()", RegexOptions.IgnoreCase)
-            sql = Esperluette.Replace(sql, Function(m As Match) If(m.Groups(1).Success, "||", m.Value))
             cmd.CommandText = Placeholder.Replace(sql,
                 Function(m As Match)
+                    If m.Groups(2).Success Then Return "||"
                     If Not m.Groups(1).Success Then Return m.Value
                     n += 1
                     Return "@p" & (n - 1)
@@ -262,7 +263,6 @@ Namespace Global.System.Data.OleDb
             Return cmd
         End Function
 
-        Private Shared ReadOnly Esperluette As New Regex("'[^']*'|""[^""]*""|\[[^\]]*\]|(&)")
         Private Shared ReadOnly AlterColumn As New Regex("^\s*ALTER\s+TABLE\s+(\[[^\]]+\]|\S+)\s+ALTER\s+COLUMN\s+(\[[^\]]+\]|\S+)", RegexOptions.IgnoreCase)
         Private Shared ReadOnly InsertColumns As New Regex("^\s*INSERT\s+INTO\s+(\[[^\]]+\]|\S+?)\s*\((?<cols>[^)]*)\)\s*VALUES", RegexOptions.IgnoreCase)
 
