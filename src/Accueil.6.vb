@@ -519,6 +519,8 @@ Partial Public Class Accueil
             MonnaieTableAdapter.FillByCOLLECTYPE(MonnaieDBDataSet.Monnaie, NOM_COLLEC_COURANTE)
             MonnaieDataGridView.Sort(Num, System.ComponentModel.ListSortDirection.Ascending)
             MonnaieTableAdapter.Dispose()
+            ' As after a search's fill, the totals count the rows shown.
+            maj_total()
             CHAMPS_FILTRE_RECAP = "Afficher tout"
             VALEUR_FILTRE_RECAP = ""
             If naviguer Then NaviguerVersFiche(lefew)

@@ -54,6 +54,26 @@ Public Class SearchTests
               End Sub, Function(form) Simple(courant.Item1, courant.Item2)(form))
     End Sub
 
+    ' After a search, "Afficher tout" counts every record in the status bar and hides its label.
+    <Fact>
+    Public Sub ShowAllAfterASearchCountsEveryRecord()
+        Preparer()
+        For Each r In {({1, "France", 1, 1}), ({2, "France", 1, 2}), ({3, "Belgique", 1, 3}), ({4, "Belgique", 0, 5}), ({5, "Suisse", 1, 3}), ({6, "Suisse", 0, 5})}
+            Valeur("INSERT INTO Monnaie (Seq, COL_TYPE, Pays, Possession, Qtite, [Valeur estimée], PrixAchat) VALUES (?, 'Collection Demo', ?, ?, ?, '2', '1')", r)
+        Next
+        Valeur("UPDATE Sequence SET Seq = 6")
+        RunUi(Sub()
+                  Dim f As Collec.Accueil = Start()
+                  f.ParChampsToolStripMenuItem.PerformClick()
+                  Assert.Equal("2", f.ToolStripNbTotal.Text)
+                  Assert.True(f.LabelAfficherTout.Visible)
+                  f.AfficherToutToolStripMenuItem.PerformClick()
+                  Assert.Equal({"6", "9", "18 €", "9 €"}, {f.ToolStripNbTotal.Text, f.ToolStripNbPossede.Text, f.ToolStripTbTotalCollection.Text, f.ToolStripPrixTotal.Text})
+                  Assert.False(f.LabelAfficherTout.Visible)
+                  f.Close()
+              End Sub, Simple("Pays", "France"))
+    End Sub
+
     <Fact>
     Public Sub MultiCriteriaSearchTakesEitherOrOneValueOfABox()
         Collection()
