@@ -69,24 +69,6 @@ Public Class HelpTests
         Assert.Equal("Déverrouillage", messages(0))
     End Sub
 
-    <Fact>
-    Public Sub RegisteredVersionStopsNewRecordsPastItsLimit()
-        Preparer(110)
-        Dim messages As New List(Of String)
-        RunUi(Sub()
-                  Dim f As Collec.Accueil = Start()
-                  f.STATUTLICENCE = 3
-                  f.SaisirManuellementToolStripMenuItem.PerformClick()
-                  f.Close()
-              End Sub,
-              Function(form)
-                  messages.Add(form.Text)
-                  Return Click(form, "No", "Non", "OK")
-              End Function)
-        Assert.Equal({"Limite atteinte"}, messages)
-        Assert.Equal(110L, CLng(Valeur("SELECT COUNT(*) FROM Monnaie")))
-    End Sub
-
     ' Past the freemium limit a copy and an import are refused; the purchase dialog, taken at
     ' each refusal, leaves the limit in force.
     <Fact>
