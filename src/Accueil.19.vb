@@ -39,7 +39,6 @@ Partial Public Class Accueil
             If String.Equals(NOM_COLLEC_COURANTE, DEMO, StringComparison.OrdinalIgnoreCase) Then
                 MonnaieDBDataSet.Monnaie.Clear()
                 AfficherTout(False)
-                maj_total()
             End If
         Catch ex As Exception
         End Try

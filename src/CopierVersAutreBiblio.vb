@@ -41,7 +41,6 @@ Public Class CopierVersAutreBiblio
             MsgBox("Le transfert a échoué : " & ex.Message, MsgBoxStyle.Exclamation, Text)
         End Try
         Accueil.AfficherTout()
-        Accueil.maj_total()
         MsgBox(lignes.Count.ToString & " fiche(s) transférée(s) vers " & cible, MsgBoxStyle.Information, Text)
         Return True
     End Function

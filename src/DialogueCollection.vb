@@ -76,7 +76,6 @@ Public MustInherit Class DialogueCollection
         SaveSetting("DataWh", "ListItem", "NCC", nom)
         Accueil.AfficherTout(False)
         Accueil.TextBoxCollecCourante.Text = nom
-        Accueil.maj_total()
         Accueil.Rresize()
     End Sub
 
