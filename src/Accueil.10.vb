@@ -73,129 +73,138 @@ Partial Public Class Accueil
 
         Dim chaineX As String = ""
         '' Remplir table interne 
-        cxOLD.Open()
-        cxNEW.Open()
-        cmdOLD1.Connection = cxOLD
-        cmdOLD1.CommandType = CommandType.Text
-        cmdOLD1.CommandText = "select Lien, Serie, Pays, Devises, [Val faciale] as Valfaciale, Année, Matière, Epoque,Avers,NbTirage,Diametre,Poid,Categorie,Particularite,Graveur from Monnaie order by Seq"
-        readOLD1 = cmdOLD1.ExecuteReader
-        Dim ImageD As Byte() 'image de l'avers
-        Dim IntAvers As Integer
-        Dim AvS As IO.StreamReader
-        While readOLD1.Read()
-            Scpt = Scpt + 1
-            Dim Particularite As String = Replace(readOLD1("Particularite").ToString, "'", "''")
-            ' VB Replace returns Nothing for an empty or DBNull field (ToString gives ""). These
-            ' checks keep the later .Replace calls from throwing on a blank column.
-            If Particularite Is Nothing Then Particularite = ""
-            Dim Lien1 As String = Replace(readOLD1("Lien").ToString, "'", "''")
-            If Lien1 Is Nothing Then Lien1 = ""
-            chaineX = Replace(readOLD1("Serie").ToString, "'", "''")
-            If chaineX Is Nothing Then chaineX = ""
-            Dim Pays1 As String = Replace(readOLD1("Pays").ToString, "'", "''")
-            If Pays1 Is Nothing Then Pays1 = ""
-            Dim Devises1 As String = Replace(readOLD1("Devises").ToString, "'", "''")
-            If Devises1 Is Nothing Then Devises1 = ""
-            Dim Valfaciale1 As String = Replace(readOLD1("Valfaciale").ToString(), "'", "''")
-            If Valfaciale1 Is Nothing Then Valfaciale1 = ""
-            Dim Annee1 As String = Replace(readOLD1("Année").ToString, "'", "''")
-            If Annee1 Is Nothing Then Annee1 = ""
-            Dim Theme1 As String = Replace(readOLD1("Matière").ToString, "'", "''")
-            If Theme1 Is Nothing Then Theme1 = ""
-            Dim TypePoste1 As String = Replace(readOLD1("Epoque").ToString, "'", "''")
-            If TypePoste1 Is Nothing Then TypePoste1 = ""
-            Dim Ref1 As String = Replace(readOLD1("NbTirage").ToString, "'", "''")
-            If Ref1 Is Nothing Then Ref1 = ""
-            Dim Couleur1 As String = Replace(readOLD1("Diametre").ToString, "'", "''")
-            If Couleur1 Is Nothing Then Couleur1 = ""
-            Dim Dentelure1 As String = Replace(readOLD1("Poid").ToString, "'", "''")
-            If Dentelure1 Is Nothing Then Dentelure1 = ""
-            Dim Categorie1 As String = Replace(readOLD1("Categorie").ToString, "'", "''")
-            If Categorie1 Is Nothing Then Categorie1 = ""
-            Dim Auteur1 As String = Replace(readOLD1("Graveur").ToString, "'", "''")
-            If Auteur1 Is Nothing Then Auteur1 = ""
-            ' A row with no front image inserts Nothing into Image1, and the parameter size is 0.
-            If readOLD1("Avers").Equals(DBNull.Value) Then
-                ImageD = Nothing
-                IntAvers = 0
-                AvS = Nothing
-            Else
-                ImageD = readOLD1("Avers")
-                Dim ms As New MemoryStream(CType(readOLD1("Avers"), Byte()))
-                Dim returnImage As Image = Image.FromStream(ms)
-                ' C:\TC must exist or Save throws and the import stops part-way. Rows inserted
-                ' before that point stay in France.
-                returnImage.Save("C:\TC\L" & Trim(Scpt.ToString) & ".jpg")
-                IntAvers = ms.Length
-                Dim myfile1 As String = "C:\TC\L" & Trim(Scpt.ToString) & ".jpg"
-                Dim fs As New FileStream(myfile1, FileMode.Open, FileAccess.Read, FileShare.Read)
-                AvS = New IO.StreamReader(fs)
-                ' The bytes stored in Image1 are those of the file just saved, not the original
-                ' blob. Their length also replaces the IntAvers value set from the MemoryStream.
-                Dim bb1 As Byte() = New Byte(fs.Length - 1) {}
-                fs.Read(bb1, 0, CInt(fs.Length))
-                ImageD = bb1
-                IntAvers = fs.Length
-            End If
-            cmdNEW.Connection = cxNEW
-            cmdNEW.CommandType = CommandType.Text
-            cmdNEW.CommandText = "INSERT INTO France(Image1,Lien,Serie,Pays,ModeImpression,Année,Theme,TypePoste) " & " VALUES (@Image1,Lien1,@Serie1,@Pays1,@ModeImpression1,@Année1,@Theme1,@TypePoste1)"
-            cmdNEW.CommandText = "INSERT INTO France(Lien,Serie,Pays) " & " VALUES (@Lien1,@Serie1,@Pays1)"
-            cmdNEW.CommandText = "INSERT INTO France(ModeImpression) " & " VALUES (@ModeImpression1)"
-            cmdNEW.CommandText = "INSERT INTO France(Année) " & " VALUES (@Année1)"
-            cmdNEW.CommandText = "INSERT INTO France(Theme) " & " VALUES (@Theme1)"
-            cmdNEW.CommandText = "INSERT INTO France(TypePoste) " & " VALUES (@TypePoste1)"
-            cmdNEW.CommandText = "INSERT INTO France(ModeImpression,Année,Theme,TypePoste) " & " VALUES (@ModeImpression1,@Année1,@Theme1,@TypePoste1)"
-            cmdNEW.CommandText = "INSERT INTO France(ModeImpression,Année,Theme,TypePoste) " & " VALUES ('" & Devises1 & "','" & Annee1 & "','" & Theme1 & "','" & TypePoste1 & "')"
-            cmdNEW.CommandText = "INSERT INTO France(Image1,Seq,Lien, Serie, Pays, ModeImpression, [Val faciale], Année, Theme, TypePoste, Ref, Couleur, Dentelure, Categorie, Designation, Auteur,  COL_TYPE) " & " VALUES (@Image1," & Trim(Str(Scpt + MaxSeq)) & ",'" & Lien1 & "','" & chaineX & "','" & Pays1 & "','" & Devises1 & "','" & Valfaciale1 & "','" & Annee1 & "','" & Theme1 & "','" & TypePoste1 & "','" & Ref1 & "','" & Couleur1 & "','" & Dentelure1 & "','" & Categorie1 & "','" & Particularite & "','" & Auteur1 & "','FRANCE')"
-            Dim cxConnect As New OleDbConnection(SQLCxOLD)
-            ' OLE DB binds parameters by position, not by name. The Parameters.Add calls below
-            ' must follow the same order as this VALUES list.
-            Dim SQLc As String = "INSERT INTO France(Image1, Ref, Année, [Val faciale], Lien, Serie, Pays, ModeImpression, Theme, TypePoste, Couleur, Dentelure, Categorie, Designation, Auteur, Seq, COL_TYPE) " & " VALUES (@Image1,@Ref1,@Année1,@Val_faciale1,@Lien1,@Serie1,@Pays1,@ModeImpression1,@Theme1,@TypePoste1,@Couleur1,@Dentelure1,@Categorie1,@Designation1,@Auteur1,@sequence1,@col_type1)"
-            Dim Insertemetteur6 As New OleDbCommand(SQLc, cxConnect)
-            Insertemetteur6.Parameters.Add("@Image1", OleDbType.Binary, IntAvers).Value = ImageD
-            Insertemetteur6.Parameters.Add("@Ref1", OleDbType.BStr)
-            ' The field values were quote-doubled for literal SQL. A parameter takes the raw text,
-            ' so the doubling is undone before binding.
-            Insertemetteur6.Parameters("@Ref1").Value = Ref1.Replace("''", "'")
-            Insertemetteur6.Parameters.Add("@Année1", OleDbType.BStr)
-            Insertemetteur6.Parameters("@Année1").Value = Annee1.Replace("''", "'")
-            Insertemetteur6.Parameters.Add("@Val_faciale1", OleDbType.BStr)
-            Insertemetteur6.Parameters("@Val_faciale1").Value = Valfaciale1.Replace("''", "'")
-            Insertemetteur6.Parameters.Add("@Lien1", OleDbType.BStr)
-            Insertemetteur6.Parameters("@Lien1").Value = Lien1.Replace("''", "'")
-            Insertemetteur6.Parameters.Add("@Serie1", OleDbType.BStr)
-            Insertemetteur6.Parameters("@Serie1").Value = chaineX.Replace("''", "'")
-            Insertemetteur6.Parameters.Add("@Pays1", OleDbType.BStr)
-            Insertemetteur6.Parameters("@Pays1").Value = Pays1.Replace("''", "'")
-            Insertemetteur6.Parameters.Add("@ModeImpression1", OleDbType.BStr)
-            Insertemetteur6.Parameters("@ModeImpression1").Value = Devises1.Replace("''", "'")
-            Insertemetteur6.Parameters.Add("@Theme1", OleDbType.BStr)
-            Insertemetteur6.Parameters("@Theme1").Value = Theme1.Replace("''", "'")
-            Insertemetteur6.Parameters.Add("@TypePoste1", OleDbType.BStr)
-            Insertemetteur6.Parameters("@TypePoste1").Value = TypePoste1.Replace("''", "'")
-            Insertemetteur6.Parameters.Add("@Couleur1", OleDbType.BStr)
-            Insertemetteur6.Parameters("@Couleur1").Value = Couleur1.Replace("''", "'")
-            Insertemetteur6.Parameters.Add("@Dentelure1", OleDbType.BStr)
-            Insertemetteur6.Parameters("@Dentelure1").Value = Dentelure1.Replace("''", "'")
-            Insertemetteur6.Parameters.Add("@Categorie1", OleDbType.BStr)
-            Insertemetteur6.Parameters("@Categorie1").Value = Categorie1.Replace("''", "'")
-            Insertemetteur6.Parameters.Add("@Designation1", OleDbType.BStr)
-            Insertemetteur6.Parameters("@Designation1").Value = Particularite.Replace("''", "'")
-            Insertemetteur6.Parameters.Add("@Auteur1", OleDbType.BStr)
-            Insertemetteur6.Parameters("@Auteur1").Value = Auteur1.Replace("''", "'")
-            Insertemetteur6.Parameters.Add("@sequence1", OleDbType.Integer)
-            Insertemetteur6.Parameters("@sequence1").Value = Scpt + MaxSeq
-            Insertemetteur6.Parameters.Add("@col_type1", OleDbType.BStr)
-            Insertemetteur6.Parameters("@col_type1").Value = "FRANCE"
-            ' Each insert opens and closes its own connection on bf.mdb.
-            cxConnect.Open()
-            Insertemetteur6.ExecuteNonQuery()
-            cxConnect.Close()
-        End While
-        readOLD1.Close()
-        cxOLD.Close()
-        cxNEW.Close()
+        Try
+            cxOLD.Open()
+            cxNEW.Open()
+            cmdOLD1.Connection = cxOLD
+            cmdOLD1.CommandType = CommandType.Text
+            cmdOLD1.CommandText = "select Lien, Serie, Pays, Devises, [Val faciale] as Valfaciale, Année, Matière, Epoque,Avers,NbTirage,Diametre,Poid,Categorie,Particularite,Graveur from Monnaie order by Seq"
+            readOLD1 = cmdOLD1.ExecuteReader
+            Dim ImageD As Byte() 'image de l'avers
+            Dim IntAvers As Integer
+            Dim AvS As IO.StreamReader
+            While readOLD1.Read()
+                Scpt = Scpt + 1
+                Dim Particularite As String = Replace(readOLD1("Particularite").ToString, "'", "''")
+                ' VB Replace returns Nothing for an empty or DBNull field (ToString gives ""). These
+                ' checks keep the later .Replace calls from throwing on a blank column.
+                If Particularite Is Nothing Then Particularite = ""
+                Dim Lien1 As String = Replace(readOLD1("Lien").ToString, "'", "''")
+                If Lien1 Is Nothing Then Lien1 = ""
+                chaineX = Replace(readOLD1("Serie").ToString, "'", "''")
+                If chaineX Is Nothing Then chaineX = ""
+                Dim Pays1 As String = Replace(readOLD1("Pays").ToString, "'", "''")
+                If Pays1 Is Nothing Then Pays1 = ""
+                Dim Devises1 As String = Replace(readOLD1("Devises").ToString, "'", "''")
+                If Devises1 Is Nothing Then Devises1 = ""
+                Dim Valfaciale1 As String = Replace(readOLD1("Valfaciale").ToString(), "'", "''")
+                If Valfaciale1 Is Nothing Then Valfaciale1 = ""
+                Dim Annee1 As String = Replace(readOLD1("Année").ToString, "'", "''")
+                If Annee1 Is Nothing Then Annee1 = ""
+                Dim Theme1 As String = Replace(readOLD1("Matière").ToString, "'", "''")
+                If Theme1 Is Nothing Then Theme1 = ""
+                Dim TypePoste1 As String = Replace(readOLD1("Epoque").ToString, "'", "''")
+                If TypePoste1 Is Nothing Then TypePoste1 = ""
+                Dim Ref1 As String = Replace(readOLD1("NbTirage").ToString, "'", "''")
+                If Ref1 Is Nothing Then Ref1 = ""
+                Dim Couleur1 As String = Replace(readOLD1("Diametre").ToString, "'", "''")
+                If Couleur1 Is Nothing Then Couleur1 = ""
+                Dim Dentelure1 As String = Replace(readOLD1("Poid").ToString, "'", "''")
+                If Dentelure1 Is Nothing Then Dentelure1 = ""
+                Dim Categorie1 As String = Replace(readOLD1("Categorie").ToString, "'", "''")
+                If Categorie1 Is Nothing Then Categorie1 = ""
+                Dim Auteur1 As String = Replace(readOLD1("Graveur").ToString, "'", "''")
+                If Auteur1 Is Nothing Then Auteur1 = ""
+                ' A row with no front image inserts NULL into Image1, and the parameter size is 0.
+                If readOLD1("Avers").Equals(DBNull.Value) Then
+                    ImageD = Nothing
+                    IntAvers = 0
+                    AvS = Nothing
+                Else
+                    ImageD = readOLD1("Avers")
+                    Dim ms As New MemoryStream(CType(readOLD1("Avers"), Byte()))
+                    Dim returnImage As Image = Image.FromStream(ms)
+                    ' C:\TC must exist or Save throws and the import stops part-way. Rows inserted
+                    ' before that point stay in France.
+                    returnImage.Save("C:\TC\L" & Trim(Scpt.ToString) & ".jpg")
+                    IntAvers = ms.Length
+                    Dim myfile1 As String = "C:\TC\L" & Trim(Scpt.ToString) & ".jpg"
+                    Dim fs As New FileStream(myfile1, FileMode.Open, FileAccess.Read, FileShare.Read)
+                    AvS = New IO.StreamReader(fs)
+                    ' The bytes stored in Image1 are those of the file just saved, not the original
+                    ' blob. Their length also replaces the IntAvers value set from the MemoryStream.
+                    Dim bb1 As Byte() = New Byte(fs.Length - 1) {}
+                    fs.Read(bb1, 0, CInt(fs.Length))
+                    ImageD = bb1
+                    IntAvers = fs.Length
+                    AvS.Close()
+                    returnImage.Dispose()
+                    ms.Dispose()
+                End If
+                cmdNEW.Connection = cxNEW
+                cmdNEW.CommandType = CommandType.Text
+                cmdNEW.CommandText = "INSERT INTO France(Image1,Lien,Serie,Pays,ModeImpression,Année,Theme,TypePoste) " & " VALUES (@Image1,Lien1,@Serie1,@Pays1,@ModeImpression1,@Année1,@Theme1,@TypePoste1)"
+                cmdNEW.CommandText = "INSERT INTO France(Lien,Serie,Pays) " & " VALUES (@Lien1,@Serie1,@Pays1)"
+                cmdNEW.CommandText = "INSERT INTO France(ModeImpression) " & " VALUES (@ModeImpression1)"
+                cmdNEW.CommandText = "INSERT INTO France(Année) " & " VALUES (@Année1)"
+                cmdNEW.CommandText = "INSERT INTO France(Theme) " & " VALUES (@Theme1)"
+                cmdNEW.CommandText = "INSERT INTO France(TypePoste) " & " VALUES (@TypePoste1)"
+                cmdNEW.CommandText = "INSERT INTO France(ModeImpression,Année,Theme,TypePoste) " & " VALUES (@ModeImpression1,@Année1,@Theme1,@TypePoste1)"
+                cmdNEW.CommandText = "INSERT INTO France(ModeImpression,Année,Theme,TypePoste) " & " VALUES ('" & Devises1 & "','" & Annee1 & "','" & Theme1 & "','" & TypePoste1 & "')"
+                cmdNEW.CommandText = "INSERT INTO France(Image1,Seq,Lien, Serie, Pays, ModeImpression, [Val faciale], Année, Theme, TypePoste, Ref, Couleur, Dentelure, Categorie, Designation, Auteur,  COL_TYPE) " & " VALUES (@Image1," & Trim(Str(Scpt + MaxSeq)) & ",'" & Lien1 & "','" & chaineX & "','" & Pays1 & "','" & Devises1 & "','" & Valfaciale1 & "','" & Annee1 & "','" & Theme1 & "','" & TypePoste1 & "','" & Ref1 & "','" & Couleur1 & "','" & Dentelure1 & "','" & Categorie1 & "','" & Particularite & "','" & Auteur1 & "','FRANCE')"
+                Dim cxConnect As New OleDbConnection(SQLCxOLD)
+                ' OLE DB binds parameters by position, not by name. The Parameters.Add calls below
+                ' must follow the same order as this VALUES list.
+                Dim SQLc As String = "INSERT INTO France(Image1, Ref, Année, [Val faciale], Lien, Serie, Pays, ModeImpression, Theme, TypePoste, Couleur, Dentelure, Categorie, Designation, Auteur, Seq, COL_TYPE) " & " VALUES (@Image1,@Ref1,@Année1,@Val_faciale1,@Lien1,@Serie1,@Pays1,@ModeImpression1,@Theme1,@TypePoste1,@Couleur1,@Dentelure1,@Categorie1,@Designation1,@Auteur1,@sequence1,@col_type1)"
+                Dim Insertemetteur6 As New OleDbCommand(SQLc, cxConnect)
+                Insertemetteur6.Parameters.Add("@Image1", OleDbType.Binary, IntAvers).Value = If(ImageD, CObj(DBNull.Value))
+                Insertemetteur6.Parameters.Add("@Ref1", OleDbType.BStr)
+                ' The field values were quote-doubled for literal SQL. A parameter takes the raw text,
+                ' so the doubling is undone before binding.
+                Insertemetteur6.Parameters("@Ref1").Value = Ref1.Replace("''", "'")
+                Insertemetteur6.Parameters.Add("@Année1", OleDbType.BStr)
+                Insertemetteur6.Parameters("@Année1").Value = Annee1.Replace("''", "'")
+                Insertemetteur6.Parameters.Add("@Val_faciale1", OleDbType.BStr)
+                Insertemetteur6.Parameters("@Val_faciale1").Value = Valfaciale1.Replace("''", "'")
+                Insertemetteur6.Parameters.Add("@Lien1", OleDbType.BStr)
+                Insertemetteur6.Parameters("@Lien1").Value = Lien1.Replace("''", "'")
+                Insertemetteur6.Parameters.Add("@Serie1", OleDbType.BStr)
+                Insertemetteur6.Parameters("@Serie1").Value = chaineX.Replace("''", "'")
+                Insertemetteur6.Parameters.Add("@Pays1", OleDbType.BStr)
+                Insertemetteur6.Parameters("@Pays1").Value = Pays1.Replace("''", "'")
+                Insertemetteur6.Parameters.Add("@ModeImpression1", OleDbType.BStr)
+                Insertemetteur6.Parameters("@ModeImpression1").Value = Devises1.Replace("''", "'")
+                Insertemetteur6.Parameters.Add("@Theme1", OleDbType.BStr)
+                Insertemetteur6.Parameters("@Theme1").Value = Theme1.Replace("''", "'")
+                Insertemetteur6.Parameters.Add("@TypePoste1", OleDbType.BStr)
+                Insertemetteur6.Parameters("@TypePoste1").Value = TypePoste1.Replace("''", "'")
+                Insertemetteur6.Parameters.Add("@Couleur1", OleDbType.BStr)
+                Insertemetteur6.Parameters("@Couleur1").Value = Couleur1.Replace("''", "'")
+                Insertemetteur6.Parameters.Add("@Dentelure1", OleDbType.BStr)
+                Insertemetteur6.Parameters("@Dentelure1").Value = Dentelure1.Replace("''", "'")
+                Insertemetteur6.Parameters.Add("@Categorie1", OleDbType.BStr)
+                Insertemetteur6.Parameters("@Categorie1").Value = Categorie1.Replace("''", "'")
+                Insertemetteur6.Parameters.Add("@Designation1", OleDbType.BStr)
+                Insertemetteur6.Parameters("@Designation1").Value = Particularite.Replace("''", "'")
+                Insertemetteur6.Parameters.Add("@Auteur1", OleDbType.BStr)
+                Insertemetteur6.Parameters("@Auteur1").Value = Auteur1.Replace("''", "'")
+                Insertemetteur6.Parameters.Add("@sequence1", OleDbType.Integer)
+                Insertemetteur6.Parameters("@sequence1").Value = Scpt + MaxSeq
+                Insertemetteur6.Parameters.Add("@col_type1", OleDbType.BStr)
+                Insertemetteur6.Parameters("@col_type1").Value = "FRANCE"
+                ' Each insert opens and closes its own connection on bf.mdb.
+                cxConnect.Open()
+                Try
+                    Insertemetteur6.ExecuteNonQuery()
+                Finally
+                    cxConnect.Close()
+                End Try
+            End While
+        Finally
+            If readOLD1 IsNot Nothing Then readOLD1.Close()
+            cxOLD.Close()
+            cxNEW.Close()
+        End Try
         ' Scpt counts the rows read. An exception ends the loop before this message, so the
         ' message only shows after a complete run.
         MsgBox(Str(Scpt) & " lignes importées")

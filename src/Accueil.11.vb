@@ -167,6 +167,7 @@ Partial Public Class Accueil
 
                     MsgBox("Vérifiez si Excel est installé sur votre PC." + vbCrLf + vbCrLf + "Si oui, il est probablement nécessaire de réparer votre suite Office" + vbCrLf + "par le panneau de configuration de Windows, rubrique 'Programmes et fonctionnalités' :" + vbCrLf + "-Cliquez sur le nom 'Microsoft Office', puis sur 'Modifier'." + vbCrLf + "-Cliquez sur l'option 'Réparer', puis sur 'Continuer'.", MsgBoxStyle.Information, "Excel ne répond pas")
                     Thread.CurrentThread.CurrentCulture = CultureInfo.CreateSpecificCulture("fr-FR")
+                    CNXPAYS.Close()
 
                     Exit Sub
                 End Try
@@ -185,6 +186,8 @@ Partial Public Class Accueil
             Catch ex As Exception
                 MsgBox("format de fichier non valide (Un fichier excel au format XLS requis) ou Excel incorrectement installé (module manquant).")
                 Thread.CurrentThread.CurrentCulture = CultureInfo.CreateSpecificCulture("fr-FR")
+                XlApp.Quit()
+                CNXPAYS.Close()
 
                 Exit Sub
             End Try
@@ -473,9 +476,8 @@ suiv:
                 End Try
             End If
 
-            ' At least one known column must be found. Double and Possession are not part of this
-            ' check, so a sheet with only those two columns is refused.
-            If Not (ColStatut = 0 And ColEpoque = 0 And ColDate = 0 And ColDesignation = 0 And ColQualite = 0 And ColTheme = 0 And ColGraveur = 0 And ColPoid = 0 And ColLien = 0 And ColPays = 0 And ColCommentaire = 0 And ColReference = 0 And ColValeurFaciale = 0 And ColCouleur = 0 And ColAlbum = 0 And ColSerie = 0 And ColModeImp = 0 And ColCoteNeuf = 0 And ColCoteNeufC = 0 And ColCoteObli = 0 And ColPrixNeuf = 0 And ColPrixNeufC = 0 And ColPrixObli = 0 And ColQteNeuf = 0 And ColQteNeufC = 0 And ColQteObli = 0 And ColPage = 0 And ColRangee = 0 And ColPosition = 0) Then
+            ' At least one known column must be found.
+            If Not (ColStatut = 0 And ColEpoque = 0 And ColDate = 0 And ColDesignation = 0 And ColQualite = 0 And ColTheme = 0 And ColGraveur = 0 And ColPoid = 0 And ColLien = 0 And ColPays = 0 And ColCommentaire = 0 And ColReference = 0 And ColValeurFaciale = 0 And ColCouleur = 0 And ColAlbum = 0 And ColSerie = 0 And ColModeImp = 0 And ColCoteNeuf = 0 And ColCoteNeufC = 0 And ColCoteObli = 0 And ColPrixNeuf = 0 And ColPrixNeufC = 0 And ColPrixObli = 0 And ColQteNeuf = 0 And ColQteNeufC = 0 And ColQteObli = 0 And ColPage = 0 And ColRangee = 0 And ColPosition = 0 And ColAnnee = 0 And ColDouble = 0 And ColPossession = 0) Then
 
                 Dim DerniereLigneRemplieExcelVers As Integer = 0
                 NbrLigneOk = 2
@@ -909,7 +911,7 @@ suiv:
                     ProgressionImport.Show()
                     ProgressionImport.ProgressBar1.Value = (NbrLigneOk - 2) / (DerniereLigneRemplieExcelVers - Ligne - 2) * 100
                     ProgressionImport.Lb.Text = Trim((NbrLigneOk - 2).ToString) + " lignes importées sur " + (DerniereLigneRemplieExcelVers - Ligne - 2).ToString
-                    ProgressionImport.LabelPourcent.Text = Math.Round(((NbrLigneOk - 2) / (DerniereLigneRemplieExcelVers - 2)) * 100).ToString + " %"
+                    ProgressionImport.LabelPourcent.Text = Math.Round(((NbrLigneOk - 2) / (DerniereLigneRemplieExcelVers - Ligne - 2)) * 100).ToString + " %"
                     ProgressionImport.Select()
                     ProgressionImport.Refresh()
 
@@ -941,6 +943,7 @@ suiv:
             ProgressionImport.Close()
 
             XlClasseur.Close()
+            XlApp.Quit()
             XlApp = Nothing
             ' Only the lists that actually received new values are reloaded.
             If newPays Then RafraichirListePays()
@@ -965,6 +968,7 @@ suiv:
             End If
         End If
         Thread.CurrentThread.CurrentCulture = CultureInfo.CreateSpecificCulture("fr-FR")
+        CNXPAYS.Close()
 
     End Sub
 

@@ -152,6 +152,7 @@ Partial Public Class Accueil
             End Try
             If flagOK = False Then
                 MsgBox("Cette fonction nécessite OpenOffice Calc sur votre PC." & vbCrLf & "Vérifiez que l'application est correctement installée.")
+                XLS.Close()
                 Exit Sub
             End If
 
@@ -169,6 +170,8 @@ Partial Public Class Accueil
                 ' Any failure to open the file, hide its window or get its first sheet ends the
                 ' method here, before any data is touched.
                 MsgBox("format de fichier non valide")
+                If appOpenOffice IsNot Nothing Then appOpenOffice.close(True)
+                XLS.Close()
                 Exit Sub
             End Try
 
@@ -325,7 +328,7 @@ Partial Public Class Accueil
             End If
 
             'injecter les données dans la table SQL si au moins une des colonnes dispose d'au moins une valeur
-            If Not (cat1 = 0 And epoq1 = 0 And date1 = 0 And partic1 = 0 And qualite1 = 0 And theme1 = 0 And graveur1 = 0 And poid1 = 0 And lien1 = 0 And pays1 = 0 And comment1 = 0 And ref1 = 0 And valeurfaciale1 = 0 And couleur1 = 0 And album1 = 0 And series1 = 0 And modeimp1 = 0 And cotenf1 = 0 And cotencf1 = 0 And coteob1 = 0 And prixnf1 = 0 And prixncf1 = 0 And prixob1 = 0 And qtnf1 = 0 And qtncf1 = 0 And qtob1 = 0 And page1 = 0 And rangee1 = 0 And position1 = 0) Then
+            If Not (cat1 = 0 And epoq1 = 0 And date1 = 0 And partic1 = 0 And qualite1 = 0 And theme1 = 0 And graveur1 = 0 And poid1 = 0 And lien1 = 0 And pays1 = 0 And comment1 = 0 And ref1 = 0 And valeurfaciale1 = 0 And couleur1 = 0 And album1 = 0 And series1 = 0 And modeimp1 = 0 And cotenf1 = 0 And cotencf1 = 0 And coteob1 = 0 And prixnf1 = 0 And prixncf1 = 0 And prixob1 = 0 And qtnf1 = 0 And qtncf1 = 0 And qtob1 = 0 And page1 = 0 And rangee1 = 0 And position1 = 0 And annee1 = 0 And doublon1 = 0 And possession1 = 0) Then
 
                 Dim DerniereLigne As Integer = 0
                 MaLigne = 2
@@ -696,9 +699,7 @@ Partial Public Class Accueil
                     ' which is 33.
                     My.Forms.ProgressionImport.ProgressBar1.Value = CInt(((MaLigne - 2) / (DerniereLigne - FinTableau1 - 2)) * 100)
                     My.Forms.ProgressionImport.Lb.Text = Trim((MaLigne - 2).ToString) & " lignes importées sur " & (DerniereLigne - FinTableau1 - 2).ToString
-                    ' The percentage label divides by DerniereLigne - 2, without subtracting
-                    ' FinTableau1.
-                    My.Forms.ProgressionImport.LabelPourcent.Text = Math.Round(((MaLigne - 2) / (DerniereLigne - 2)) * 100).ToString & " %"
+                    My.Forms.ProgressionImport.LabelPourcent.Text = Math.Round(((MaLigne - 2) / (DerniereLigne - FinTableau1 - 2)) * 100).ToString & " %"
                     My.Forms.ProgressionImport.Select()
                     My.Forms.ProgressionImport.Refresh()
 
@@ -727,6 +728,7 @@ Partial Public Class Accueil
             End If
 
             My.Forms.ProgressionImport.Close()
+            appOpenOffice.close(True)
 
             'mise à jour des tables secondaires
             'mettre à jour table pays
@@ -782,6 +784,7 @@ Partial Public Class Accueil
                 MsgBox(Str(MaLigne - 2 - lajasser) & " ligne(s) importée(s) avec succès")
             End If
         End If
+        XLS.Close()
     End Sub
 
 End Class

@@ -7,6 +7,11 @@ Namespace Global.Microsoft.Office.Interop.Excel
     Public Class Application
         Public Property Visible As Boolean
         Public ReadOnly Property Workbooks As New Workbooks()
+
+        ' Excel's process ends here; the stand-in runs none, and each workbook is released by its
+        ' Close.
+        Public Sub Quit()
+        End Sub
     End Class
 
     Public Class Workbooks
