@@ -142,6 +142,7 @@ Partial Public Class Accueil
             pays = Trim(PaysComboBox.Text)
             ' Removing a flag never deletes a file. Every extension the lookup knows is set aside
             ' by renaming, and the box is cleared even if a rename fails.
+            DrapeauPicturebx.Image.Dispose()
             DrapeauPicturebx.Image = Nothing
 
             ' Same extensions, in the same order, as AfficherDrapeau.

@@ -17,6 +17,7 @@ Partial Public Class Accueil
         Dim couleurTitres, couleurFond, CouleurFondChamp, CouleurTexteChamp, couleurCellulemonnairefond1, couleurCellulemonnairetexte1, couleurCellulemonnairefond2, couleurCellulemonnairetexte2, CouleurGrille, couleurCollectionnee As Color
 
         'Affectation de l'image de fond du form
+        If Me.BackgroundImage IsNot Nothing Then Me.BackgroundImage.Dispose()
         If usimagefond Then
             ' Any failure to load IMAGE_FOND, such as a missing or unreadable file, is caught, and
             ' the form is left with no background image rather than stopping the theme change.

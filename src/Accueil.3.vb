@@ -45,19 +45,19 @@ Partial Public Class Accueil
                 If MonnaieDataGridView.Rows(i).Cells(1).Value = 1 Then
 
                     Try
-                        ' Val reads the leading number and uses a period as the decimal separator,
-                        ' so "12.50" gives 12.5.
+                        ' Val reads the leading number and uses a period as the decimal separator:
+                        ' an amount's comma is read as one, so "12.50" and "12,50" give 12.5.
                         nb_ef = Val(MonnaieDataGridView.Rows(i).Cells(26).Value.ToString)
                     Catch ex As Exception
 
                     End Try
                     Try
-                        achat_unitaire_ef = Val(MonnaieDataGridView.Rows(i).Cells(24).Value.ToString)
+                        achat_unitaire_ef = Val(MonnaieDataGridView.Rows(i).Cells(24).Value.ToString.Replace(",", "."))
                     Catch ex As Exception
 
                     End Try
                     Try
-                        achat_unitaire_if = Val(MonnaieDataGridView.Rows(i).Cells(25).Value.ToString)
+                        achat_unitaire_if = Val(MonnaieDataGridView.Rows(i).Cells(25).Value.ToString.Replace(",", "."))
                     Catch ex As Exception
 
                     End Try
@@ -68,12 +68,12 @@ Partial Public Class Accueil
 
                     End Try
                     Try
-                        estimation_unitaire_ef = Val(MonnaieDataGridView.Rows(i).Cells(27).Value.ToString)
+                        estimation_unitaire_ef = Val(MonnaieDataGridView.Rows(i).Cells(27).Value.ToString.Replace(",", "."))
                     Catch ex As Exception
 
                     End Try
                     Try
-                        estimation_unitaire_if = Val(MonnaieDataGridView.Rows(i).Cells(28).Value.ToString)
+                        estimation_unitaire_if = Val(MonnaieDataGridView.Rows(i).Cells(28).Value.ToString.Replace(",", "."))
                     Catch ex As Exception
 
                     End Try
@@ -84,12 +84,12 @@ Partial Public Class Accueil
 
                     End Try
                     Try
-                        revendication_unitaire_ef = Val(MonnaieDataGridView.Rows(i).Cells(30).Value.ToString)
+                        revendication_unitaire_ef = Val(MonnaieDataGridView.Rows(i).Cells(30).Value.ToString.Replace(",", "."))
                     Catch ex As Exception
 
                     End Try
                     Try
-                        revendication_unitaire_if = Val(MonnaieDataGridView.Rows(i).Cells(31).Value.ToString)
+                        revendication_unitaire_if = Val(MonnaieDataGridView.Rows(i).Cells(31).Value.ToString.Replace(",", "."))
                     Catch ex As Exception
 
                     End Try
@@ -121,7 +121,7 @@ Partial Public Class Accueil
 
         End Try
 
-        valeur_seuil_collection = ""
+        valeur_seuil_collection = "0"
         Try
             valeur_seuil_collection = Val(MonnaieTableAdapter.CountCollecType(NOM_COLLEC_COURANTE))
         Catch ex As Exception
@@ -300,10 +300,12 @@ Partial Public Class Accueil
 
         Catch ex As Exception
 
-            ' Only this HResult sets ERRORACCESCONCURENTIEL. Every other save error is swallowed,
-            ' and the binding is still restored below.
+            ' Only this HResult sets ERRORACCESCONCURENTIEL. Every other save error is shown, and
+            ' the binding is still restored below.
             If ex.HResult = &H80131935 Then
                 ERRORACCESCONCURENTIEL = True
+            Else
+                MsgBox("La fiche n'a pas pu être enregistrée : " & ex.Message, MsgBoxStyle.Exclamation, Text)
             End If
 
 
@@ -551,7 +553,7 @@ Partial Public Class Accueil
             End If
 
         Catch ex As Exception
-
+            connexion.Close()
         End Try
 
     End Function
@@ -627,7 +629,7 @@ Partial Public Class Accueil
             End If
 
         Catch ex As Exception
-
+            connexion.Close()
         End Try
 
     End Function
@@ -703,7 +705,7 @@ Partial Public Class Accueil
             End If
 
         Catch ex As Exception
-
+            connexion.Close()
         End Try
 
     End Function
@@ -779,7 +781,7 @@ Partial Public Class Accueil
             End If
 
         Catch ex As Exception
-
+            connexion.Close()
         End Try
 
     End Function
@@ -855,7 +857,7 @@ Partial Public Class Accueil
             End If
 
         Catch ex As Exception
-
+            connexion.Close()
         End Try
 
     End Function

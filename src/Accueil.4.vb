@@ -138,6 +138,7 @@ Partial Public Class Accueil
             End If
 
         Catch ex As Exception
+            CNX.Close()
         End Try
     End Function
 
@@ -212,6 +213,7 @@ Partial Public Class Accueil
             End If
 
         Catch ex As Exception
+            CNX.Close()
         End Try
     End Function
 

@@ -458,13 +458,15 @@ Partial Public Class Accueil
 
             ' Validate pushes control edits into the binding, EndEdit commits the row to the
             ' DataTable, and Update writes it to the database. maj_total runs only if Update
-            ' succeeds. Any error is ignored, and the success message still appears.
+            ' succeeds. An error is shown instead of the success message.
             Try
                 Me.Validate()
                 Me.MonnaieBindingSource.EndEdit()
                 Me.MonnaieTableAdapter.Update(Me.MonnaieDBDataSet.Monnaie)
                 Call maj_total()
-            Catch
+            Catch ex As Exception
+                MsgBox("La duplication a échoué : " & ex.Message, MsgBoxStyle.Exclamation, Text)
+                Exit Sub
             End Try
 
             MonnaieDataGridView.ClearSelection()

@@ -279,8 +279,9 @@ Partial Public Class Accueil
                     Cmd.ExecuteNonQuery()
                 Catch ex As Exception
                     Cmd.ExecuteNonQuery()
+                Finally
+                    CNX.Close()
                 End Try
-                CNX.Close()
                 'enregistrer valeur de la seq
                 Try
                     ' The stored sequence is moved forward after each insert, so a later copy

@@ -156,17 +156,18 @@ Partial Public Class Accueil
                         MonnaieTableAdapter.FillByCOLLECTYPE(Me.MonnaieDBDataSet.Monnaie, NOM_COLLEC_COURANTE)
                         MonnaieTableAdapter.Dispose()
                     Catch ex As Exception
-
+                        MsgBox("La recherche a échoué : " & ex.Message, MsgBoxStyle.Exclamation, Text)
                     End Try
 
 
             End Select
 
             ' Totals are recomputed only after a successful fill, so they match the rows shown. A
-            ' failed fill skips them silently.
+            ' failed fill skips them, and the user is told.
             Call maj_total()
 
         Catch ex As Exception
+            MsgBox("La recherche a échoué : " & ex.Message, MsgBoxStyle.Exclamation, Text)
         End Try
         ' These run outside the Try, so the recap keeps the requested filter even when the fill
         ' failed.
@@ -179,13 +180,14 @@ Partial Public Class Accueil
         Try
 
             ' The possession and double flags go through CInt before the call, so a non-numeric
-            ' one throws and the outer catch leaves the list as it was.
+            ' one throws and the outer catch leaves the list as it was, with a message.
             MonnaieTableAdapter.FillByRequeteComplexe(Me.MonnaieDBDataSet.Monnaie, SPAYS, CInt(SPOSSESSION1), CInt(SPOSSESSION2), STHEME, SDESIGNATION, SANNEE, CInt(SDOUBLE1), CInt(SDOUBLE2), SREF, SSTATUT, NOM_COLLEC_COURANTE)
             MonnaieTableAdapter.Dispose()
 
             Call maj_total()
 
         Catch ex As Exception
+            MsgBox("La recherche a échoué : " & ex.Message, MsgBoxStyle.Exclamation, Text)
         End Try
     End Sub
 
@@ -260,9 +262,9 @@ Partial Public Class Accueil
             e.KeyChar = "."c
         End If
         ' This runs after a comma has become a period, so both separators count alike. A separator
-        ' is refused when the box is empty or already holds a period after the first character.
-        ' The value therefore never starts with a separator and keeps at most one.
-        If (Asc(e.KeyChar) = 44 Or Asc(e.KeyChar) = 46) And ((CType(sender, TextBox).Text.IndexOf(".") > 0) Or (CType(sender, TextBox).Text = "")) Then
+        ' is refused when the box is empty or already holds a period, so the value keeps at most
+        ' one.
+        If (Asc(e.KeyChar) = 44 Or Asc(e.KeyChar) = 46) And ((CType(sender, TextBox).Text.IndexOf(".") >= 0) Or (CType(sender, TextBox).Text = "")) Then
             e.Handled = True
         End If
     End Sub
@@ -425,8 +427,7 @@ Partial Public Class Accueil
         retour = MessageBox.Show("Attention cette opération va effacer la base de données." + vbCrLf + "Cela entrainera la suppression définitive de toutes les collections et des fiches qu'elles contiennent." + vbCrLf + vbCrLf + "êtes-vous certain de vouloir supprimer toutes les collections ?" + vbCrLf + "(Cette opération entraînera le redemarrage du logiciel)", "Confirmation de suppression", MessageBoxButtons.YesNo, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2)
 
         If retour = vbYes Then
-            ' Any failure, such as a locked database file, is swallowed: no message appears and no
-            ' restart happens.
+            ' Any failure, such as a locked database file, is shown and no restart happens.
             Try
                 ' The template overwrites the live database file (overwrite True), which removes
                 ' every collection. The adapter is then refilled from the empty copy.
@@ -455,7 +456,7 @@ Partial Public Class Accueil
                 Me.Close()
 
             Catch ex As Exception
-
+                MsgBox("La réinitialisation de la base de données a échoué : " & ex.Message, MsgBoxStyle.Exclamation, Text)
             End Try
         End If
 
@@ -509,7 +510,7 @@ Partial Public Class Accueil
         If Asc(e.KeyChar) = 44 Then
             e.KeyChar = "."c
         End If
-        If (Asc(e.KeyChar) = 44 Or Asc(e.KeyChar) = 46) And ((CType(sender, TextBox).Text.IndexOf(".") > 0) Or (CType(sender, TextBox).Text = "")) Then
+        If (Asc(e.KeyChar) = 44 Or Asc(e.KeyChar) = 46) And ((CType(sender, TextBox).Text.IndexOf(".") >= 0) Or (CType(sender, TextBox).Text = "")) Then
             e.Handled = True
         End If
     End Sub
@@ -533,7 +534,7 @@ Partial Public Class Accueil
         If Asc(e.KeyChar) = 44 Then
             e.KeyChar = "."c
         End If
-        If (Asc(e.KeyChar) = 44 Or Asc(e.KeyChar) = 46) And ((CType(sender, TextBox).Text.IndexOf(".") > 0) Or (CType(sender, TextBox).Text = "")) Then
+        If (Asc(e.KeyChar) = 44 Or Asc(e.KeyChar) = 46) And ((CType(sender, TextBox).Text.IndexOf(".") >= 0) Or (CType(sender, TextBox).Text = "")) Then
             e.Handled = True
         End If
     End Sub
@@ -561,7 +562,7 @@ Partial Public Class Accueil
         If Asc(e.KeyChar) = 44 Then
             e.KeyChar = "."c
         End If
-        If (Asc(e.KeyChar) = 44 Or Asc(e.KeyChar) = 46) And ((CType(sender, TextBox).Text.IndexOf(".") > 0) Or (CType(sender, TextBox).Text = "")) Then
+        If (Asc(e.KeyChar) = 44 Or Asc(e.KeyChar) = 46) And ((CType(sender, TextBox).Text.IndexOf(".") >= 0) Or (CType(sender, TextBox).Text = "")) Then
             e.Handled = True
         End If
     End Sub
@@ -585,7 +586,7 @@ Partial Public Class Accueil
         If Asc(e.KeyChar) = 44 Then
             e.KeyChar = "."c
         End If
-        If (Asc(e.KeyChar) = 44 Or Asc(e.KeyChar) = 46) And ((CType(sender, TextBox).Text.IndexOf(".") > 0) Or (CType(sender, TextBox).Text = "")) Then
+        If (Asc(e.KeyChar) = 44 Or Asc(e.KeyChar) = 46) And ((CType(sender, TextBox).Text.IndexOf(".") >= 0) Or (CType(sender, TextBox).Text = "")) Then
             e.Handled = True
         End If
     End Sub

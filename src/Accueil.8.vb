@@ -299,6 +299,7 @@ Partial Public Class Accueil
         popUp.ShowIcon = False
         ControleurImpression.Preparer(MyPrintDocument)
         popUp.ShowDialog()
+        popUp.Dispose()
     End Sub
 #Region "-----Gestion de la mise en page·----"
 

@@ -114,6 +114,26 @@ Public Class CollectionsTests
         Preparer(3)
         Ajouter("Autre", 1, 1)
         SaveSetting("DataWh", "ListItem", "NCC", "Autre")
+        ' Without its empty template the reset fails, says so and leaves the records.
+        Dim modele As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "TemplateDataDBNV.mdb")
+        Dim messages As New List(Of String)
+        IO.File.Move(modele, modele & ".absent")
+        Try
+            RunUi(Sub()
+                      Dim f As Collec.Accueil = Start()
+                      f.RéinitialiserLaBaseDeDonnéeToolStripMenuItem.PerformClick()
+                      Assert.False(f.RESTAURE_EXIT)
+                      f.Close()
+                  End Sub,
+                  Function(form)
+                      messages.Add(Message(form))
+                      Return Click(form, "Yes", "OK")
+                  End Function)
+        Finally
+            IO.File.Move(modele & ".absent", modele)
+        End Try
+        Assert.Contains(messages, Function(m) m.Contains("La réinitialisation de la base de données a échoué"))
+        Assert.Equal(4L, CLng(Valeur("SELECT COUNT(*) FROM Monnaie")))
         Dim opened As List(Of String) = RunUi(
             Sub()
                 Dim f As Collec.Accueil = Start()

@@ -76,6 +76,17 @@ Public Class ImportTests
         Assert.Equal({"Marianne/France/Portraits/2", "Macareux/Islande/Oiseaux/1", "Cathédrale/France/Monuments/3"}, Designations())
     End Sub
 
+    ' On a French machine Calc shows 12.5 as "12,5": the status bar's total keeps the decimals.
+    <Fact>
+    Public Sub FrenchAmountsFromCalcKeepTheirDecimalsInTheTotal()
+        Preparer()
+        Ecrire(New Object() {"Désignation", "Prix neuf", "Qt neuf", "Possession"}, New Object() {"Marianne", 12.5, 2, "oui"})
+        Importer(Function(f)
+                     Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("fr-FR")
+                     Return f.ImporterDepuisOpenOfficeCalcToolStripMenuItem
+                 End Function, Sub(f) Assert.Equal("25 €", f.ToolStripPrixTotal.Text))
+    End Sub
+
     ' An unregistered copy imports no more than its limit of records.
     <Fact>
     Public Sub AnImportStopsAtTheEvaluationLimit()

@@ -95,6 +95,32 @@ Public Class RecordsTests
         Assert.Equal("Timbre 2", Valeur("SELECT Particularite FROM Monnaie WHERE Seq = 4"))
     End Sub
 
+    ' When the database refuses to write a record (a trigger stands for the engine's refusal),
+    ' the save and the duplication say so.
+    <Fact>
+    Public Sub ASaveOrACopyTheDatabaseRefusesIsReported()
+        Preparer(2)
+        Valeur("CREATE TRIGGER refus_modif BEFORE UPDATE ON Monnaie BEGIN SELECT RAISE(ABORT, 'refusé'); END")
+        Valeur("CREATE TRIGGER refus_ajout BEFORE INSERT ON Monnaie BEGIN SELECT RAISE(ABORT, 'refusé'); END")
+        Dim messages As New List(Of String)
+        RunUi(Sub()
+                  Dim f As Collec.Accueil = Start()
+                  Saisir(f.TextBoxParticularite, "Marianne")
+                  f.EnregistrerToolStripMenuItem.PerformClick()
+                  Assert.Contains(messages, Function(m) m.Contains("La fiche n'a pas pu être enregistrée"))
+                  f.MonnaieDataGridView.CurrentRow.Selected = True
+                  f.ToolStripButton1.PerformClick()
+                  Assert.Contains(messages, Function(m) m.Contains("La duplication a échoué"))
+                  f.Close()
+              End Sub,
+              Function(form)
+                  messages.Add(Message(form))
+                  Return Oui(form)
+              End Function)
+        Assert.DoesNotContain(messages, Function(m) m.Contains("avec succès"))
+        Assert.Equal("Timbre 1", Valeur("SELECT Particularite FROM Monnaie WHERE Seq = 1"))
+    End Sub
+
     <Fact>
     Public Sub TransferRenumberOneAndRenumberAll()
         Preparer(4)
