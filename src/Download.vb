@@ -151,6 +151,7 @@ Public Class Download
                 RaiseEvent DownloadCompleted(Me, New EventArgs())
                 Return True
             Else
+                myfResp.Close()
                 RaiseEvent DownloadEchec(Me, New EventArgs())
                 Return False
             End If

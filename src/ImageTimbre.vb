@@ -31,7 +31,7 @@ Public Class ImageTimbre
         End If
         ' An image larger than the capped form is zoomed into a box sized from Accueil.
         If Me.PictureBoxtimbre.Image.Width > Me.Width Or Me.PictureBoxtimbre.Image.Height > Me.Height Then
-            Me.PictureBoxtimbre.Width = Accueil.Width - 15
+            Me.PictureBoxtimbre.Width = Accueil.Width - 39
             Me.PictureBoxtimbre.Height = Accueil.Height - 100
             Me.PictureBoxtimbre.SizeMode = PictureBoxSizeMode.Zoom
         End If

@@ -98,7 +98,12 @@ Public Class Serie
                 Try
                     Me.SerieTableAdapter.Update(Me.MonnaieDBDataSet.Serie)
                 Catch ex As Exception
-                    Me.SerieTableAdapter.Update(Me.MonnaieDBDataSet.Serie)
+                    Try
+                        Me.SerieTableAdapter.Update(Me.MonnaieDBDataSet.Serie)
+                    Catch ex2 As Exception
+                        MsgBox("La suppression a échoué : " & ex2.Message, MsgBoxStyle.Exclamation, Text)
+                        Exit Sub
+                    End Try
                 End Try
                 Me.SerieBindingNavigatorSaveItem.Enabled = False
                 MODIF_TABLE = False
@@ -157,18 +162,22 @@ Public Class Serie
     Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
         Dim nb As Integer = 0
         ' Pending grid edits are written first. The reload after the delete clears the table
-        ' (ClearBeforeFill) and would otherwise drop them. A failed save is ignored here.
+        ' (ClearBeforeFill) and would otherwise drop them. A failed save is shown, as the save
+        ' button shows it, and nothing is deleted.
         Try
             Me.Validate()
             Me.BindingSourceSerie.EndEdit()
             Try
                 Me.SerieTableAdapter.Update(Me.MonnaieDBDataSet.Serie)
             Catch ex As Exception
+                Me.SerieTableAdapter.Update(Me.MonnaieDBDataSet.Serie)
             End Try
             Me.SerieBindingNavigatorSaveItem.Enabled = False
             Accueil.RECHARGER_SERIE = True
             MODIF_TABLE = False
         Catch
+            MsgBox("Valeur vide ou déja existante dans la liste")
+            Exit Sub
         End Try
         Dim Nbe_Lignes_Grille As Integer = SerieDataGridView.RowCount
         If Nbe_Lignes_Grille = 0 Then
@@ -185,8 +194,8 @@ Public Class Serie
         Cursor.Current = Cursors.WaitCursor
 
         nb = Suppression_Elements_Non_Utilises()
-        ' The grid is reloaded only when rows were removed. A count of 0 covers both "nothing
-        ' unused" and a failed delete.
+        ' The grid is reloaded only when rows were removed. A failed delete gives -1 and has been
+        ' shown.
         If nb > 0 Then
             Me.SerieTableAdapter.Connection.ConnectionString = Accueil.CNXSTRING
             Try
@@ -202,7 +211,7 @@ Public Class Serie
             Else
                 MsgBox(nb & " élèments ont été supprimés", MsgBoxStyle.Information, "Eléments supprimés")
             End If
-        Else
+        ElseIf nb = 0 Then
             MsgBox("Tous les éléments sont présents dans au moins une collection.", MsgBoxStyle.Information, "Aucun élément supprimé")
         End If
     End Sub
@@ -225,11 +234,13 @@ Public Class Serie
             ' string are always kept.
             Using cmd_olecbd As New OleDb.OleDbCommand(Cmd, cnx_Olecdb)
                 Try
-                    ' ExecuteNonQuery returns the number of rows removed. If it fails, nbe stays 0
-                    ' and the caller reports that nothing was removed.
+                    ' ExecuteNonQuery returns the number of rows removed. If it fails, the error is
+                    ' shown and nbe is -1.
                     Dim Rows As Integer = cmd_olecbd.ExecuteNonQuery()
                     nbe = Rows
                 Catch ex As Exception
+                    MsgBox("La suppression a échoué : " & ex.Message, MsgBoxStyle.Exclamation, Text)
+                    nbe = -1
                 End Try
             End Using
             'Fermeture de la connexion

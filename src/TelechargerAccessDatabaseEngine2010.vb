@@ -12,6 +12,8 @@ Public Class TelechargerAccessDatabaseEngine2010
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+        ' One download at a time: a second one would target the same file.
+        Button1.Enabled = False
         TopMost = False
         Dim nom_file_exe As String
         If System.Environment.Is64BitOperatingSystem = True Then

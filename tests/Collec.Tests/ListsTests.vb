@@ -161,4 +161,49 @@ Public Class ListsTests
               End Function)
         Assert.Equal(1L, CLng(Valeur("SELECT COUNT(*) FROM Serie WHERE Serie = 'Europa'")))
     End Sub
+
+    ' The series editor says what it cannot write: a deletion the database refuses (a trigger
+    ' stands for the engine's refusal), and, before clearing the unused series, an edit that
+    ' repeats a series, which stays to be saved.
+    <Fact>
+    Public Sub SerieEditorReportsWhatItCannotWrite()
+        Preparer(1)
+        Valeur("INSERT INTO Serie (Serie) VALUES ('Europa'), ('Marianne')")
+        Valeur("CREATE TRIGGER refus BEFORE DELETE ON Serie WHEN OLD.Serie = 'Europa' BEGIN SELECT RAISE(ABORT, 'refusé'); END")
+        Dim messages As New List(Of String)
+        Dim ouvertures As Integer = 0
+        Dim aEnregistrer As Boolean
+        RunUi(Sub()
+                  Dim f As Collec.Accueil = Start()
+                  f.SériesToolStripMenuItem.PerformClick()
+                  f.SériesToolStripMenuItem.PerformClick()
+                  f.Close()
+              End Sub,
+              Function(form)
+                  Dim s As Collec.Serie = TryCast(form, Collec.Serie)
+                  If s Is Nothing Then
+                      messages.Add(Message(form))
+                      Return Click(form, "OK", "No")
+                  End If
+                  ouvertures += 1
+                  Dim ligne = s.SerieDataGridView.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(0).Value) = If(ouvertures = 1, "Europa", "Marianne"))
+                  s.SerieDataGridView.CurrentCell = ligne.Cells(0)
+                  If ouvertures = 1 Then
+                      s.BindingNavigatorDeleteItem.PerformClick()
+                  Else
+                      s.SerieDataGridView.BeginEdit(True)
+                      s.SerieDataGridView.EditingControl.Text = "Europa"
+                      s.SerieDataGridView.EndEdit()
+                      s.ToolStripButton1.PerformClick()
+                      aEnregistrer = s.MODIF_TABLE
+                  End If
+                  s.Close()
+                  Return True
+              End Function)
+        Assert.Equal(2, ouvertures)
+        Assert.Contains(messages, Function(m) m.Contains("La suppression a échoué"))
+        Assert.Contains(messages, Function(m) m.Contains("Valeur vide ou déja existante"))
+        Assert.True(aEnregistrer)
+        Assert.Equal(2L, CLng(Valeur("SELECT COUNT(*) FROM Serie WHERE Serie IN ('Europa', 'Marianne')")))
+    End Sub
 End Class
