@@ -5,7 +5,6 @@ Imports System.Windows.Forms
 Imports System.Text
 Imports System.Data.OleDb
 Imports System.Data
-Imports Renci.SshNet
 Imports System.Net.Http
 Imports System.Runtime.InteropServices
 Imports System.Text.RegularExpressions

@@ -1,8 +1,6 @@
 Imports System.IO
 Imports System
-Imports Renci.SshNet
 Imports System.Net.Http
-Imports Renci.SshNet.Common
 Imports System.Data.OleDb
 Imports Microsoft.Office.Interop
 

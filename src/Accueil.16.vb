@@ -3,7 +3,6 @@ Imports Microsoft.Win32
 Imports System.Security.Cryptography
 Imports Excel = Microsoft.Office.Interop.Excel
 Imports System.Data.OleDb
-Imports SSH = Renci.SshNet
 Imports System.Net.Http
 Imports System.Windows
 Partial Public Class Accueil

@@ -1,10 +1,8 @@
 Imports System.Data.OleDb
 Imports System.Drawing.Imaging
-Imports Renci.SshNet
 Imports System.Drawing.Printing
 Imports System.Net.Mail
 Imports System.Security.Principal
-Imports Renci.SshNet.Sftp
 Imports System.Windows.Forms.VisualStyles
 Imports Microsoft.Office.Interop
 Imports Microsoft.Web.WebView2.Core

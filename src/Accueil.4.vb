@@ -4,7 +4,6 @@ Imports Microsoft.Office.Interop
 Imports System.IO
 Imports System.Windows.Forms
 Imports System.Net.Mail
-Imports Renci.SshNet
 
 Partial Public Class Accueil
     Inherits System.Windows.Forms.Form

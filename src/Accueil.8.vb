@@ -1,5 +1,3 @@
-Imports collec.TimbresDataSet
-Imports collec.TimbresDataSetTableAdapters
 Imports ws = Microsoft.Office.Interop.Excel.Worksheet
 Imports r = Microsoft.Office.Interop.Excel.Range
 Imports wb = Microsoft.Office.Interop.Excel.Workbook
@@ -11,8 +9,6 @@ Imports System.Net.Mail
 Imports System.Drawing.Printing
 Imports System.ComponentModel
 Imports Microsoft.VisualBasic.Logging
-Imports Renci.SshNet
-Imports Renci.SshNet.Sftp
 Imports System.Net.Http
 
 Partial Public Class Accueil

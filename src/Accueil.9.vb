@@ -1,11 +1,9 @@
-Imports Collec.My.Resources.Resources
 Imports Microsoft.Office.Interop
 Imports System.IO
 Imports System.IO.File
 Imports System.Data.OleDb
 Imports System.Net
 Imports System.Threading
-Imports Renci.SshNet
 Partial Public Class Accueil
     Inherits System.Windows.Forms.Form
 
