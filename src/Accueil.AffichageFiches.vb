@@ -170,13 +170,13 @@ Partial Public Class Accueil
             ' Same rule for the date: it is sent only when the cell holds text, otherwise NULL.
             Ar_DATE_ACQUI_BOB = MonnaieDataGridView.SelectedRows.Item(i3).Cells("DateAcquisition").Value.ToString.Length > 0
             If Ar_DATE_ACQUI_BOB Then
-                Ar_date_acqui = MonnaieDataGridView.SelectedRows.Item(i3).Cells("DateAcquisition").Value.ToString.ToString
+                Ar_date_acqui = MonnaieDataGridView.SelectedRows.Item(i3).Cells("DateAcquisition").Value.ToString
             End If
 
             ' An empty cell is stored as 0 here, not NULL, unlike the quantities.
             Ar_POSSESSION_BOB = MonnaieDataGridView.SelectedRows.Item(i3).Cells("NamePossession").Value.ToString.Length > 0
             If Ar_POSSESSION_BOB Then 'possession double
-                Ar_POSSESSIONBIS = MonnaieDataGridView.SelectedRows.Item(i3).Cells("NamePossession").Value.ToString.ToString
+                Ar_POSSESSIONBIS = MonnaieDataGridView.SelectedRows.Item(i3).Cells("NamePossession").Value.ToString
             Else
                 Ar_POSSESSIONBIS = 0
             End If
@@ -529,7 +529,7 @@ Partial Public Class Accueil
 
         End Try
         If TextBoxSearch.Visible Then
-            SetPlaceholder(TextBoxSearch, "Recherche rapide...")
+            SetPlaceholder(TextBoxSearch, INDICATION_RECHERCHE)
         End If
     End Sub
 

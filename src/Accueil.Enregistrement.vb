@@ -150,8 +150,7 @@ Partial Public Class Accueil
         Dim VisibiliteEtat As Boolean = False
         Dim NonTrie_Grille As Boolean
         Reparation_Images()
-        Dim tbnum_pieces_air As Object = txtboxNbTirages.Text
-        If tbnum_pieces_air.ToString.Length = 0 Then
+        If txtboxNbTirages.Text.Length = 0 Then
 
             Try
                 ' Writing a different value first makes sure the TextBox raises a change when it
@@ -163,8 +162,7 @@ Partial Public Class Accueil
 
         End If
 
-        Dim tbnum_pieces_particularite As Object = TextBoxParticularite.Text
-        If tbnum_pieces_particularite.ToString.Length = 0 Then
+        If TextBoxParticularite.Text.Length = 0 Then
 
             Try
                 TextBoxParticularite.Text = " "

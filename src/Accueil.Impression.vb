@@ -600,7 +600,7 @@ Partial Public Class Accueil
     End Sub
 
     Private Sub Button1_Click_11(sender As Object, e As EventArgs) Handles Button1.Click
-        FrmNAV.ADRESSE_A_LANCER = "https://www.phil-ouest.com/Recherches.php"
+        FrmNAV.ADRESSE_A_LANCER = frm_Navigateur.PAGE_PRINCIPALE
         FrmNAV.ShowDialog()
     End Sub
 
@@ -754,7 +754,7 @@ Partial Public Class Accueil
             If FrmNAV.Test_silencieux_Page_bloquee("principal") Then
                 MsgBox("le site phil-ouest est temporairement bloqué, si le blocage persiste merci de contacter support@editeur.example en précisant le contenu de ce message.")
             End If
-            FrmNAV.ADRESSE_A_LANCER = "https://www.phil-ouest.com/Recherches.php"
+            FrmNAV.ADRESSE_A_LANCER = frm_Navigateur.PAGE_PRINCIPALE
             'traitement particulier en cas de blocage de la page de débutant
             FrmNAV.ShowDialog()
         End If

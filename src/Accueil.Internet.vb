@@ -22,7 +22,7 @@ Partial Public Class Accueil
             If FrmNAV.Test_silencieux_Page_bloquee("principal") Then
                 MsgBox("le site phil-ouest est temporairement bloqué, si le blocage persiste merci de contacter CONTACT@EDITEUR.EXAMPLE en précisant le contenu de ce message.")
             End If
-            FrmNAV.ADRESSE_A_LANCER = "https://www.phil-ouest.com/Recherches.php"
+            FrmNAV.ADRESSE_A_LANCER = frm_Navigateur.PAGE_PRINCIPALE
             FrmNAV.ShowDialog()
         End If
     End Sub

@@ -267,8 +267,7 @@ Partial Public Class Accueil
             Dim FullPathName As String = CHEMIN_BASE + "\DataDBNV.mdb"
             Dim infoFichier = New System.IO.FileInfo(FullPathName)
 
-            Dim FileByteLen As Long = infoFichier.Length
-            Return FileByteLen
+            Return infoFichier.Length
 
         Catch ex As Exception
             Return 0

@@ -482,7 +482,7 @@ Partial Public Class Accueil
         ' When the resolution or scale factor differs from the last saved run, the saved image,
         ' group and size settings are dropped so the defaults below are recomputed. On a first
         ' run, LRX and LRY default to the current values.
-        If (RX.ToString) <> GetSetting("DataWh", "ListItem", "LRX", CStr(RX.ToString)) Or (RY.ToString) <> GetSetting("DataWh", "ListItem", "LRY", CStr(RY.ToString)) Or (SCALEFACTORX.ToString) <> GetSetting("DataWh", "ListItem", "LREC") Then
+        If RX.ToString <> GetSetting("DataWh", "ListItem", "LRX", RX.ToString) Or RY.ToString <> GetSetting("DataWh", "ListItem", "LRY", RY.ToString) Or SCALEFACTORX.ToString <> GetSetting("DataWh", "ListItem", "LREC") Then
 
             If GetSetting("DataWh", "ListItem", "HI", "") <> "" Then DeleteSetting("DataWh", "ListItem", "HI")
             If GetSetting("DataWh", "ListItem", "LI", "") <> "" Then DeleteSetting("DataWh", "ListItem", "LI")
