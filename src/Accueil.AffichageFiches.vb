@@ -9,7 +9,7 @@ Partial Public Class Accueil
         Dim SEQ As Integer
         Dim i As Integer
         Dim NUMSOURCE As Integer
-        Dim PORTEMONNAIE As String
+        Dim Ar_particularite As String
         Dim Ar_LA, Ar_LI, Ar_CO As String
         Ar_LA = ""
         Ar_LI = ""
@@ -35,7 +35,7 @@ Partial Public Class Accueil
 
         Dim Ar_PERCEEBIS_BOB As Boolean
 
-        Dim Ar_part, Ar_pays, Ar_categorie, Ar_dentelure, Ar_graveur, Ar_epoque, Ar_serie, Ar_devise, Ar_annee As String
+        Dim Ar_valfaciale, Ar_pays, Ar_categorie, Ar_dentelure, Ar_graveur, Ar_epoque, Ar_serie, Ar_devise, Ar_annee As String
         Dim Ar_theme, Ar_etat, Ar_classeur, Ar_lien, Ar_quantite, Ar_notes, Ar_couleur As String
         Dim Ar_DATE_ACQUI_BOB As Boolean
         Dim Ar_date_acqui As String
@@ -115,7 +115,7 @@ Partial Public Class Accueil
         For i3 = (N - 1) To 0 Step -1
             SEQ = SEQ + 1
             NUMSOURCE = Val(MonnaieDataGridView.SelectedRows.Item(i3).Cells("Num").Value.ToString)
-            PORTEMONNAIE = MonnaieDataGridView.SelectedRows.Item(i3).Cells("Particularité").Value.ToString
+            Ar_particularite = MonnaieDataGridView.SelectedRows.Item(i3).Cells("Particularité").Value.ToString
 
             Ar_pays = MonnaieDataGridView.SelectedRows.Item(i3).Cells("NamePays").Value.ToString
             Ar_categorie = MonnaieDataGridView.SelectedRows.Item(i3).Cells("Categorie").Value.ToString
@@ -126,7 +126,7 @@ Partial Public Class Accueil
             Ar_devise = MonnaieDataGridView.SelectedRows.Item(i3).Cells("NameDevise").Value.ToString
             Ar_dentelure = MonnaieDataGridView.SelectedRows.Item(i3).Cells("Poid").Value.ToString
 
-            Ar_part = MonnaieDataGridView.SelectedRows.Item(i3).Cells("DataGridViewTextBoxColumn1").Value.ToString
+            Ar_valfaciale = MonnaieDataGridView.SelectedRows.Item(i3).Cells("DataGridViewTextBoxColumn1").Value.ToString
             Ar_annee = MonnaieDataGridView.SelectedRows.Item(i3).Cells("NameAnnee").Value.ToString
             Ar_theme = MonnaieDataGridView.SelectedRows.Item(i3).Cells("NAmeMatiere").Value.ToString
             Ar_etat = MonnaieDataGridView.SelectedRows.Item(i3).Cells("Etat").Value.ToString
@@ -190,7 +190,7 @@ Partial Public Class Accueil
             Dim bytImage() As Byte
             ' The image is read back from the database using the source record's Num, title and
             ' collection. It is Nothing when none is found or the read fails.
-            bytImage = lireImage(NUMSOURCE, PORTEMONNAIE, MemCollec)
+            bytImage = lireImage(NUMSOURCE, Ar_particularite, MemCollec)
             Try
                 'On copie cette image dans la nouvelle fiche créée
                 Dim CNX As New OleDbConnection(CNXSTRING)
@@ -212,7 +212,7 @@ Partial Public Class Accueil
                 Dim Cmd As New OleDbCommand(MySQL, CNX)
                 Cmd.Parameters.AddWithValue("@NumAcopier", SEQ)
                 Cmd.Parameters.AddWithValue("@CollecCible", MemCollec)
-                Cmd.Parameters.AddWithValue("@Particularite", PORTEMONNAIE)
+                Cmd.Parameters.AddWithValue("@Particularite", Ar_particularite)
 
                 Cmd.Parameters.AddWithValue("@Pays", Ar_pays)
                 Cmd.Parameters.AddWithValue("@TypePoste", Ar_epoque)
@@ -222,7 +222,7 @@ Partial Public Class Accueil
                 Cmd.Parameters.AddWithValue("@Status", Ar_categorie)
                 Cmd.Parameters.AddWithValue("@Dentelure", Ar_dentelure)
 
-                Cmd.Parameters.AddWithValue("@ValFaciale", Ar_part)
+                Cmd.Parameters.AddWithValue("@ValFaciale", Ar_valfaciale)
                 Cmd.Parameters.AddWithValue("@Annee", Ar_annee)
                 Cmd.Parameters.AddWithValue("@Theme", Ar_theme)
                 Cmd.Parameters.AddWithValue("@Qualite", Ar_etat)
@@ -304,20 +304,20 @@ Partial Public Class Accueil
         MonnaieDataGridView.ClearSelection()
 
         'se deplacer vers les nouvelles fiches
-        Dim ir2 As Integer = Nothing
+        Dim premiereNouvelleLigne As Integer = Nothing
         For i3 = MonnaieDataGridView.Rows.Count - 1 To 0 Step -1
 
             Dim row As System.Windows.Forms.DataGridViewRow
             row = MonnaieDataGridView.Rows(i3)
             If row.Cells("Num").Value IsNot Nothing AndAlso row.Cells("Num").Value = NumGenere Then
                 MonnaieDataGridView.FirstDisplayedScrollingRowIndex = row.Index
-                ir2 = row.Index
+                premiereNouvelleLigne = row.Index
                 Exit For
             End If
         Next
-        ' If no row with NumGenere is found, ir2 stays 0 and every row is selected. Otherwise this
+        ' If no row with NumGenere is found, premiereNouvelleLigne stays 0 and every row is selected. Otherwise this
         ' relies on the new records sitting last once the grid is sorted by Num.
-        For i3 = ir2 To MonnaieDataGridView.Rows.Count - 1
+        For i3 = premiereNouvelleLigne To MonnaieDataGridView.Rows.Count - 1
             MonnaieDataGridView.Rows(i3).Cells(0).Selected = True
         Next
 
@@ -508,13 +508,13 @@ Partial Public Class Accueil
     Public Sub AfficherTout(Optional naviguer As Boolean = True)
         ' Saves before the refill so edits on the current row are not lost.
         SaveEnregistrement()
-        Dim lefew As Integer
+        Dim numeroCourant As Integer
         Try
             ' Remembers the current record's Num, or -1 with no current row, to come back to it
             ' after reloading.
-            lefew = Val(MonnaieDataGridView.CurrentRow.Cells("Num").Value.ToString)
+            numeroCourant = Val(MonnaieDataGridView.CurrentRow.Cells("Num").Value.ToString)
         Catch EX2 As Exception
-            lefew = -1
+            numeroCourant = -1
         End Try
         Try
             MonnaieTableAdapter.FillByCOLLECTYPE(MonnaieDBDataSet.Monnaie, NOM_COLLEC_COURANTE)
@@ -524,7 +524,7 @@ Partial Public Class Accueil
             maj_total()
             CHAMPS_FILTRE_RECAP = "Afficher tout"
             VALEUR_FILTRE_RECAP = ""
-            If naviguer Then NaviguerVersFiche(lefew)
+            If naviguer Then NaviguerVersFiche(numeroCourant)
         Catch EX As Exception
 
         End Try

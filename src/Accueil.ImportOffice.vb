@@ -10,7 +10,7 @@ Partial Public Class Accueil
 
         Dim DOC2 As Object
         Dim objServiceManager As Object
-        Dim objDekstop As Object
+        Dim objDesktop As Object
         Dim appOpenOffice As Object
 
         Dim Numic As Integer
@@ -22,9 +22,9 @@ Partial Public Class Accueil
         Dim mycategorie As String = ""
         Dim mymat As String = ""
         Dim myetat As String = ""
-        Dim mysrp As String = ""
+        Dim myepoque As String = ""
         Dim myref As String = ""
-        Dim myeep2 As String = ""
+        Dim myvaleurfaciale As String = ""
         Dim mycolor As String = ""
         Dim mydiam As String = ""
         Dim myalbum As String = ""
@@ -56,8 +56,8 @@ Partial Public Class Accueil
 
         Dim MaLigne As Integer = 2
 
-        Dim intBla As Integer
-        Dim strBla As String
+        Dim colonneTitre As Integer
+        Dim titreColonne As String
 
 
         Dim linesimport As Integer
@@ -99,7 +99,7 @@ Partial Public Class Accueil
         Dim titre2 As String = ""
         Dim titre3 As String = ""
 
-        Dim lajasser As Integer = 0
+        Dim lignesEchouees As Integer = 0
 
         Dim ErrDoublonpays As Boolean = False
         Dim ErrDoublonstat As Boolean = False
@@ -112,7 +112,7 @@ Partial Public Class Accueil
         '-----------------------------------------------------------
         'Ouvrir ou se trouve le fichier à importer 
 
-        Dim AAA As OleDb.OleDbDataReader
+        Dim lecteur As OleDb.OleDbDataReader
         Dim CMD As New OleDb.OleDbCommand
         Dim XLS As New OleDb.OleDbConnection
         XLS.ConnectionString = CNXSTRING
@@ -144,7 +144,7 @@ Partial Public Class Accueil
 
                 ' Create the ServiceManager 
                 objServiceManager = CreateObject("com.sun.star.ServiceManager")
-                objDekstop = objServiceManager.createInstance("com.sun.star.frame.Desktop")
+                objDesktop = objServiceManager.createInstance("com.sun.star.frame.Desktop")
             Catch exc As Exception
 
                 flagOK = False
@@ -162,7 +162,7 @@ Partial Public Class Accueil
             If tailleFichier > 900000 Then MsgBox("Le fichier est volumineux." & vbCrLf & "L'opération peut prendre plusieurs minutes" & vbCrLf & "Merci de patienter pendant le traitement", MsgBoxStyle.Information, "Information")
 
             Try
-                appOpenOffice = objDekstop.loadComponentFromURL("file:///" & fichier, "_blank", 0, objArg)
+                appOpenOffice = objDesktop.loadComponentFromURL("file:///" & fichier, "_blank", 0, objArg)
                 appOpenOffice.CurrentController.Frame.ContainerWindow.setVisible(False)
 
                 DOC2 = appOpenOffice.Sheets.getByIndex(0)
@@ -207,90 +207,90 @@ Partial Public Class Accueil
             ' The header is looked for on sheet row 0 first, then row 1. FinTableau1 keeps the
             ' chosen offset (0 or 1), and it is added to every row index read afterwards.
             For PlusFin1 = 1 To 2
-                intBla = 0
+                colonneTitre = 0
 
                 'boucler jusqu'à arriver au bout du tableau
                 While True
                     ' Empty header cells are skipped. Any column at index 80 or beyond ends the
                     ' scan, so titles placed there are never matched.
-                    strBla = LCase(Trim(DOC2.getcellbyposition(intBla, PlusFin1 - 1).String))
-                    While strBla = "" And intBla < 80
-                        intBla = intBla + 1
-                        strBla = LCase(Trim(DOC2.getcellbyposition(intBla, PlusFin1 - 1).String))
+                    titreColonne = LCase(Trim(DOC2.getcellbyposition(colonneTitre, PlusFin1 - 1).String))
+                    While titreColonne = "" And colonneTitre < 80
+                        colonneTitre = colonneTitre + 1
+                        titreColonne = LCase(Trim(DOC2.getcellbyposition(colonneTitre, PlusFin1 - 1).String))
                     End While
 
-                    If intBla >= 80 Then
+                    If colonneTitre >= 80 Then
                         Exit While
                     End If
 
                     'initialiser certaines données si champ vide
-                    If If(LIBELLE_STATUT = "", strBla.Contains("statu"), strBla.Contains(LCase(LIBELLE_STATUT))) Then
-                        cat1 = intBla + 1
-                    ElseIf If(LIBELLE_EPOQUE = "", strBla.Contains("poste"), strBla.Contains(LCase(LIBELLE_EPOQUE))) Then
-                        epoq1 = intBla + 1
-                    ElseIf If(LIBELLE_DATEACQUISITION = "", strBla.Contains("date"), strBla.Contains(LCase(LIBELLE_DATEACQUISITION))) Then
-                        date1 = intBla + 1
-                    ElseIf If(LIBELLE_DESIGNATION = "", strBla.Contains("designation") Or strBla.Contains("désignation"), strBla.Contains(LCase(LIBELLE_DESIGNATION))) Then
-                        partic1 = intBla + 1
-                    ElseIf If(LIBELLE_QUALITE = "", strBla.Contains("qualité"), strBla.Contains(LCase(LIBELLE_QUALITE))) Then
-                        qualite1 = intBla + 1
-                    ElseIf If(LIBELLE_THEME = "", strBla.Contains("theme") Or strBla.Contains("thème"), strBla.Contains(LCase(LIBELLE_THEME))) Then
-                        theme1 = intBla + 1
-                    ElseIf If(LIBELLE_GRAVEUR = "", strBla.Contains("auteur"), strBla.Contains(LCase(LIBELLE_GRAVEUR))) Then
-                        graveur1 = intBla + 1
-                    ElseIf If(LIBELLE_POID = "", strBla.Contains("dentelure"), strBla.Contains(LCase(LIBELLE_POID))) Then
-                        poid1 = intBla + 1
-                    ElseIf strBla.Contains("lien") Then
-                        lien1 = intBla + 1
-                    ElseIf strBla.Contains("pays") Then
-                        pays1 = intBla + 1
-                    ElseIf strBla.Contains("commentaire") Or strBla.Contains("comment") Then
-                        comment1 = intBla + 1
-                    ElseIf strBla.Contains("reference") Or strBla.Contains("réference") Or strBla.Contains("ref.") Or strBla.Contains("yvert") Or strBla.Contains("y&t") Then
-                        ref1 = intBla + 1
-                    ElseIf strBla.Contains("valeur") Or strBla.Contains("faciale") Then
-                        valeurfaciale1 = intBla + 1
-                    ElseIf strBla.Contains("couleur") Then
-                        couleur1 = intBla + 1
-                    ElseIf strBla.Contains("album") Then
-                        album1 = intBla + 1
-                    ElseIf strBla.Contains("annee") Or strBla.Contains("année") Then
-                        annee1 = intBla + 1
-                    ElseIf strBla.Contains("serie") Or strBla.Contains("série") Then
-                        series1 = intBla + 1
-                    ElseIf strBla.Contains("impression") Or strBla.Contains("mode") Then
-                        modeimp1 = intBla + 1
-                    ElseIf strBla.Contains("cote neuf") And Not strBla.Contains("neuf c") Then
-                        cotenf1 = intBla + 1
-                    ElseIf strBla.Contains("cote neuf c") Then
-                        cotencf1 = intBla + 1
-                    ElseIf strBla.Contains("cote obli") Then
-                        coteob1 = intBla + 1
-                    ElseIf strBla.Contains("prix") And strBla.Contains("neuf") And Not strBla.Contains("neuf c") Then
-                        prixnf1 = intBla + 1
-                    ElseIf strBla.Contains("prix") And strBla.Contains("neuf c") Then
-                        prixncf1 = intBla + 1
-                    ElseIf strBla.Contains("prix ob") Then
-                        prixob1 = intBla + 1
-                    ElseIf (strBla.Contains("qt") Or strBla.Contains("quant")) And strBla.Contains("neuf") And Not strBla.Contains("neuf c") Then
-                        qtnf1 = intBla + 1
-                    ElseIf (strBla.Contains("qt") Or strBla.Contains("quant")) And strBla.Contains("neuf c") Then
-                        qtncf1 = intBla + 1
-                    ElseIf (strBla.Contains("qt") Or strBla.Contains("quant")) And strBla.Contains("ob") Then
-                        qtob1 = intBla + 1
-                    ElseIf strBla.Contains("page") Then
-                        page1 = intBla + 1
-                    ElseIf strBla.Contains("rangée") Or strBla.Contains("rangee") Then
-                        rangee1 = intBla + 1
-                    ElseIf strBla.Contains("position") Then
-                        position1 = intBla + 1
-                    ElseIf strBla.Contains("double") Then
-                        doublon1 = intBla + 1
-                    ElseIf strBla.Contains("possession") Then
-                        possession1 = intBla + 1
+                    If If(LIBELLE_STATUT = "", titreColonne.Contains("statu"), titreColonne.Contains(LCase(LIBELLE_STATUT))) Then
+                        cat1 = colonneTitre + 1
+                    ElseIf If(LIBELLE_EPOQUE = "", titreColonne.Contains("poste"), titreColonne.Contains(LCase(LIBELLE_EPOQUE))) Then
+                        epoq1 = colonneTitre + 1
+                    ElseIf If(LIBELLE_DATEACQUISITION = "", titreColonne.Contains("date"), titreColonne.Contains(LCase(LIBELLE_DATEACQUISITION))) Then
+                        date1 = colonneTitre + 1
+                    ElseIf If(LIBELLE_DESIGNATION = "", titreColonne.Contains("designation") Or titreColonne.Contains("désignation"), titreColonne.Contains(LCase(LIBELLE_DESIGNATION))) Then
+                        partic1 = colonneTitre + 1
+                    ElseIf If(LIBELLE_QUALITE = "", titreColonne.Contains("qualité"), titreColonne.Contains(LCase(LIBELLE_QUALITE))) Then
+                        qualite1 = colonneTitre + 1
+                    ElseIf If(LIBELLE_THEME = "", titreColonne.Contains("theme") Or titreColonne.Contains("thème"), titreColonne.Contains(LCase(LIBELLE_THEME))) Then
+                        theme1 = colonneTitre + 1
+                    ElseIf If(LIBELLE_GRAVEUR = "", titreColonne.Contains("auteur"), titreColonne.Contains(LCase(LIBELLE_GRAVEUR))) Then
+                        graveur1 = colonneTitre + 1
+                    ElseIf If(LIBELLE_POID = "", titreColonne.Contains("dentelure"), titreColonne.Contains(LCase(LIBELLE_POID))) Then
+                        poid1 = colonneTitre + 1
+                    ElseIf titreColonne.Contains("lien") Then
+                        lien1 = colonneTitre + 1
+                    ElseIf titreColonne.Contains("pays") Then
+                        pays1 = colonneTitre + 1
+                    ElseIf titreColonne.Contains("commentaire") Or titreColonne.Contains("comment") Then
+                        comment1 = colonneTitre + 1
+                    ElseIf titreColonne.Contains("reference") Or titreColonne.Contains("réference") Or titreColonne.Contains("ref.") Or titreColonne.Contains("yvert") Or titreColonne.Contains("y&t") Then
+                        ref1 = colonneTitre + 1
+                    ElseIf titreColonne.Contains("valeur") Or titreColonne.Contains("faciale") Then
+                        valeurfaciale1 = colonneTitre + 1
+                    ElseIf titreColonne.Contains("couleur") Then
+                        couleur1 = colonneTitre + 1
+                    ElseIf titreColonne.Contains("album") Then
+                        album1 = colonneTitre + 1
+                    ElseIf titreColonne.Contains("annee") Or titreColonne.Contains("année") Then
+                        annee1 = colonneTitre + 1
+                    ElseIf titreColonne.Contains("serie") Or titreColonne.Contains("série") Then
+                        series1 = colonneTitre + 1
+                    ElseIf titreColonne.Contains("impression") Or titreColonne.Contains("mode") Then
+                        modeimp1 = colonneTitre + 1
+                    ElseIf titreColonne.Contains("cote neuf") And Not titreColonne.Contains("neuf c") Then
+                        cotenf1 = colonneTitre + 1
+                    ElseIf titreColonne.Contains("cote neuf c") Then
+                        cotencf1 = colonneTitre + 1
+                    ElseIf titreColonne.Contains("cote obli") Then
+                        coteob1 = colonneTitre + 1
+                    ElseIf titreColonne.Contains("prix") And titreColonne.Contains("neuf") And Not titreColonne.Contains("neuf c") Then
+                        prixnf1 = colonneTitre + 1
+                    ElseIf titreColonne.Contains("prix") And titreColonne.Contains("neuf c") Then
+                        prixncf1 = colonneTitre + 1
+                    ElseIf titreColonne.Contains("prix ob") Then
+                        prixob1 = colonneTitre + 1
+                    ElseIf (titreColonne.Contains("qt") Or titreColonne.Contains("quant")) And titreColonne.Contains("neuf") And Not titreColonne.Contains("neuf c") Then
+                        qtnf1 = colonneTitre + 1
+                    ElseIf (titreColonne.Contains("qt") Or titreColonne.Contains("quant")) And titreColonne.Contains("neuf c") Then
+                        qtncf1 = colonneTitre + 1
+                    ElseIf (titreColonne.Contains("qt") Or titreColonne.Contains("quant")) And titreColonne.Contains("ob") Then
+                        qtob1 = colonneTitre + 1
+                    ElseIf titreColonne.Contains("page") Then
+                        page1 = colonneTitre + 1
+                    ElseIf titreColonne.Contains("rangée") Or titreColonne.Contains("rangee") Then
+                        rangee1 = colonneTitre + 1
+                    ElseIf titreColonne.Contains("position") Then
+                        position1 = colonneTitre + 1
+                    ElseIf titreColonne.Contains("double") Then
+                        doublon1 = colonneTitre + 1
+                    ElseIf titreColonne.Contains("possession") Then
+                        possession1 = colonneTitre + 1
                     End If
 
-                    intBla = intBla + 1
+                    colonneTitre = colonneTitre + 1
                 End While
 
 
@@ -435,15 +435,15 @@ Partial Public Class Accueil
                     If ref1 > 0 Then myref = Trim(DOC2.getcellbyposition(ref1 - 1, MaLigne - 1 + FinTableau1).String)
                     If ref1 > 0 Then myref = Microsoft.VisualBasic.Mid(myref, 1, txtboxNbTirages.MaxLength)
 
-                    If valeurfaciale1 > 0 Then myeep2 = Trim(DOC2.getcellbyposition(valeurfaciale1 - 1, MaLigne - 1 + FinTableau1).String)
-                    If valeurfaciale1 > 0 Then myeep2 = Microsoft.VisualBasic.Mid(myeep2, 1, Valeur_facialeTextBox.MaxLength)
+                    If valeurfaciale1 > 0 Then myvaleurfaciale = Trim(DOC2.getcellbyposition(valeurfaciale1 - 1, MaLigne - 1 + FinTableau1).String)
+                    If valeurfaciale1 > 0 Then myvaleurfaciale = Microsoft.VisualBasic.Mid(myvaleurfaciale, 1, Valeur_facialeTextBox.MaxLength)
 
                     ' The period column is truncated to CouleurComboBox.MaxLength and, further
                     ' down, is stored in the Couleur table.
-                    If epoq1 > 0 Then mysrp = Trim(DOC2.getcellbyposition(epoq1 - 1, MaLigne - 1 + FinTableau1).String)
-                    If epoq1 > 0 Then mysrp = RemplacerCrochet(mysrp)
-                    If epoq1 > 0 Then mysrp = Replace(mysrp, "^", "")
-                    If epoq1 > 0 Then mysrp = Microsoft.VisualBasic.Mid(mysrp, 1, CouleurComboBox.MaxLength)
+                    If epoq1 > 0 Then myepoque = Trim(DOC2.getcellbyposition(epoq1 - 1, MaLigne - 1 + FinTableau1).String)
+                    If epoq1 > 0 Then myepoque = RemplacerCrochet(myepoque)
+                    If epoq1 > 0 Then myepoque = Replace(myepoque, "^", "")
+                    If epoq1 > 0 Then myepoque = Microsoft.VisualBasic.Mid(myepoque, 1, CouleurComboBox.MaxLength)
 
                     If couleur1 > 0 Then mycolor = Trim(DOC2.getcellbyposition(couleur1 - 1, MaLigne - 1 + FinTableau1).String)
                     If couleur1 > 0 Then mycolor = Microsoft.VisualBasic.Mid(mycolor, 1, TxtboxDiametre.MaxLength)
@@ -560,17 +560,17 @@ Partial Public Class Accueil
                             ' cleared only before the SELECT.
                             CMD.Parameters.AddWithValue("@valeur", mypays)
                             CMD.CommandText = "SELECT * FROM Pays where Pays like ?;"
-                            AAA = CMD.ExecuteReader
-                            If AAA.HasRows = False Then
+                            lecteur = CMD.ExecuteReader
+                            If lecteur.HasRows = False Then
                                 ' This flag means "a new value was added". It makes the matching
                                 ' combo list reload once after the import, instead of after every
                                 ' row.
                                 ErrDoublonpays = True
-                                AAA.Close()
+                                lecteur.Close()
                                 CMD.CommandText = "INSERT INTO Pays (Pays) VALUES (?)"
                                 CMD.ExecuteNonQuery()
                             Else
-                                AAA.Close()
+                                lecteur.Close()
                             End If
                         End If
                     Catch ex As Exception
@@ -582,14 +582,14 @@ Partial Public Class Accueil
                             CMD.Parameters.Clear()
                             CMD.Parameters.AddWithValue("@valeur", mycategorie)
                             CMD.CommandText = "SELECT * FROM Categorie where Categorie like ?;"
-                            AAA = CMD.ExecuteReader
-                            If AAA.HasRows = False Then
+                            lecteur = CMD.ExecuteReader
+                            If lecteur.HasRows = False Then
                                 ErrDoublonstat = True
-                                AAA.Close()
+                                lecteur.Close()
                                 CMD.CommandText = "INSERT INTO Categorie (Categorie) VALUES (?)"
                                 CMD.ExecuteNonQuery()
                             Else
-                                AAA.Close()
+                                lecteur.Close()
                             End If
                         End If
                     Catch ex As Exception
@@ -601,14 +601,14 @@ Partial Public Class Accueil
                             CMD.Parameters.Clear()
                             CMD.Parameters.AddWithValue("@valeur", mymat)
                             CMD.CommandText = "SELECT * FROM Matière where Matière like ?;"
-                            AAA = CMD.ExecuteReader
-                            If AAA.HasRows = False Then
+                            lecteur = CMD.ExecuteReader
+                            If lecteur.HasRows = False Then
                                 ErrDoublontheme = True
-                                AAA.Close()
+                                lecteur.Close()
                                 CMD.CommandText = "INSERT INTO Matière (Matière) VALUES (?)"
                                 CMD.ExecuteNonQuery()
                             Else
-                                AAA.Close()
+                                lecteur.Close()
                             End If
                         End If
                     Catch ex As Exception
@@ -620,14 +620,14 @@ Partial Public Class Accueil
                             CMD.Parameters.Clear()
                             CMD.Parameters.AddWithValue("@valeur", myetat)
                             CMD.CommandText = "SELECT * FROM Etat where Etat like ?;"
-                            AAA = CMD.ExecuteReader
-                            If AAA.HasRows = False Then
+                            lecteur = CMD.ExecuteReader
+                            If lecteur.HasRows = False Then
                                 ErrDoublonqualite = True
-                                AAA.Close()
+                                lecteur.Close()
                                 CMD.CommandText = "INSERT INTO Etat (Etat) VALUES (?)"
                                 CMD.ExecuteNonQuery()
                             Else
-                                AAA.Close()
+                                lecteur.Close()
                             End If
                         End If
                     Catch ex As Exception
@@ -635,18 +635,18 @@ Partial Public Class Accueil
 
                     'enregistrer les nouveaux type de poste
                     Try
-                        If mysrp <> "" Then
+                        If myepoque <> "" Then
                             CMD.Parameters.Clear()
-                            CMD.Parameters.AddWithValue("@valeur", mysrp)
+                            CMD.Parameters.AddWithValue("@valeur", myepoque)
                             CMD.CommandText = "SELECT * FROM Couleur where Couleur like ?;"
-                            AAA = CMD.ExecuteReader
-                            If AAA.HasRows = False Then
+                            lecteur = CMD.ExecuteReader
+                            If lecteur.HasRows = False Then
                                 ErrDoublonepoque = True
-                                AAA.Close()
+                                lecteur.Close()
                                 CMD.CommandText = "INSERT INTO Couleur (Couleur) VALUES (?)"
                                 CMD.ExecuteNonQuery()
                             Else
-                                AAA.Close()
+                                lecteur.Close()
                             End If
                         End If
                     Catch ex As Exception
@@ -658,14 +658,14 @@ Partial Public Class Accueil
                             CMD.Parameters.Clear()
                             CMD.Parameters.AddWithValue("@valeur", myseries)
                             CMD.CommandText = "SELECT * FROM Serie where Serie like ?;"
-                            AAA = CMD.ExecuteReader
-                            If AAA.HasRows = False Then
+                            lecteur = CMD.ExecuteReader
+                            If lecteur.HasRows = False Then
                                 ErrDoublonserie = True
-                                AAA.Close()
+                                lecteur.Close()
                                 CMD.CommandText = "INSERT INTO Serie (Serie) VALUES (?)"
                                 CMD.ExecuteNonQuery()
                             Else
-                                AAA.Close()
+                                lecteur.Close()
                             End If
                         End If
                     Catch ex As Exception
@@ -677,14 +677,14 @@ Partial Public Class Accueil
                             CMD.Parameters.Clear()
                             CMD.Parameters.AddWithValue("@valeur", mymodimp)
                             CMD.CommandText = "SELECT * FROM Devises where Devises like ?;"
-                            AAA = CMD.ExecuteReader
-                            If AAA.HasRows = False Then
+                            lecteur = CMD.ExecuteReader
+                            If lecteur.HasRows = False Then
                                 ErrDoublonmodeimp = True
-                                AAA.Close()
+                                lecteur.Close()
                                 CMD.CommandText = "INSERT INTO Devises (Devises) VALUES (?)"
                                 CMD.ExecuteNonQuery()
                             Else
-                                AAA.Close()
+                                lecteur.Close()
                             End If
                         End If
                     Catch ex As Exception
@@ -708,14 +708,14 @@ Partial Public Class Accueil
                         ' Two insert queries exist so that rows without a valid date are stored
                         ' without one.
                         If titre3 <> "" Then
-                            MonnaieTableAdapter.InsertDepuisExcel_1(linesimport, NOM_COLLEC_COURANTE, titre1, mypays, mycategorie, mymat, myetat, titre2, myref, myeep2, mysrp, mycolor, mydiam, titre3, mypoid, myannee, mylink, myseries, myalbum, mymodimp, mycotenf, mycotencf, mycoteob, myprixnf, myprixncf, myprixob, myqt, myqt2, myqt3, mypage, myrangee, myposition, CInt(mypossession), CInt(mydoublon))
+                            MonnaieTableAdapter.InsertDepuisExcel_1(linesimport, NOM_COLLEC_COURANTE, titre1, mypays, mycategorie, mymat, myetat, titre2, myref, myvaleurfaciale, myepoque, mycolor, mydiam, titre3, mypoid, myannee, mylink, myseries, myalbum, mymodimp, mycotenf, mycotencf, mycoteob, myprixnf, myprixncf, myprixob, myqt, myqt2, myqt3, mypage, myrangee, myposition, CInt(mypossession), CInt(mydoublon))
                         Else
-                            MonnaieTableAdapter.InsertDepuisExcel_2SansDate(linesimport, NOM_COLLEC_COURANTE, titre1, mypays, mycategorie, mymat, myetat, titre2, myref, myeep2, mysrp, mycolor, mydiam, mypoid, myannee, mylink, myseries, myalbum, mymodimp, mycotenf, mycotencf, mycoteob, myprixnf, myprixncf, myprixob, myqt, myqt2, myqt3, mypage, myrangee, myposition, CInt(mypossession), CInt(mydoublon))
+                            MonnaieTableAdapter.InsertDepuisExcel_2SansDate(linesimport, NOM_COLLEC_COURANTE, titre1, mypays, mycategorie, mymat, myetat, titre2, myref, myvaleurfaciale, myepoque, mycolor, mydiam, mypoid, myannee, mylink, myseries, myalbum, mymodimp, mycotenf, mycotencf, mycoteob, myprixnf, myprixncf, myprixob, myqt, myqt2, myqt3, mypage, myrangee, myposition, CInt(mypossession), CInt(mydoublon))
                         End If
                     Catch ex As Exception
                         ' Failed inserts are counted so the final count reports only the rows that
                         ' were stored.
-                        lajasser = lajasser + 1
+                        lignesEchouees = lignesEchouees + 1
                         ' Called after each failed insert. The row is not retried.
                         Call PasserCommentaireEn4000()
                     End Try
@@ -778,10 +778,10 @@ Partial Public Class Accueil
 
             ' Rows handled minus failed inserts. No message is shown when that number is 0, for
             ' example when the trial limit stopped the import on the first row.
-            If MaLigne - 2 - lajasser > 0 Then
+            If MaLigne - 2 - lignesEchouees > 0 Then
                 Call AfficherTout(True)
                 'rafraichir la liste de monnaie
-                MsgBox(Str(MaLigne - 2 - lajasser) & " ligne(s) importée(s) avec succès")
+                MsgBox(Str(MaLigne - 2 - lignesEchouees) & " ligne(s) importée(s) avec succès")
             End If
         End If
         XLS.Close()

@@ -331,7 +331,7 @@ Partial Public Class Accueil
             Dim wPage As Integer = pDoc.DefaultPageSettings.PaperSize.Width
             Dim hPage As Integer = pDoc.DefaultPageSettings.PaperSize.Height
             Dim largGrille As Integer
-            Dim haubGrille As Integer
+            Dim hautGrille As Integer
             Dim msg As String
             Dim largReel As Integer
             Dim rang As Integer
@@ -360,25 +360,25 @@ Partial Public Class Accueil
                 Else
                     echelle = 1
                 End If
-                haubGrille = AversPictureBox.Image.Height * echelle
+                hautGrille = AversPictureBox.Image.Height * echelle
                 largGrille = AversPictureBox.Image.Width * echelle
                 largReel = AversPictureBox.Image.Height
                 ' Centred horizontally. Example: a 200-wide image on an 827-wide page gives (827 -
                 ' 200) / 2 = 313.5, which becomes 314 when stored in an Integer.
                 posDepart = (wPage - largGrille) / 2
-                e.Graphics.DrawImage(AversPictureBox.Image, posDepart, 130, largGrille, haubGrille)
+                e.Graphics.DrawImage(AversPictureBox.Image, posDepart, 130, largGrille, hautGrille)
             Else
                 largReel = 0
-                haubGrille = 0
+                hautGrille = 0
                 posDepart = wPage / 2
             End If
             '       hauteur de l'affichage pour 20 lignes
             '------------------------------------------------
-            ordonnee = 130 + haubGrille + 25 * 13 - largReel
+            ordonnee = 130 + hautGrille + 25 * 13 - largReel
             ' Information rows start below the image. Row k puts its label at rang + 50 * k and
             ' its value 20 lower, so with no image the first label sits at 150 and its value at
             ' 170.
-            rang = 100 + haubGrille
+            rang = 100 + hautGrille
 
             '--------------------------------------------------------------
             '           affichage du titre

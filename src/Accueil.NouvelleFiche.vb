@@ -697,7 +697,7 @@ Partial Public Class Accueil
     End Sub
 
     Private Sub Accueil_Resize(sender As Object, e As EventArgs) Handles Me.Resize
-        Rresize()
+        Redimensionner()
     End Sub
 
     ''' <summary>
@@ -705,7 +705,7 @@ Partial Public Class Accueil
     ''' stops 150 pixels short of the form's right edge. The units must be recomputed before the
     ''' width line uses them.
     ''' </summary>
-    Public Sub Rresize()
+    Public Sub Redimensionner()
         LARGEUR_REF = Me.PictureSite.Width
         HAUTEUR_REF = Me.PictureSite.Height
         Me.UNITE_H = Me.LARGEUR_REF / 29

@@ -76,7 +76,7 @@ Public MustInherit Class DialogueCollection
         SaveSetting("DataWh", "ListItem", "NCC", nom)
         Accueil.AfficherTout(False)
         Accueil.TextBoxCollecCourante.Text = nom
-        Accueil.Rresize()
+        Accueil.Redimensionner()
     End Sub
 
     Protected MustOverride Function Appliquer() As Boolean

@@ -32,7 +32,7 @@ Public Class TelechargerAccessDatabaseEngine2010
         httpclient = New WebClient()
 
         AddHandler httpclient.DownloadFileCompleted, AddressOf Downloaded
-        AddHandler httpclient.DownloadProgressChanged, AddressOf dpc
+        AddHandler httpclient.DownloadProgressChanged, AddressOf DownloadProgress
 
         ' telechargement
         Try
@@ -44,7 +44,7 @@ Public Class TelechargerAccessDatabaseEngine2010
         End Try
     End Sub
     ' element d'attente progress_bar
-    Private Sub dpc(ByVal sender As Object, ByVal e As DownloadProgressChangedEventArgs)
+    Private Sub DownloadProgress(ByVal sender As Object, ByVal e As DownloadProgressChangedEventArgs)
         LabelPourcent.Text = e.ProgressPercentage & "%"
         ProgressBar1.Value = e.ProgressPercentage
     End Sub
