@@ -309,7 +309,6 @@ Partial Public Class Accueil
     End Sub
 
     Private Sub AnnéeTextBox_KeyPress(sender As Object, e As KeyPressEventArgs) Handles AnnéeTextBox.KeyPress
-        Dim asc As Boolean, asc2 As Boolean
     End Sub
 
     Private Sub CbTriPays_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)

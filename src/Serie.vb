@@ -80,14 +80,13 @@ Public Class Serie
         ' With no current row, reading the cell throws. The empty handler then ends the click
         ' silently, as it does when the retried update fails.
         Try
-            Dim caption As String
             Dim message As String
-            Dim Monnaie As String
+            Dim valeur As String
             Dim result As DialogResult
             'Récupérer la valeur de la première colonne de la ligne courante
-            Monnaie = Trim(SerieDataGridView.CurrentRow.Cells(0).Value)
-            Monnaie = Trim(Monnaie)
-            message = String.Format("Désirez-vous supprimer l'élément {0} ?", Monnaie)
+            valeur = Trim(SerieDataGridView.CurrentRow.Cells(0).Value)
+            valeur = Trim(valeur)
+            message = String.Format("Désirez-vous supprimer l'élément {0} ?", valeur)
             result = MessageBox.Show(message, "Confirmation", MessageBoxButtons.OKCancel, MessageBoxIcon.Question)
             If result = DialogResult.OK Then
                 ' The row is removed and written to the database at once. The navigator's own
@@ -184,7 +183,6 @@ Public Class Serie
             Exit Sub
         End If
 
-        Dim caption As String
         Dim message As String
         Dim result As DialogResult
         message = String.Format("Confirmez-vous la suppression des éléments non utilisés ?", "")
