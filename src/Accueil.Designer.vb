@@ -46,7 +46,7 @@ Partial Class Accueil
         Me.SupprimerFicheToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.EnregistrerToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.CopierToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.CopierDansLaVidéothèqueCouranteToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.CopierDansLaCollectionCouranteToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.DéplacerDansUneAutreCollectionToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItem3 = New System.Windows.Forms.ToolStripSeparator()
         Me.ToolStripMenuItem12 = New System.Windows.Forms.ToolStripMenuItem()
@@ -655,18 +655,18 @@ Partial Class Accueil
         '
         'CopierToolStripMenuItem
         '
-        Me.CopierToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CopierDansLaVidéothèqueCouranteToolStripMenuItem, Me.DéplacerDansUneAutreCollectionToolStripMenuItem})
+        Me.CopierToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CopierDansLaCollectionCouranteToolStripMenuItem, Me.DéplacerDansUneAutreCollectionToolStripMenuItem})
         Me.CopierToolStripMenuItem.Image = CType(resources.GetObject("CopierToolStripMenuItem.Image"), System.Drawing.Image)
         Me.CopierToolStripMenuItem.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
         Me.CopierToolStripMenuItem.Name = "CopierToolStripMenuItem"
         Me.CopierToolStripMenuItem.Size = New System.Drawing.Size(294, 38)
         Me.CopierToolStripMenuItem.Text = "&Copier Fiche"
         '
-        'CopierDansLaVidéothèqueCouranteToolStripMenuItem
+        'CopierDansLaCollectionCouranteToolStripMenuItem
         '
-        Me.CopierDansLaVidéothèqueCouranteToolStripMenuItem.Name = "CopierDansLaVidéothèqueCouranteToolStripMenuItem"
-        Me.CopierDansLaVidéothèqueCouranteToolStripMenuItem.Size = New System.Drawing.Size(288, 24)
-        Me.CopierDansLaVidéothèqueCouranteToolStripMenuItem.Text = "Copier dans la collection courante"
+        Me.CopierDansLaCollectionCouranteToolStripMenuItem.Name = "CopierDansLaCollectionCouranteToolStripMenuItem"
+        Me.CopierDansLaCollectionCouranteToolStripMenuItem.Size = New System.Drawing.Size(288, 24)
+        Me.CopierDansLaCollectionCouranteToolStripMenuItem.Text = "Copier dans la collection courante"
         '
         'DéplacerDansUneAutreCollectionToolStripMenuItem
         '

@@ -201,7 +201,7 @@ Partial Public Class Accueil
     End Sub
 
 
-    Private Sub CopierDansLaVidéothèqueCouranteToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CopierDansLaVidéothèqueCouranteToolStripMenuItem.Click
+    Private Sub CopierDansLaCollectionCouranteToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CopierDansLaCollectionCouranteToolStripMenuItem.Click
         copier_fiche_multiple()
     End Sub
 

@@ -3,7 +3,7 @@ Partial Class Accueil
     Private components As System.ComponentModel.IContainer
 
     Friend WithEvents ImporterDepuisLaBaseInterneToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents CopierDansLaVidéothèqueCouranteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CopierDansLaCollectionCouranteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents DéplacerDansUneAutreCollectionToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItem12 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItem10 As System.Windows.Forms.ToolStripMenuItem
