@@ -10,7 +10,7 @@ Public Class ColonnesExport
     ''' <summary>
     ''' Enter also runs this, since OkBouton is the form's AcceptButton.
     ''' </summary>
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles OkBouton.Click
+    Private Sub OkBouton_Click(sender As Object, e As EventArgs) Handles OkBouton.Click
         ' A form shown with ShowDialog is hidden, not disposed, by Close, so its checkboxes stay
         ' readable afterwards.
         Me.Close()

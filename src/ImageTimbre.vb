@@ -38,7 +38,7 @@ Public Class ImageTimbre
 
     End Sub
 
-    Private Sub PictureBoxPiece_Click(sender As Object, e As EventArgs) Handles PictureBoxtimbre.Click
+    Private Sub PictureBoxtimbre_Click(sender As Object, e As EventArgs) Handles PictureBoxtimbre.Click
 
     End Sub
 
@@ -46,7 +46,7 @@ Public Class ImageTimbre
     ''' Changing the picture box size, including through AutoSize when an image is set, fits the
     ''' form around it and places it again.
     ''' </summary>
-    Private Sub PictureBoxPiece_Resize(sender As Object, e As EventArgs) Handles PictureBoxtimbre.Resize
+    Private Sub PictureBoxtimbre_Resize(sender As Object, e As EventArgs) Handles PictureBoxtimbre.Resize
 
         ' The padding leaves room for the border, title bar and close link. The floor is
         ' Accueil.Height / 4.5, e.g. 900 / 4.5 = 200.
